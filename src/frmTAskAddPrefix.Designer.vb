@@ -1,0 +1,207 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class frmTaskAddPrefix
+#Region "Windows Form Designer generated code "
+	<System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
+		MyBase.New()
+		'This call is required by the Windows Form Designer.
+		InitializeComponent()
+	End Sub
+	'Form overrides dispose to clean up the component list.
+	<System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
+		If Disposing Then
+			If Not components Is Nothing Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(Disposing)
+	End Sub
+	'Required by the Windows Form Designer
+	Private components As System.ComponentModel.IContainer
+	Public ToolTip1 As System.Windows.Forms.ToolTip
+	Public WithEvents txtPrefix As System.Windows.Forms.TextBox
+	Public WithEvents chkStatus As System.Windows.Forms.CheckBox
+	Public WithEvents cmdCancel As System.Windows.Forms.Button
+	Public WithEvents cmdOK As System.Windows.Forms.Button
+	Public WithEvents lblDescription As System.Windows.Forms.Label
+	Public WithEvents lblH1 As System.Windows.Forms.Label
+	Public WithEvents Label1 As System.Windows.Forms.Label
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.
+	'Do not modify it using the code editor.
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmTaskAddPrefix))
+        Me.components = New System.ComponentModel.Container()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.txtPrefix = New System.Windows.Forms.TextBox()
+        Me.chkStatus = New System.Windows.Forms.CheckBox()
+        Me.cmdCancel = New System.Windows.Forms.Button()
+        Me.cmdOK = New System.Windows.Forms.Button()
+        Me.lblDescription = New System.Windows.Forms.Label()
+        Me.lblH1 = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.SuspendLayout()
+        '
+        'ToolTip1
+        '
+        Me.ToolTip1.Active = True
+        '
+        'frmTaskAddPrefix
+        '
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.Text = "Add Subject Prefix"
+        Me.ClientSize = New System.Drawing.Size(353, 153)
+        Me.Location = New System.Drawing.Point(3, 29)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Font = New System.Drawing.Font("Arial", 8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ControlBox = True
+        Me.Enabled = True
+        Me.KeyPreview = False
+        Me.Cursor = System.Windows.Forms.Cursors.Default
+        Me.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.HelpButton = False
+        Me.WindowState = System.Windows.Forms.FormWindowState.Normal
+        Me.Name = "frmTaskAddPrefix"
+        '
+        'txtPrefix
+        '
+        Me.txtPrefix.AutoSize = False
+        Me.txtPrefix.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtPrefix.Size = New System.Drawing.Size(244, 19)
+        Me.txtPrefix.Location = New System.Drawing.Point(83, 82)
+        Me.txtPrefix.TabIndex = 1
+        Me.txtPrefix.AcceptsReturn = True
+        Me.txtPrefix.TextAlign = System.Windows.Forms.HorizontalAlignment.Left
+        Me.txtPrefix.CausesValidation = True
+        Me.txtPrefix.Enabled = True
+        Me.txtPrefix.HideSelection = True
+        Me.txtPrefix.ReadOnly = False
+        Me.txtPrefix.MaxLength = 0
+        Me.txtPrefix.Cursor = System.Windows.Forms.Cursors.IBeam
+        Me.txtPrefix.MultiLine = False
+        Me.txtPrefix.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.txtPrefix.ScrollBars = System.Windows.Forms.ScrollBars.None
+        Me.txtPrefix.TabStop = True
+        Me.txtPrefix.Visible = True
+        Me.txtPrefix.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.txtPrefix.Name = "txtPrefix"
+        '
+        'chkStatus
+        '
+        Me.chkStatus.Text = "Enabled"
+        Me.chkStatus.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkStatus.Size = New System.Drawing.Size(69, 17)
+        Me.chkStatus.Location = New System.Drawing.Point(8, 58)
+        Me.chkStatus.TabIndex = 0
+        Me.chkStatus.CheckAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.chkStatus.FlatStyle = System.Windows.Forms.FlatStyle.Standard
+        Me.chkStatus.CausesValidation = True
+        Me.chkStatus.Enabled = True
+        Me.chkStatus.Cursor = System.Windows.Forms.Cursors.Default
+        Me.chkStatus.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.chkStatus.Appearance = System.Windows.Forms.Appearance.Normal
+        Me.chkStatus.TabStop = True
+        Me.chkStatus.CheckState = System.Windows.Forms.CheckState.Unchecked
+        Me.chkStatus.Visible = True
+        Me.chkStatus.Name = "chkStatus"
+        '
+        'cmdCancel
+        '
+        Me.cmdCancel.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.CancelButton = Me.cmdCancel
+        Me.cmdCancel.Text = "&Cancel"
+        Me.cmdCancel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdCancel.Size = New System.Drawing.Size(81, 25)
+        Me.cmdCancel.Location = New System.Drawing.Point(264, 119)
+        Me.cmdCancel.TabIndex = 3
+        Me.cmdCancel.CausesValidation = True
+        Me.cmdCancel.Enabled = True
+        Me.cmdCancel.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cmdCancel.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cmdCancel.TabStop = True
+        Me.cmdCancel.Name = "cmdCancel"
+        '
+        'cmdOK
+        '
+        Me.cmdOK.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.cmdOK.Text = "OK"
+        Me.AcceptButton = Me.cmdOK
+        Me.cmdOK.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdOK.Size = New System.Drawing.Size(81, 25)
+        Me.cmdOK.Location = New System.Drawing.Point(177, 119)
+        Me.cmdOK.TabIndex = 2
+        Me.cmdOK.CausesValidation = True
+        Me.cmdOK.Enabled = True
+        Me.cmdOK.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cmdOK.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cmdOK.TabStop = True
+        Me.cmdOK.Name = "cmdOK"
+        '
+        'lblDescription
+        '
+        Me.lblDescription.Text = "This action adds a prefix to the subject of the message. If the prefix already ex" & _
+    "ists for the subject, it will not be added."
+        Me.lblDescription.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblDescription.Size = New System.Drawing.Size(305, 33)
+        Me.lblDescription.Location = New System.Drawing.Point(56, 10)
+        Me.lblDescription.TabIndex = 6
+        Me.lblDescription.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.lblDescription.Enabled = True
+        Me.lblDescription.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblDescription.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblDescription.UseMnemonic = True
+        Me.lblDescription.Visible = True
+        Me.lblDescription.AutoSize = False
+        Me.lblDescription.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.lblDescription.Name = "lblDescription"
+        '
+        'lblH1
+        '
+        Me.lblH1.Text = "Action:"
+        Me.lblH1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblH1.Size = New System.Drawing.Size(49, 17)
+        Me.lblH1.Location = New System.Drawing.Point(8, 10)
+        Me.lblH1.TabIndex = 5
+        Me.lblH1.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.lblH1.Enabled = True
+        Me.lblH1.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblH1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblH1.UseMnemonic = True
+        Me.lblH1.Visible = True
+        Me.lblH1.AutoSize = False
+        Me.lblH1.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.lblH1.Name = "lblH1"
+        '
+        'Label1
+        '
+        Me.Label1.Text = "Subject Prefix:"
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Size = New System.Drawing.Size(77, 17)
+        Me.Label1.Location = New System.Drawing.Point(7, 83)
+        Me.Label1.TabIndex = 4
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.TopLeft
+        Me.Label1.Enabled = True
+        Me.Label1.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label1.UseMnemonic = True
+        Me.Label1.Visible = True
+        Me.Label1.AutoSize = False
+        Me.Label1.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.Label1.Name = "Label1"
+        '
+        'frmTaskAddPrefix
+        '
+        Me.Controls.Add(txtPrefix)
+        Me.Controls.Add(chkStatus)
+        Me.Controls.Add(cmdCancel)
+        Me.Controls.Add(cmdOK)
+        Me.Controls.Add(lblDescription)
+        Me.Controls.Add(lblH1)
+        Me.Controls.Add(Label1)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+#End Region 
+End Class

@@ -1,0 +1,167 @@
+Option Strict Off
+Option Explicit On
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class frmTaskGenericFolder
+#Region "Windows Form Designer generated code "
+	<System.Diagnostics.DebuggerNonUserCode()> Public Sub New()
+		MyBase.New()
+        'This call is required by the Windows Form Designer.
+		InitializeComponent()
+	End Sub
+	'Form overrides dispose to clean up the component list.
+	<System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
+		If Disposing Then
+			If Not components Is Nothing Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(Disposing)
+	End Sub
+	'Required by the Windows Form Designer
+	Private components As System.ComponentModel.IContainer
+	Public ToolTip1 As System.Windows.Forms.ToolTip
+    Public WithEvents txtFolder As System.Windows.Forms.TextBox
+    Public WithEvents chkStatus As System.Windows.Forms.CheckBox
+    Public WithEvents cmdCancel As System.Windows.Forms.Button
+    Public WithEvents cmdOK As System.Windows.Forms.Button
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents lblH1 As System.Windows.Forms.Label
+    Public WithEvents lblDescription As System.Windows.Forms.Label
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.txtFolder = New System.Windows.Forms.TextBox()
+        Me.chkStatus = New System.Windows.Forms.CheckBox()
+        Me.cmdCancel = New System.Windows.Forms.Button()
+        Me.cmdOK = New System.Windows.Forms.Button()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lblH1 = New System.Windows.Forms.Label()
+        Me.lblDescription = New System.Windows.Forms.Label()
+        Me.lblPublic = New System.Windows.Forms.Label()
+        Me.SuspendLayout()
+        '
+        'txtFolder
+        '
+        Me.txtFolder.AcceptsReturn = True
+        Me.txtFolder.Cursor = System.Windows.Forms.Cursors.IBeam
+        Me.txtFolder.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtFolder.Location = New System.Drawing.Point(78, 78)
+        Me.txtFolder.MaxLength = 0
+        Me.txtFolder.Name = "txtFolder"
+        Me.txtFolder.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.txtFolder.Size = New System.Drawing.Size(256, 20)
+        Me.txtFolder.TabIndex = 6
+        '
+        'chkStatus
+        '
+        Me.chkStatus.Cursor = System.Windows.Forms.Cursors.Default
+        Me.chkStatus.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkStatus.Location = New System.Drawing.Point(11, 55)
+        Me.chkStatus.Name = "chkStatus"
+        Me.chkStatus.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.chkStatus.Size = New System.Drawing.Size(121, 17)
+        Me.chkStatus.TabIndex = 2
+        Me.chkStatus.Text = "Enabled"
+        '
+        'cmdCancel
+        '
+        Me.cmdCancel.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cmdCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.cmdCancel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdCancel.Location = New System.Drawing.Point(253, 112)
+        Me.cmdCancel.Name = "cmdCancel"
+        Me.cmdCancel.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cmdCancel.Size = New System.Drawing.Size(81, 25)
+        Me.cmdCancel.TabIndex = 1
+        Me.cmdCancel.Text = "&Cancel"
+        '
+        'cmdOK
+        '
+        Me.cmdOK.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cmdOK.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdOK.Location = New System.Drawing.Point(166, 112)
+        Me.cmdOK.Name = "cmdOK"
+        Me.cmdOK.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cmdOK.Size = New System.Drawing.Size(81, 25)
+        Me.cmdOK.TabIndex = 0
+        Me.cmdOK.Text = "OK"
+        '
+        'Label1
+        '
+        Me.Label1.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(32, 80)
+        Me.Label1.Name = "Label1"
+        Me.Label1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label1.Size = New System.Drawing.Size(49, 17)
+        Me.Label1.TabIndex = 5
+        Me.Label1.Text = "Folder:"
+        '
+        'lblH1
+        '
+        Me.lblH1.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblH1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblH1.Location = New System.Drawing.Point(8, 8)
+        Me.lblH1.Name = "lblH1"
+        Me.lblH1.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblH1.Size = New System.Drawing.Size(49, 17)
+        Me.lblH1.TabIndex = 4
+        Me.lblH1.Text = "Action:"
+        '
+        'lblDescription
+        '
+        Me.lblDescription.Cursor = System.Windows.Forms.Cursors.Default
+        Me.lblDescription.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblDescription.Location = New System.Drawing.Point(56, 8)
+        Me.lblDescription.Name = "lblDescription"
+        Me.lblDescription.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.lblDescription.Size = New System.Drawing.Size(278, 51)
+        Me.lblDescription.TabIndex = 3
+        Me.lblDescription.Text = "This action copies the mail message to Quarantine"
+        '
+        'lblPublic
+        '
+        Me.lblPublic.AutoSize = True
+        Me.lblPublic.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!)
+        Me.lblPublic.Location = New System.Drawing.Point(75, 80)
+        Me.lblPublic.Name = "lblPublic"
+        Me.lblPublic.Size = New System.Drawing.Size(45, 13)
+        Me.lblPublic.TabIndex = 7
+        Me.lblPublic.Text = "\public\"
+        '
+        'frmTaskGenericFolder
+        '
+        Me.AcceptButton = Me.cmdOK
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.CancelButton = Me.cmdCancel
+        Me.ClientSize = New System.Drawing.Size(346, 147)
+        Me.Controls.Add(Me.lblPublic)
+        Me.Controls.Add(Me.txtFolder)
+        Me.Controls.Add(Me.chkStatus)
+        Me.Controls.Add(Me.cmdCancel)
+        Me.Controls.Add(Me.cmdOK)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblH1)
+        Me.Controls.Add(Me.lblDescription)
+        Me.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.Location = New System.Drawing.Point(3, 22)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmTaskGenericFolder"
+        Me.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Action - Move Message"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents lblPublic As System.Windows.Forms.Label
+
+#End Region
+End Class
