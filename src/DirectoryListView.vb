@@ -36,7 +36,7 @@ Public Class DirectoryListView
 
         ' The export action is offered only from product version 11, or when the registry value
         ' "Extended Directory Import" is 1 on older versions.
-        If modConfig.GetProductVersion("") >= 11 Or RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia\Administration", "Extended Directory Import", 0, "") = 1 Then
+        If CylaTia.Administration.modConfig.GetProductVersion("") >= 11 Or RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia\Administration", "Extended Directory Import", 0, "") = 1 Then
             ' The fourth argument becomes the item's Tag, and OnSelectionAction matches it by this
             ' exact string.
             ExportToVCFAction = New Microsoft.ManagementConsole.Action("Export Directory Entries to VCF...", "Export Directory Entries to VCF file", -1, "ExportDirectoryEntriesToVCF")

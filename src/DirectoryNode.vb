@@ -264,7 +264,7 @@ Public Class DirectoryNode : Inherits ListViewScopeNode
         Dim sVCFRootPath As String = ""
         Dim sEmail As String = ""
 
-        sVCFRootPath = IO.Path.Combine(GetMailRoot(), PostOfficeName)
+        sVCFRootPath = IO.Path.Combine(CylaTia.Administration.modConfig.GetMailRoot(), PostOfficeName)
         sVCFRootPath = IO.Path.Combine(sVCFRootPath, "VCFROOT")
         For Each sItem As String In aSections
             iVCardCount = iVCardCount + 1
@@ -338,7 +338,7 @@ Public Class DirectoryNode : Inherits ListViewScopeNode
             My.Settings.exportusers_path = fileDialog.FileName()
             My.Settings.Save()
             Dim sVCFRootPath As String = ""
-            sVCFRootPath = IO.Path.Combine(GetMailRoot(), PostOfficeName)
+            sVCFRootPath = IO.Path.Combine(CylaTia.Administration.modConfig.GetMailRoot(), PostOfficeName)
             sVCFRootPath = IO.Path.Combine(sVCFRootPath, "VCFROOT")
             Using oDir As New Directory
                 oDir.Host = HostAddress

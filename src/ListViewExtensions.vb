@@ -16,6 +16,7 @@ Public Class ListViewExtensions
     Declare Auto Function SendMessage Lib "User32" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal msg As Int32, ByVal wParam As Int32, ByRef lParam As LVCOLUMN) As IntPtr
 
     Public Enum WindowsArrow
+        None = 0
         WIN_ARROW_UP = &H400
         WIN_ARROW_DOWN = &H200
     End Enum

@@ -29,7 +29,7 @@ Public Class MessageFilterNode
                 ' The Standard edition gets only the upgrade page, with no log folders and no
                 ' Refresh verb. The URL carries the product version and the edition value as
                 ' query parameters.
-                Dim UpgradeViewDescription As New HtmlViewDescription(New Uri(String.Format("http://www.vendor.example/upgrade_standard.asp?page=messagefilter&v={0}&e={1}", modConfig.GetProductVersion(""), CylaTia.Administration.modLicense.GetCylaTiaEdition(modRemoteAdmin.gHost))))
+                Dim UpgradeViewDescription As New HtmlViewDescription(New Uri(String.Format("http://www.vendor.example/upgrade_standard.asp?page=messagefilter&v={0}&e={1}", CylaTia.Administration.modConfig.GetProductVersion(""), CylaTia.Administration.modLicense.GetCylaTiaEdition(modRemoteAdmin.gHost))))
                 UpgradeViewDescription.DisplayName = "Upgrade"
                 UpgradeViewDescription.ViewType = GetType(HtmlView)
 
@@ -58,7 +58,7 @@ Public Class MessageFilterNode
                 Children.Add(LogsNode)
 
                 ' We are a MMC list view not just a scope node
-                Me.EnabledStandardVerbs = Me.EnabledStandardVerbs Or StandardVerbs.Refresh
+                Me.EnabledStandardVerbs = Me.EnabledStandardVerbs Or StandardVerbs.Refresh Or StandardVerbs.Properties
             End If
 
 

@@ -18,7 +18,7 @@ Public Class MessagingManagerNode
     ''' </summary>
     Sub Configure()
         If Me.Children.Count = 0 Then
-            Me.EnabledStandardVerbs = Me.EnabledStandardVerbs Or StandardVerbs.Refresh
+            Me.EnabledStandardVerbs = Me.EnabledStandardVerbs Or StandardVerbs.Refresh Or StandardVerbs.Properties
 
             ' The last argument is the action tag, which must match a Case in OnAction.
             ActionsPaneItems.Add(New Microsoft.ManagementConsole.Action("Create Postoffice", "Create a new postoffice", -1, "CreatePostoffice"))
@@ -33,14 +33,14 @@ Public Class MessagingManagerNode
             Children.Add(New FiltersNode)
 
             ' The Spam Protection node needs product version 3 or later.
-            If (modConfig.GetProductVersion("") >= 3) Then
+            If (CylaTia.Administration.modConfig.GetProductVersion("") >= 3) Then
                 Children.Add(New SpamProtectionNode)
             End If
 
             ' Blacklist and whitelist nodes appear from version 11, or on older versions when
             ' the "Global whitelisting" registry value is 1. Or evaluates both sides, so the
             ' registry is always read.
-            If ((modConfig.GetProductVersion("") >= 11) Or (CylaTia.Administration.RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia\Connectors\SMTP", "Global whitelisting", 0, "") = 1)) Then
+            If ((CylaTia.Administration.modConfig.GetProductVersion("") >= 11) Or (CylaTia.Administration.RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia\Connectors\SMTP", "Global whitelisting", 0, "") = 1)) Then
                 Children.Add(New BlacklistNode)
                 Children.Add(New WhitelistNode)
             End If

@@ -21,7 +21,7 @@ Public Class MigrationServiceNode
             SelectedImageIndex = ImageIndex
 
             '' We are a MMC list view not just a scope node
-            Me.EnabledStandardVerbs = Me.EnabledStandardVerbs Or StandardVerbs.Refresh
+            Me.EnabledStandardVerbs = Me.EnabledStandardVerbs Or StandardVerbs.Refresh Or StandardVerbs.Properties
 
             ' All three folders list *.mai files from the SMS connector directories, with the
             ' same five False flags.

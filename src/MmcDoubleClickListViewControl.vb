@@ -733,7 +733,7 @@ Partial Public Class MmcDoubleClickListViewControl
                         If List.Columns(Sorter.SortColumnIndex).TextAlign = HorizontalAlignment.Right Then
                             Image = ListViewExtensions.HorizontalImageAlignment.Right
                         End If
-                        ListViewExtensions.SetColumnHeaderImage(List, Sorter.SortColumnIndex, Image, -1, True, Nothing, ListViewExtensions.WindowsArrow.None)
+                        If Environment.OSVersion.Platform = PlatformID.Win32NT Then ListViewExtensions.SetColumnHeaderImage(List, Sorter.SortColumnIndex, Image, -1, True, Nothing, ListViewExtensions.WindowsArrow.None)
                     End If
 
                     ' Set the sorter parameters.
@@ -754,7 +754,7 @@ Partial Public Class MmcDoubleClickListViewControl
                         Image = ListViewExtensions.HorizontalImageAlignment.Right
                     End If
 
-                    ListViewExtensions.SetColumnHeaderImage(List, ColumnIndex, Image, 0, True, Nothing, Arrow)
+                    If Environment.OSVersion.Platform = PlatformID.Win32NT Then ListViewExtensions.SetColumnHeaderImage(List, ColumnIndex, Image, 0, True, Nothing, Arrow)
 
                 End If
 

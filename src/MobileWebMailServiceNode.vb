@@ -20,7 +20,7 @@ Public Class MobileWebMailServiceNode
             SelectedImageIndex = ImageIndex
 
             ' We are a MMC list view not just a scope node
-            Me.EnabledStandardVerbs = Me.EnabledStandardVerbs Or StandardVerbs.Refresh
+            Me.EnabledStandardVerbs = Me.EnabledStandardVerbs Or StandardVerbs.Refresh Or StandardVerbs.Properties
 
             'ListView Options
             ActionsPaneItems.Add(New Microsoft.ManagementConsole.Action("New Host Header...", "Create a new host header", -1, "NewHostHeader"))

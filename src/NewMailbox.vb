@@ -37,7 +37,7 @@ Public Class NewMailbox : Implements CylaTia.Forms.IValidatable
         TypeInput.Items.Add("USER")
         ' Or evaluates every call, so both license checks run even when the first is true. ADMIN
         ' needs either license or product version 9 or later; SYSADMIN needs a license.
-        If modLicense.IsEnterpriseInstalled(HostAddress) Or modLicense.IsProfessionalInstalled(HostAddress) Or modConfig.GetProductVersion("") >= 9 Then TypeInput.Items.Add("ADMIN")
+        If modLicense.IsEnterpriseInstalled(HostAddress) Or modLicense.IsProfessionalInstalled(HostAddress) Or CylaTia.Administration.modConfig.GetProductVersion("") >= 9 Then TypeInput.Items.Add("ADMIN")
         If modLicense.IsEnterpriseInstalled(HostAddress) Or modLicense.IsProfessionalInstalled(HostAddress) Then TypeInput.Items.Add("SYSADMIN")
         ' USER is always added first, so index 0 makes it the default type.
         TypeInput.SelectedIndex = 0

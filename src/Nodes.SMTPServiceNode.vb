@@ -53,10 +53,10 @@ Public Class SMTPServiceNode
                pparams.Add("ServiceDisplayName", "SMTP")
 
                ' All six pages share one pparams dictionary.
-               propertyPageCollection.Add(New GenericPropertyPage("General", New ppgSMTPGeneralv2, pparams))
-               propertyPageCollection.Add(New GenericPropertyPage("Inbound", New ppgSMTPInboundOptions, pparams))
-               propertyPageCollection.Add(New GenericPropertyPage("Outbound", New ppgSMTPOutboundOptions, pparams))
-               propertyPageCollection.Add(New GenericPropertyPage("Anti-Spam", New ppgAntiSpam, pparams))
+               propertyPageCollection.Add(New GenericPropertyPage("General", New ppgSMTPOptions, pparams))
+               propertyPageCollection.Add(New GenericPropertyPage("Inbound", New ppgInboundv2, pparams))
+               propertyPageCollection.Add(New GenericPropertyPage("Outbound", New ppgOutbound, pparams))
+               propertyPageCollection.Add(New GenericPropertyPage("Anti-Spam", New ppgDNSBlacklists, pparams))
                propertyPageCollection.Add(New GenericPropertyPage("Domain Keys", New ppgDomainKeys, pparams))
                propertyPageCollection.Add(New GenericPropertyPage("Logging", New ppgLogging, pparams))
 

@@ -21,7 +21,7 @@ Public Class POPRetrievalConnectorNode
             SelectedImageIndex = ImageIndex
 
             ' We are a MMC list view not just a scope node
-            Me.EnabledStandardVerbs = Me.EnabledStandardVerbs Or StandardVerbs.Refresh
+            Me.EnabledStandardVerbs = Me.EnabledStandardVerbs Or StandardVerbs.Refresh Or StandardVerbs.Properties
 
             Dim LogsNode As LogsNode
             LogsNode = New LogsNode

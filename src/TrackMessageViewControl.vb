@@ -242,7 +242,7 @@ Public Class TrackMessageViewControl
                     MessageBox.Show("Unable to trace message. Message does not seem to have been routed through CylaTia queues.", "Unable To Trace Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 ElseIf NoMessageTraceFound = True Then
 
-                    Dim dlg As New TextMessageDialog("Message Trace", TraceMessageResults.ToString())
+                    Dim dlg As New TextMessageDialog With {.DialogTitle = "Message Trace", .TextMessage = TraceMessageResults.ToString()}
 
                     dlg.ShowDialog()
 
@@ -310,7 +310,7 @@ Public Class TrackMessageViewControl
 
                     sb.Append(sData & vbNewLine)
 
-                    Dim dlg As New TextMessageDialog("Message Trace", sb.ToString())
+                    Dim dlg As New TextMessageDialog With {.DialogTitle = "Message Trace", .TextMessage = sb.ToString()}
 
                     dlg.ShowDialog()
 

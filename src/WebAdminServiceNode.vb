@@ -12,7 +12,7 @@ Public Class WebAdminServiceNode
             ImageIndex = BrateTecSnapIn.GetIconIndex("Service")
             SelectedImageIndex = ImageIndex
             ' Or keeps whatever verbs the base class enabled and adds Refresh.
-            EnabledStandardVerbs = EnabledStandardVerbs Or Microsoft.ManagementConsole.StandardVerbs.Refresh
+            EnabledStandardVerbs = EnabledStandardVerbs Or Microsoft.ManagementConsole.StandardVerbs.Refresh Or Microsoft.ManagementConsole.StandardVerbs.Properties
 
             ' The last argument is the tag matched in PerformAction, so it must equal the Case
             ' string there.

@@ -34,7 +34,7 @@ Public Class WebApplicationRequestContentLengthLimitControl
 
     Public Event CanApplyChanged() Implements IAppliable.CanApplyChanged
 
-    Public Sub Initialise() Implements CylaTia.Forms.IAppliable.Initialise
+    Public Sub Initialise()
         Dim f As IWebServerManagerFactory = CylaTia.Administration.Web.Servers.Site.GetWebServerManagerFactory()
         If Not f Is Nothing Then
             Using WebServerManager As IWebServerManager = f.InstantiateManager

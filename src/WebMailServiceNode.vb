@@ -12,7 +12,7 @@ Public Class WebMailServiceNode
             ImageIndex = BrateTecSnapIn.GetIconIndex("Service")
 
             SelectedImageIndex = ImageIndex
-            EnabledStandardVerbs = EnabledStandardVerbs Or Microsoft.ManagementConsole.StandardVerbs.Refresh
+            EnabledStandardVerbs = EnabledStandardVerbs Or Microsoft.ManagementConsole.StandardVerbs.Refresh Or Microsoft.ManagementConsole.StandardVerbs.Properties
 
             ' Logging
             Dim LogScopeNode As New LogsNode

@@ -12,7 +12,7 @@ Public Class XMPPServiceNode
 
             SelectedImageIndex = ImageIndex
             ' Or adds Refresh without dropping verbs the base class enabled.
-            EnabledStandardVerbs = EnabledStandardVerbs Or Microsoft.ManagementConsole.StandardVerbs.Refresh
+            EnabledStandardVerbs = EnabledStandardVerbs Or Microsoft.ManagementConsole.StandardVerbs.Refresh Or Microsoft.ManagementConsole.StandardVerbs.Properties
 
             Dim LogScopeNode As New LogsNode
             ' The debug log location is resolved per host, matching XMPP-Debug-*.log files.

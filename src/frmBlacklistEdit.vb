@@ -73,7 +73,7 @@ Friend Class frmBlacklistEdit
         Dim oldBlackList As frmBlacklistSelection.tProgInfo = New frmBlacklistSelection.tProgInfo
         Dim sResult As String
 
-        sResult = InputBox("Please enter the name you wish to call this new blacklist service", "Enter blacklist service name")
+        sResult = Interaction.InputBox("Please enter the name you wish to call this new blacklist service", "Enter blacklist service name")
         If (sResult = "") Then
             Exit Sub
         End If

@@ -90,7 +90,7 @@ Friend Class frmCriteriaWordList
 
 		GetFormControls()
 
-        oCriteria = New CylaTia.Administration.Console.Criteria
+        oCriteria = New CylaTia.Administration.Criteria
 
         With oCriteria
             .Host = Me.Host
@@ -257,7 +257,7 @@ Friend Class frmCriteriaWordList
 	''' </summary>
 	Public Function LoadFromProvider() As Integer
         Dim oCriteria As Criteria
-        oCriteria = New CylaTia.Administration.Console.Criteria
+        oCriteria = New CylaTia.Administration.Criteria
 
 		With oCriteria
             .Host = Me.Host

@@ -135,7 +135,7 @@ Friend Class frmDirectoryImport
                     If sMailbox.Length = 0 Then
 
                         ' Determine if a mailbox forwards to this
-                        If modConfig.IsValidEmail(sAddress) Then
+                        If CylaTia.Administration.modConfig.IsValidEmail(sAddress) Then
                             oAddressMap = New AddressMap
                             With oAddressMap
                                 .Account = sAccount

@@ -115,6 +115,7 @@ Friend Class frmLogin
                     Case Constants.MessageType.STS_AUTH_SUCCESS
                         gAuthenticated = True
                         gHost = oSession.Address
+                        CylaTia.Administration.modRemoteAdmin.gHost = gHost
                         Me.Close()
                     Case Constants.MessageType.STS_COM_FAILURE
                         MessageBox.Show("Communications Failure", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -224,7 +225,7 @@ Friend Class frmLogin
             SnapIn.Console.ShowDialog(frmLogin)
         Else
             ' MainWindowHandle is zero when the process has no main window.
-            Dim handle = Diagnostics.Process.GetCurrentProcess().MainWindowHandle
+            Dim handle = System.Diagnostics.Process.GetCurrentProcess().MainWindowHandle
             frmLogin.ShowDialog(New WindowWrapper(handle))
         End If
         LoginToCluster = gAuthenticated

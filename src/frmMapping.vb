@@ -42,7 +42,7 @@ Friend Class frmMapping
         sMapping = EncodeEmailAddress(Trim(txtFullEmail.Text))
 
         'Check the email here.
-        If modConfig.IsValidEmail(sMapping) Then
+        If CylaTia.Administration.modConfig.IsValidEmail(sMapping) Then
             msMapping = sMapping
         Else
 

@@ -42,8 +42,8 @@ Friend Class frmTaskAddHeader
                 'Set the form to the values in the database
                 chkStatus.CheckState = objTask.Status
                 chkStatus_CheckStateChanged(chkStatus, New System.EventArgs())
-                txtHeaderItem.Text = modConfig.GetListItem(objTask.Values, "|", 1)
-                txtHeaderValue.Text = modConfig.GetListItem(objTask.Values, "|", 2)
+                txtHeaderItem.Text = CylaTia.Administration.modConfig.GetListItem(objTask.Values, "|", 1)
+                txtHeaderValue.Text = CylaTia.Administration.modConfig.GetListItem(objTask.Values, "|", 2)
             Else
                 MsgBox("Task Not Found", MsgBoxStyle.Critical, "Error")
             End If

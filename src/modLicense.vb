@@ -4,7 +4,16 @@ Imports CylaTia.Configuration.Providers
 
 Module modLicense
 
-    Public Declare Function LicenseGranted Lib "MEAISO.DLL" (ByVal dwService As Integer) As Integer
+    Private Declare Function LicenseGrantedNative Lib "MEAISO.DLL" Alias "LicenseGranted" (ByVal dwService As Integer) As Integer
+
+    ' Where the licence DLL is missing, the check refuses (gLicense_GeneralError).
+    Public Function LicenseGranted(ByVal dwService As Integer) As Integer
+        Try
+            Return LicenseGrantedNative(dwService)
+        Catch ex As DllNotFoundException
+            Return gLicense_GeneralError
+        End Try
+    End Function
 
 
     Public Const gLicense_GeneralError As Short = 0
@@ -188,7 +197,7 @@ SETUP_ERR:
                 End If
             Else
                 'Old style install key...
-                If Day(Now) = 3 Or Day(Now) = 6 Or Day(Now) = 9 Or Day(Now) = 10 Or Day(Now) = 11 Or Day(Now) = 20 Then
+                If DateAndTime.Day(Now) = 3 Or DateAndTime.Day(Now) = 6 Or DateAndTime.Day(Now) = 9 Or DateAndTime.Day(Now) = 10 Or DateAndTime.Day(Now) = 11 Or DateAndTime.Day(Now) = 20 Then
                     'Evaluation licensing
                     IsWithinEvaluationWindow = False
                 Else
@@ -199,7 +208,7 @@ SETUP_ERR:
             End If
         Else
             ' With no install key, the result depends only on today's day of the month.
-            If Day(Now) = 3 Or Day(Now) = 6 Or Day(Now) = 9 Or Day(Now) = 10 Or Day(Now) = 11 Or Day(Now) = 20 Then
+            If DateAndTime.Day(Now) = 3 Or DateAndTime.Day(Now) = 6 Or DateAndTime.Day(Now) = 9 Or DateAndTime.Day(Now) = 10 Or DateAndTime.Day(Now) = 11 Or DateAndTime.Day(Now) = 20 Then
                 'Evaluation licensing
                 IsWithinEvaluationWindow = False
             Else

@@ -148,7 +148,7 @@ Friend Class ppgAuthentication
             ' Warns only when all computers are granted relay access by default. The flag is
             ' cleared before asking and restored on No, so a declined apply writes nothing and the
             ' next apply asks again.
-            If chkRelayforIP.Checked = True And mbRelayWarning = True And modConfig.GetDefaultRelayAccessAuthorization(msHost) = 1 Then
+            If chkRelayforIP.Checked = True And mbRelayWarning = True And CylaTia.Administration.modConfig.GetDefaultRelayAccessAuthorization(msHost) = 1 Then
                 mbRelayWarning = False
                 If MessageBox.Show("You have chosen to open your mail server for relay by granting all computers access to your " & vbNewLine & "mail server (apart from ones you have specificied). This will cause your server to be abused by spammers " & vbNewLine & "if it is connected to the Internet. Are you sure you wish to do this?", "Warning!", MessageBoxButtons.YesNo, MessageBoxIcon.Hand) = System.Windows.Forms.DialogResult.No Then
                     mbRelayWarning = True

@@ -175,7 +175,7 @@ Friend Class ppgCluster
         sUser = GetUserFromFullUsername(sUser)
 
 
-        sPassword = InputBox("Please enter the password for the " & sUser & " user so that a test can be done", "Password")
+        sPassword = Interaction.InputBox("Please enter the password for the " & sUser & " user so that a test can be done", "Password")
 
         If String.IsNullOrEmpty(sPassword) Then
             Return

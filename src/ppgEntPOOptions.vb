@@ -101,7 +101,7 @@ Friend Class ppgEntPOOptions
         msPostoffice = Data.Item("postoffice")
         msHost = Data.Item("host")
 
-        mProductVersion = modConfig.GetProductVersion("")
+        mProductVersion = CylaTia.Administration.modConfig.GetProductVersion("")
 
         SetPostofficeValues(msPostoffice, "")
 

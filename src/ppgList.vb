@@ -214,7 +214,7 @@ Partial Friend Class ppgList
                 Me.txtDescription.Text = loList.Description
                 ' Must run after txtAddress is filled at 495, because the domain item is taken
                 ' from that text split at "@".
-                Me.cboDomain.SelectedItem = modConfig.GetListItem(Me.txtAddress.Text, "@", 2)
+                Me.cboDomain.SelectedItem = CylaTia.Administration.modConfig.GetListItem(Me.txtAddress.Text, "@", 2)
 
                 Using loOption As New SystemOption()
                     With loOption

@@ -66,7 +66,7 @@ Class ppgMailboxSpam
         msHost = CStr(Data.Item("host"))
 
         ' Retrieve version
-        mProductVersion = modConfig.GetProductVersion("")
+        mProductVersion = CylaTia.Administration.modConfig.GetProductVersion("")
 
         iResult = RegistryAccess.GetRegistryLong("SOFTWARE\cylatia\cylatia\connectors\smtp", "Greylist IPAddresses", 0, "")
 

@@ -69,7 +69,7 @@ Friend Class ppgPOGeneralv2
         cboRedirection.Items.Add("Disable all redirections")
         ' Index 3 exists only on product version 3 or later. The index mapping in Initialise and
         ' ApplyChanges relies on the first three items keeping this order.
-        If modConfig.GetProductVersion("") >= 3 Then
+        If CylaTia.Administration.modConfig.GetProductVersion("") >= 3 Then
             cboRedirection.Items.Add("Redirect as an attachment")
         End If
 
@@ -110,11 +110,11 @@ Friend Class ppgPOGeneralv2
         If modConfig.GetPostOfficeRedirectionEnabled(msHost) = 0 Then
 
             Select Case modConfig.GetRedirectionHandling(msHost)
-                Case modConfig.RedirectionHandling.VERP
+                Case CylaTia.Administration.modConfig.RedirectionHandling.VERP
                     cboRedirection.SelectedIndex = 0
-                Case modConfig.RedirectionHandling.MailboxAddressForRedirect
+                Case CylaTia.Administration.modConfig.RedirectionHandling.MailboxAddressForRedirect
                     cboRedirection.SelectedIndex = 1
-                Case modConfig.RedirectionHandling.AttachmentMode
+                Case CylaTia.Administration.modConfig.RedirectionHandling.AttachmentMode
                     cboRedirection.SelectedIndex = 3
             End Select
         Else
@@ -123,7 +123,7 @@ Friend Class ppgPOGeneralv2
 
         End If
 
-        If modConfig.GetProductVersion("") >= 9 Then
+        If CylaTia.Administration.modConfig.GetProductVersion("") >= 9 Then
 
             ' A height of 158 leaves room for the checkbox at y=126, while 128 fits the frame
             ' without it.
@@ -159,11 +159,11 @@ Friend Class ppgPOGeneralv2
             ' are turned back on.
             Select Case cboRedirection.SelectedIndex
                 Case 0
-                    modConfig.SetRedirectionHandling(modConfig.RedirectionHandling.VERP, msHost)
+                    modConfig.SetRedirectionHandling(CylaTia.Administration.modConfig.RedirectionHandling.VERP, msHost)
                 Case 1
-                    modConfig.SetRedirectionHandling(modConfig.RedirectionHandling.MailboxAddressForRedirect, msHost)
+                    modConfig.SetRedirectionHandling(CylaTia.Administration.modConfig.RedirectionHandling.MailboxAddressForRedirect, msHost)
                 Case 3
-                    modConfig.SetRedirectionHandling(modConfig.RedirectionHandling.AttachmentMode, msHost)
+                    modConfig.SetRedirectionHandling(CylaTia.Administration.modConfig.RedirectionHandling.AttachmentMode, msHost)
             End Select
 
             modConfig.SetAutorespondersEnabled(IIf(chkAutoresponders.Checked, 1, 0), msHost)

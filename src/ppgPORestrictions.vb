@@ -41,7 +41,7 @@ Friend Class ppgPORestrictions
         txtSMTPLimit.Enabled = chkSMTPLimitEnabled.Checked
 
         ' Before version 3 these controls stay hidden, so SetProps skips both settings.
-        If modConfig.GetProductVersion("") >= 3 Then
+        If CylaTia.Administration.modConfig.GetProductVersion("") >= 3 Then
             chkRequireAuth.Visible = True
             cboSenderPolicy.Visible = True
             lblSenderPolicy.Visible = True

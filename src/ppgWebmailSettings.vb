@@ -346,10 +346,10 @@ Friend Class ppgWebmailSettings
                     sType = "WebMail"
             End Select
 
-            Dim managerFactory As IWebServerManagerFactory = Site.GetWebServerManagerFactory()
+            Dim managerFactory As IWebServerManagerFactory = CylaTia.Administration.Web.Servers.Site.GetWebServerManagerFactory()
             If (Not managerFactory Is Nothing) Then
                 Using webserver As IWebServerManager = managerFactory.InstantiateManager()
-                    Dim oSite As IWebSite = Site.GetCylaTiaAppSite(webserver, sType, True)
+                    Dim oSite As IWebSite = CylaTia.Administration.Web.Servers.Site.GetCylaTiaAppSite(webserver, sType, True)
 
                     If (mbNew) Then
                         ' Add the site

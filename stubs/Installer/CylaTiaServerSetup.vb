@@ -1,0 +1,173 @@
+' Stand-in for the mail server's installer: leaves behind what an installed local server has for the console
+' to read, the registry values under HKLM\SOFTWARE\CylaTia\CylaTia and the folders they name, all under the
+' root folder given on the command line. It writes no licence key, product code or name, Platform value or
+' registration: editions and licences stay as the code has them without those.
+Imports System.IO
+Imports Microsoft.Win32
+
+Module CylaTiaServerSetup
+
+    Private Const SERVER_KEY As String = "SOFTWARE\CylaTia\CylaTia"
+
+    ' Installed major version, read as Registration\Product Version (modLicense, modConfig).
+    Private Const PRODUCT_VERSION As Integer = 11
+
+    ''' <summary>
+    ''' A service or connector of the server: its key under the server key, the service name and
+    ''' display name recorded there, and the log folder (under Logs) its log directory values name.
+    ''' W3C is True where the node also lists W3C logs; Queue names the connector's folder under the
+    ''' connector root that holds its inbound queue ("" for none), and an outgoing one where Outgoing.
+    ''' </summary>
+    Private Class Component
+        Public Key As String
+        Public ServiceName As String
+        Public DisplayName As String
+        Public LogFolder As String
+        Public Activity As Boolean
+        Public Debug As Boolean
+        Public W3C As Boolean
+        Public Queue As String
+        Public Outgoing As Boolean
+
+        Public Sub New(ByVal sKey As String, ByVal sServiceName As String, ByVal sDisplayName As String, ByVal sLogFolder As String,
+                       ByVal bActivity As Boolean, ByVal bDebug As Boolean, ByVal bW3C As Boolean, ByVal sQueue As String,
+                       Optional ByVal bOutgoing As Boolean = True)
+            Key = sKey
+            ServiceName = sServiceName
+            DisplayName = sDisplayName
+            LogFolder = sLogFolder
+            Activity = bActivity
+            Debug = bDebug
+            W3C = bW3C
+            Queue = sQueue
+            Outgoing = bOutgoing
+        End Sub
+    End Class
+
+    ' The service and connector nodes (ConnectorsNode and the *ServiceNode/*ConnectorNode files) with the
+    ' keys modConfig reads their log directories from, and the queue folders they list.
+    Private ReadOnly Components As Component() = {
+        New Component("Connectors\LS", "MELCS", "List Server", "LS", True, True, False, "LS"),
+        New Component("Connectors\POP", "MEPOPCS", "POP Retrieval Connector", "POPC", True, True, True, "POP", False),
+        New Component("Connectors\SF", "MEPOCS", "Postoffice Connector", "SF", True, True, False, "SF"),
+        New Component("Connectors\SMS", "MESMSCS", "SMS Connector", "SMS", True, True, True, "SMS"),
+        New Component("Connectors\SMTP", "MESMTPCS", "SMTP Connector", "SMTP", True, True, True, "smtp"),
+        New Component("Agents\MTA", "MEMTAS", "Mail Transfer Agent", "MTA", True, True, False, ""),
+        New Component("Services\Administration", "MERADMS", "Management Service", "Admin", False, True, False, ""),
+        New Component("Services\HTTPMail", "MEHTTPS", "Synchronization Service", "HTTPMail", True, True, True, ""),
+        New Component("Services\IMAP", "MEIMAPS", "IMAP Service", "IMAP", True, True, True, ""),
+        New Component("Services\LDAP", "MELDAPS", "LDAP Service", "", False, False, False, ""),
+        New Component("Services\Migration", "MEDMS", "Migration Service", "", False, False, False, ""),
+        New Component("Services\POP", "MEPOPS", "POP Service", "POP", True, True, True, ""),
+        New Component("Services\XMPP", "MEXMPPS", "XMPP Service", "XMPP", False, True, False, "")
+    }
+
+    Private ReadOnly Folders As New List(Of String)
+
+    Function Main(ByVal args As String()) As Integer
+        If args.Length <> 1 OrElse String.IsNullOrEmpty(args(0).Trim()) Then
+            Console.Error.WriteLine("Usage: CylaTiaServerSetup <root folder>")
+            Return 2
+        End If
+
+        Try
+            Dim sRoot As String = Path.GetFullPath(args(0))
+            Dim sLogs As String = Folder(sRoot, "Logs")
+            Dim sQueues As String = Folder(sRoot, "Queues")
+            Dim sMailRoot As String = Folder(sRoot, "MailRoot")
+            Dim sData As String = Folder(sRoot, "Data")
+
+            Using oServer As RegistryKey = Registry.LocalMachine.CreateSubKey(SERVER_KEY)
+                ' Folders of the server (modConfig, CylaTiaConfiguration); a non-empty Bad Mail Directory
+                ' is what modLicense.ServerComponentIsInstalled takes for an installed server.
+                SetString(oServer, "Data Directory", sData)
+                SetString(oServer, "Configuration Directory", Folder(sRoot, "Config"))
+                SetString(oServer, "Mail Root", sMailRoot)
+                SetString(oServer, "Bad Mail Directory", Folder(sRoot, "BadMail"))
+                SetString(oServer, "Quarantine Directory", Folder(sRoot, "Quarantine"))
+                ' Base log folders, which the per-service values fall back to.
+                SetString(oServer, "Activity Log Directory", sLogs)
+                SetString(oServer, "Debug Log File Directory", Folder(sLogs, "Debug"))
+                SetString(oServer, "W3C Logging Directory", Folder(sLogs, "W3C"))
+                ' Logs that take a fixed folder under the base activity log folder (GetWebLogDirectory,
+                ' GetMEMISLogPath).
+                Folder(sLogs, "WebMail")
+                Folder(sLogs, "MailboxSearchIndexing")
+
+                Using oRegistration As RegistryKey = oServer.CreateSubKey("Registration")
+                    oRegistration.SetValue("Product Version", PRODUCT_VERSION, RegistryValueKind.DWord)
+                End Using
+
+                Using oConnectors As RegistryKey = oServer.CreateSubKey("Connectors")
+                    SetString(oConnectors, "Connector Root Directory", sQueues)
+                End Using
+                Using oStore As RegistryKey = oServer.CreateSubKey("Connectors\SF")
+                    SetString(oStore, "Mail Root Directory", sMailRoot)
+                End Using
+
+                For Each oComponent As Component In Components
+                    Using oKey As RegistryKey = oServer.CreateSubKey(oComponent.Key)
+                        SetString(oKey, "ServiceName", oComponent.ServiceName)
+                        SetString(oKey, "DisplayName", oComponent.DisplayName)
+                        If oComponent.LogFolder.Length > 0 Then
+                            Dim sLogFolder As String = Folder(sLogs, oComponent.LogFolder)
+                            If oComponent.Activity Then SetString(oKey, "Activity Log Directory", sLogFolder)
+                            If oComponent.Debug Then SetString(oKey, "Debug Log File Directory", sLogFolder)
+                            If oComponent.W3C Then SetString(oKey, "W3C Logging Directory", Folder(sLogFolder, "W3C"))
+                        End If
+                    End Using
+                    If oComponent.Queue.Length > 0 Then
+                        Dim sQueue As String = Folder(sQueues, oComponent.Queue)
+                        Folder(sQueue, "inbound")
+                        If oComponent.Outgoing Then Folder(sQueue, "outgoing")
+                    End If
+                Next
+
+                ' The message filters of the MTA: the antivirus filters' log (GetAVActivityLogPath) and the
+                ' built-in filter MTAFILTER (GetFilterActivityLogPath); ppgAV lists the keys under Filters.
+                Using oFilters As RegistryKey = oServer.CreateSubKey("Agents\MTA\Filters")
+                    SetString(oFilters, "Activity Log Directory", Folder(sLogs, "AV"))
+                End Using
+                Using oFilter As RegistryKey = oServer.CreateSubKey("Agents\MTA\Filters\MTAFILTER")
+                    SetString(oFilter, "Activity Log Directory", Folder(sLogs, "Filters"))
+                End Using
+
+                ' The web applications, installed as ASP.NET ones (WebMailIsInstalled, WebAdminIsInstalled,
+                ' GetWebAppBaseRoot: <application folder>\NET<name>).
+                For Each sApplication As String In {"WebMail", "WebAdmin"}
+                    Using oKey As RegistryKey = oServer.CreateSubKey("Services\" & sApplication)
+                        SetString(oKey, "ApplicationType", "ASPX")
+                    End Using
+                    Folder(sData, "NET" & sApplication)
+                Next
+
+                ' The address map provider (ListNode, GroupNode), the tab-delimited files of the stores.
+                Using oProvider As RegistryKey = oServer.CreateSubKey("Providers\Address Map")
+                    SetString(oProvider, "Current Provider", "Tab Delimited Files")
+                End Using
+            End Using
+
+            For Each sFolder As String In Folders
+                Directory.CreateDirectory(sFolder)
+            Next
+
+            Console.WriteLine("CylaTia server set up under " & sRoot)
+            Return 0
+        Catch ex As Exception
+            Console.Error.WriteLine("CylaTiaServerSetup: " & ex.Message)
+            Return 1
+        End Try
+    End Function
+
+    ''' <summary>The folder name under parent; it is created when the registry has been written.</summary>
+    Private Function Folder(ByVal sParent As String, ByVal sName As String) As String
+        Dim sPath As String = Path.Combine(sParent, sName)
+        If Not Folders.Contains(sPath) Then Folders.Add(sPath)
+        Return sPath
+    End Function
+
+    Private Sub SetString(ByVal oKey As RegistryKey, ByVal sName As String, ByVal sValue As String)
+        oKey.SetValue(sName, sValue, RegistryValueKind.String)
+    End Sub
+
+End Module
