@@ -173,6 +173,10 @@ Partial Public Class ppgDomainRestrictions
         End Try
     End Sub
 
+    Private Sub chkRestrictDomains_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkRestrictDomains.CheckedChanged
+        Dirty = True
+    End Sub
+
     Private Sub lstRestrictedDomains_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstRestrictedDomains.SelectedIndexChanged
         SetFormState()
     End Sub

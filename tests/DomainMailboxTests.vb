@@ -92,7 +92,9 @@ Public Class DomainMailboxTests
         SyncLock Steps
             Assert.Equal(0, Steps.Count)
         End SyncLock
-        Return String.Join(" | ", Console.TakeDialogs())
+        Dim shown = String.Join(" | ", Console.TakeDialogs())
+        Assert.DoesNotContain("ExceptionReport", shown)
+        Return shown
     End Function
 
     Private Function Node(name As String) As ScopeNode
@@ -123,6 +125,56 @@ Public Class DomainMailboxTests
             If found IsNot Nothing Then Return found
         Next
         Return Nothing
+    End Function
+
+    ' As Later, once the dialog that is open now (a message box) has closed.
+    Private Sub After(f As Form, work As System.Action)
+        Dim wait As New System.Windows.Forms.Timer With {.Interval = 150}
+        AddHandler wait.Tick, Sub()
+                                  wait.Dispose()
+                                  Later(f, work)
+                              End Sub
+        wait.Start()
+    End Sub
+
+    ' Controls of the page in front (pages of one sheet may use the same control names).
+    Private Function OnPage(sheet As PropertySheetDialog, name As String) As Control
+        Dim c = Window.Evaluate(Function() ControlValues.FindControl(sheet.GetPage(sheet.ActivePage).Control, name))
+        If c Is Nothing Then Throw New ArgumentException("No control " & name & " on the page in front")
+        Return c
+    End Function
+
+    Private Sub SetOn(sheet As PropertySheetDialog, name As String, value As Object)
+        Dim c = OnPage(sheet, name)
+        Window.Execute(Sub() ControlValues.SetValue(c, value))
+    End Sub
+
+    Private Function GetOn(sheet As PropertySheetDialog, name As String) As Object
+        Dim c = OnPage(sheet, name)
+        Return Window.Evaluate(Function() ControlValues.GetValue(c))
+    End Function
+
+    Private Sub PressOn(sheet As PropertySheetDialog, name As String)
+        Dim c = OnPage(sheet, name)
+        Window.Execute(Sub() ControlValues.Press(c))
+    End Sub
+
+    ' The items of a list box on a sheet.
+    Private Function ListItems(sheet As PropertySheetDialog, name As String) As String()
+        Dim c = OnPage(sheet, name)
+        Return Window.Evaluate(Function() CType(c, ListBox).Items.Cast(Of Object)().Select(Function(i) i.ToString()).ToArray())
+    End Function
+
+    Private Shared Sub SetServerValue(key As String, name As String, value As Integer)
+        Using k = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\CylaTia\CylaTia\" & key)
+            k.SetValue(name, value, Microsoft.Win32.RegistryValueKind.DWord)
+        End Using
+    End Sub
+
+    Private Shared Function GetDomainRecord(name As String) As Domain
+        Dim d As New Domain With {.DomainName = name, .AccountName = PO}
+        Assert.Equal(1, d.GetDomain())
+        Return d
     End Function
 
     ' The property sheet of one row, with the page titled title in front.
@@ -192,7 +244,7 @@ Public Class DomainMailboxTests
         Answer("MessageBoxForm", Sub(f) Reply(f, DialogResult.Yes))
         Answer("PropertySheetDialog", Sub(f)
                                           Dim sheet = CType(f, PropertySheetDialog)
-                                          sheet.SetValue("cboPostmaster", "dmann")
+                                          SetOn(sheet, "cboPostmaster", "dmann")
                                           Assert.True(sheet.PressOK())
                                       End Sub)
         Assert.True(Window.RunAction("New Domain..."))
@@ -256,4 +308,255 @@ Public Class DomainMailboxTests
         ShowList("Mailboxes", "dmann", "dmben", "dmcarl", "dmdora")
         Assert.Equal("Enabled", Row("dmcarl")(3))
     End Sub
+    <Fact>
+    Public Sub D02_DomainGeneralPageStoresRelayHostsAndAddresses()
+        ShowList("Domains", "dm-one.test")
+        Dim sheet = OpenSheet("dm-one.test", "General")
+        SetOn(sheet, "cboPostmaster", "dmann")
+        SetOn(sheet, "chkRedirected", True)
+        ' Redirecting with no relay host is refused.
+        Assert.False(sheet.PressOK())
+        For Each relay In {"relay-a.dm.test", "relay-b.dm.test"}
+            Answer("frmAddIP", Sub(f)
+                                   Fill(f, "txtIP", relay)
+                                   Press(f, "cmdOK")
+                               End Sub)
+            PressOn(sheet, "cmdAdd")
+        Next
+        SetOn(sheet, "chkMustBeAuthenticated", True)
+        SetOn(sheet, "cboAbuse", "dmben")
+        Assert.True(sheet.PressOK())
+        Assert.DoesNotContain("MessageBox", Seen())
+
+        Dim d = GetDomainRecord("dm-one.test")
+        Assert.Equal(2, d.DomainRedirectionStatus)
+        Assert.Equal("relay-a.dm.test,relay-b.dm.test", d.DomainRedirectionHosts)
+        Using map As New AddressMap With {.Account = PO, .SourceAddress = "[SMTP:abuse@dm-one.test]"}
+            Assert.Equal(1, map.GetAddressMap())
+            Assert.Equal("[SF:" & PO & "/dmben]", map.DestinationAddress)
+        End Using
+
+        sheet = OpenSheet("dm-one.test", "General")
+        Assert.Equal({"relay-a.dm.test", "relay-b.dm.test"}, ListItems(sheet, "lstDomains"))
+        Assert.Equal(True, GetOn(sheet, "chkMustBeAuthenticated"))
+        Assert.Equal("dmben", GetOn(sheet, "cboAbuse"))
+        Assert.Equal("dmann", GetOn(sheet, "cboPostmaster"))
+        sheet.PressCancel()
+    End Sub
+
+    <Fact>
+    Public Sub D03_DomainBlacklistIsStoredAndShownAgain()
+        ShowList("Domains", "dm-one.test")
+        Dim sheet = OpenSheet("dm-one.test", "Blacklist")
+        ' A name that is no domain is refused and the dialog stays open for a good one.
+        Dim dialog As Form = Nothing
+        Answer("frmDomainAdd", Sub(f)
+                                   dialog = f
+                                   Fill(f, "txtIP", "not a domain")
+                                   Press(f, "cmdOK")
+                               End Sub)
+        Answer("MessageBoxForm", Sub(f)
+                                     Reply(f, DialogResult.OK)
+                                     After(dialog, Sub()
+                                                       Fill(dialog, "txtIP", "spam-one.example")
+                                                       Press(dialog, "cmdOK")
+                                                   End Sub)
+                                 End Sub)
+        PressOn(sheet, "cmdAdd")
+        Answer("frmDomainAdd", Sub(f)
+                                   Fill(f, "txtIP", "spam-two.example")
+                                   Press(f, "cmdOK")
+                               End Sub)
+        PressOn(sheet, "cmdAdd")
+        Assert.True(sheet.PressOK())
+        Assert.Contains("MessageBoxForm: Error", Seen())
+
+        Dim banned As New List(Of String)
+        Using bl As New DomainBlacklist With {.Account = PO, .TargetDomainName = "dm-one.test", .BannedDomainName = "", .Status = CType(1, BlacklistStatus)}
+            If bl.FindFirstBlacklist() = 1 Then
+                Do
+                    banned.Add(bl.BannedDomainName)
+                    bl.Account = PO : bl.TargetDomainName = "dm-one.test" : bl.BannedDomainName = "" : bl.Status = CType(1, BlacklistStatus)
+                Loop While bl.FindNextBlacklist() = 1
+            End If
+        End Using
+        Assert.Equal({"spam-one.example", "spam-two.example"}, banned.ToArray())
+
+        sheet = OpenSheet("dm-one.test", "Blacklist")
+        Assert.Equal({"spam-one.example", "spam-two.example"}, ListItems(sheet, "lstDomains"))
+        sheet.PressCancel()
+    End Sub
+
+    <Fact>
+    Public Sub D04_DomainRestrictionsAreStoredWhenTheServerUsesThem()
+        ShowList("Domains", "dm-two.test")
+        ' Without the SMTP connector's "Black List Restrictions" the page is not offered.
+        Assert.Throws(Of Xunit.Sdk.XunitException)(Function() OpenSheet("dm-two.test", "DomainRestrictions"))
+        SetServerValue("Connectors\SMTP", "Black List Restrictions", 1)
+        Try
+            Dim sheet = OpenSheet("dm-two.test", "DomainRestrictions")
+            ' A name that is no domain is refused.
+            Answer("InputBox", Sub(f)
+                                   Fill(f, "InputText", "bad domain!")
+                                   Press(f, "OKButton")
+                               End Sub)
+            Answer("MessageBoxForm", Sub(f) Reply(f, DialogResult.OK))
+            PressOn(sheet, "cmdAdd")
+            For Each allowed In {"partner-a.example", "partner-b.example"}
+                Answer("InputBox", Sub(f)
+                                       Fill(f, "InputText", allowed)
+                                       Press(f, "OKButton")
+                                   End Sub)
+                PressOn(sheet, "cmdAdd")
+            Next
+            SetOn(sheet, "chkRestrictDomains", True)
+            Assert.True(sheet.PressOK())
+            Assert.Contains("Invalid Domain", Seen())
+
+            For Each allowed In {"partner-a.example", "partner-b.example"}
+                Using bl As New DomainBlacklist With {.Account = PO, .TargetDomainName = "dm-two.test", .BannedDomainName = allowed}
+                    Assert.Equal(1, bl.GetBlacklist())
+                    Assert.Equal(BlacklistStatus.ALLOWED, bl.Status)
+                End Using
+            Next
+            Using bl As New DomainBlacklist With {.Account = PO, .TargetDomainName = "dm-two.test", .BannedDomainName = "*"}
+                Assert.Equal(1, bl.GetBlacklist())
+                Assert.Equal(BlacklistStatus.LIMITDOMAINS, bl.Status)
+            End Using
+
+            sheet = OpenSheet("dm-two.test", "DomainRestrictions")
+            Assert.Equal({"partner-a.example", "partner-b.example"}, ListItems(sheet, "lstRestrictedDomains"))
+            Assert.Equal(True, GetOn(sheet, "chkRestrictDomains"))
+            sheet.PressCancel()
+        Finally
+            SetServerValue("Connectors\SMTP", "Black List Restrictions", 0)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub D05_DkimColumnReadsTheDomainKeyFileAndTheKeyToolIsAWindowsProgram()
+        ' What the DKIM key tool leaves for a signing domain (DKIM-<domain>.SYS in the configuration directory).
+        Dim config = RegistryAccess.GetRegistryString("SOFTWARE\CylaTia\CylaTia", "Configuration Directory", "", "")
+        File.WriteAllText(Path.Combine(config, "DKIM-dm-two.test.SYS"), "TYPE=Options" & vbTab & "SIGN=1" & vbCrLf)
+        ShowList("Domains", "dm-one.test")
+        Window.RunVerb(StandardVerbs.Refresh)
+        ShowList("Domains", "dm-one.test", "dm-two.test")
+        Assert.True(Window.WaitFor(Function() Row("dm-two.test") IsNot Nothing AndAlso Row("dm-one.test") IsNot Nothing, 20000))
+        Assert.Equal("Signing", Row("dm-two.test")(3))
+        Assert.Equal("Disabled", Row("dm-one.test")(3))
+
+        Dim sheet = OpenSheet("dm-two.test", "DKIM (DomainKeys)")
+        ' The key management tool (MEDKAdmin.exe) is a Windows program, not to be had here.
+        Assert.ThrowsAny(Of ComponentModel.Win32Exception)(Sub() PressOn(sheet, "cmdConfigureDKIM"))
+        sheet.PressCancel()
+    End Sub
+
+    <Fact>
+    Public Sub D06_AutodiscoverProtocolsOfADomainAreStoredAndShownAgain()
+        ShowList("Domains", "dm-one.test")
+        SetServerValue("Services\HTTPMail", "Autodiscover Customisation Enabled", 1)
+        Try
+            Dim sheet = OpenSheet("dm-one.test", "Autodiscover")
+            For Each p In {New With {.Type = "IMAP", .Port = 993}, New With {.Type = "SMTP", .Port = 587}, New With {.Type = "IMAP", .Port = 143}}
+                Dim protocol = p
+                Answer("UserControlHostForm", Sub(f)
+                                                  Dim editor = FindEditor(f)
+                                                  editor.ProtocolType = protocol.Type
+                                                  editor.Host = "mail.dm-one.test"
+                                                  editor.Port = protocol.Port
+                                                  editor.UseSSL = protocol.Port = 993
+                                                  PressText(f, "OK")
+                                              End Sub)
+                If protocol.Port = 143 Then Answer("MessageBoxForm", Sub(f) Reply(f, DialogResult.OK))
+                PressOn(sheet, "AddProtocolButton")
+            Next
+            Assert.True(sheet.PressOK())
+            ' The same protocol a second time is refused.
+            Assert.Contains("Duplicate Protocol", Seen())
+
+            Dim stored As New CylaTia.Installation.AutodiscoverCustomisation.AutodiscoverCustomConfiguration("dm-one.test", PO, False)
+            stored.Load()
+            Assert.Equal(2, stored.Protocols.Count)
+            Dim imap = CType(stored.Protocols("IMAP"), CylaTia.Installation.AutodiscoverCustomisation.Protocol)
+            Assert.Equal("mail.dm-one.test", imap.Host)
+            Assert.Equal(993, imap.Port)
+            Assert.True(imap.UseSSL)
+            Assert.Equal(587, CType(stored.Protocols("SMTP"), CylaTia.Installation.AutodiscoverCustomisation.Protocol).Port)
+
+            sheet = OpenSheet("dm-one.test", "Autodiscover")
+            Dim shownTypes = Window.Evaluate(Function() CType(OnPage(sheet, "ProtocolsList"), ListView).Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).OrderBy(Function(t) t).ToArray())
+            Assert.Equal({"IMAP", "SMTP"}, shownTypes)
+            sheet.PressCancel()
+        Finally
+            SetServerValue("Services\HTTPMail", "Autodiscover Customisation Enabled", 0)
+        End Try
+    End Sub
+
+    Private Shared Function FindEditor(c As Control) As CylaTia.Installation.AutodiscoverCustomisation.ProtocolDetailsControl
+        If TypeOf c Is CylaTia.Installation.AutodiscoverCustomisation.ProtocolDetailsControl Then Return CType(c, CylaTia.Installation.AutodiscoverCustomisation.ProtocolDetailsControl)
+        For Each child As Control In c.Controls
+            Dim found = FindEditor(child)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Sub PressText(c As Control, text As String)
+        For Each child As Control In c.Controls
+            If TypeOf child Is Button AndAlso child.Text = text Then
+                CType(child, Button).PerformClick()
+                Return
+            End If
+            If child.HasChildren Then PressText(child, text)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub D07_DomainsAreDisabledEnabledAndDeletedWithTheirAddresses()
+        For Each d In {"dm-five.test", "dm-six.test"}
+            Using dom As New Domain With {.DomainName = d, .AccountName = PO, .Status = 1}
+                dom.AddDomain()
+            End Using
+            Using map As New AddressMap With {.Account = PO, .SourceAddress = "[SMTP:dmann@" & d & "]", .DestinationAddress = "[SF:" & PO & "/dmann]", .Scope = ""}
+                map.AddAddressMap()
+            End Using
+        Next
+        ShowList("Domains", "dm-one.test")
+        Window.RunVerb(StandardVerbs.Refresh)
+        ShowList("Domains", "dm-five.test", "dm-six.test")
+
+        Assert.Equal(2, Window.SelectResultItems("dm-five.test", "dm-six.test"))
+        ' The status is changed on a worker thread, row by row.
+        Assert.True(Window.RunAction("Disable", True))
+        Assert.True(Window.WaitFor(Function() Row("dm-five.test")(1) = "Disabled" AndAlso Row("dm-six.test")(1) = "Disabled", 20000))
+        Assert.Equal(0, GetDomainRecord("dm-five.test").Status)
+        Assert.Equal(0, GetDomainRecord("dm-six.test").Status)
+        Assert.Equal(1, Window.SelectResultItems("dm-six.test"))
+        Assert.True(Window.RunAction("Enable", True))
+        Assert.True(Window.WaitFor(Function() Row("dm-six.test")(1) = "Enabled", 20000))
+        Assert.Equal(1, GetDomainRecord("dm-six.test").Status)
+
+        ' Answering No to the confirmation keeps them.
+        Assert.Equal(2, Window.SelectResultItems("dm-five.test", "dm-six.test"))
+        Console.MessageBoxAnswer = DialogResult.No
+        Try
+            Assert.True(Window.RunVerb(StandardVerbs.Delete, True))
+        Finally
+            Console.MessageBoxAnswer = DialogResult.Yes
+        End Try
+        Dim owner As String = ""
+        Assert.True(Domain.DomainExists("dm-five.test", owner, ""))
+        Assert.True(Window.RunVerb(StandardVerbs.Delete, True))
+        Assert.Contains("MessageBox: Are you sure you wish to delete the 2 selected domains?", Seen())
+
+        Dim po2 As String = "", dest As String = ""
+        For Each d In {"dm-five.test", "dm-six.test"}
+            Assert.False(Domain.DomainExists(d, owner, ""))
+            Assert.False(AddressMap.SMTPMappingExists("dmann@" & d, po2, dest, ""))
+        Next
+        Assert.True(AddressMap.SMTPMappingExists("dmann@dm-one.test", po2, dest, "") OrElse Domain.DomainExists("dm-one.test", owner, ""))
+        Assert.DoesNotContain("dm-five.test", Window.GetResultItems())
+        Assert.DoesNotContain("dm-six.test", Window.GetResultItems())
+    End Sub
+
 End Class

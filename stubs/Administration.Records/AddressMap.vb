@@ -118,13 +118,21 @@ Namespace CylaTia.Administration
             Return 1
         End Function
 
-        ''' <summary>Deletes every mapping matching Account, SourceAddress, DestinationAddress and Scope ("" = any).</summary>
-        Public Sub RemoveAddressMap(ByVal confirm As Boolean)
+        ''' <summary>
+        ''' Deletes every mapping matching Account, SourceAddress, DestinationAddress and Scope ("" = any); with
+        ''' wildcards, a "*" in SourceAddress stands for any text ("[SMTP:*@domain]": every address of the domain).
+        ''' </summary>
+        Public Sub RemoveAddressMap(ByVal wildcards As Boolean)
             Dim path As String = TablePath(mLocal)
             If path.Length = 0 OrElse Not HasKey() Then Return
+            Dim source As String = If(SourceAddress, "")
+            Dim pattern As New Text.RegularExpressions.Regex("^" & Text.RegularExpressions.Regex.Escape(source).Replace("\*", ".*") & "$", Text.RegularExpressions.RegexOptions.IgnoreCase)
             SyncLock RecordStore.Gate
                 Dim rows As List(Of String()) = RecordStore.ReadTable(path, Width)
-                If rows.RemoveAll(AddressOf MatchesKey) > 0 Then RecordStore.WriteTable(path, rows)
+                Dim removed As Integer = rows.RemoveAll(Function(row) If(wildcards AndAlso source.Length > 0,
+                    RecordStore.Same(Account, row(0)) AndAlso pattern.IsMatch(row(1)) AndAlso RecordStore.Same(DestinationAddress, row(2)) AndAlso RecordStore.Same(Scope, row(3)),
+                    MatchesKey(row)))
+                If removed > 0 Then RecordStore.WriteTable(path, rows)
             End SyncLock
         End Sub
 
