@@ -82,6 +82,15 @@ Public Class DomainMailboxTests
         End If
     End Sub
 
+    ' Presses the button that should close the dialog; one that stays open is closed and counts as an error.
+    Private Sub PressToClose(f As Form, name As String)
+        Press(f, name)
+        If Not f.IsDisposed AndAlso f.Visible Then
+            StepErrors.Add(f.Name & " stayed open")
+            f.Close()
+        End If
+    End Sub
+
     Private Shared Sub Reply(f As Form, result As DialogResult)
         f.DialogResult = result
     End Sub
@@ -177,6 +186,57 @@ Public Class DomainMailboxTests
         Return d
     End Function
 
+    ' The text of a message box (Mono keeps it in the form's msgbox_text field; "" elsewhere).
+    Private ReadOnly Messages As New List(Of String)
+
+    Private Sub Note(f As Form, result As DialogResult)
+        Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        SyncLock Messages
+            Messages.Add(If(field Is Nothing, "", CStr(field.GetValue(f))))
+        End SyncLock
+        Reply(f, result)
+    End Sub
+
+    Private Function MessageTexts() As String
+        SyncLock Messages
+            Dim texts = String.Join(" | ", Messages)
+            Messages.Clear()
+            Return texts
+        End SyncLock
+    End Function
+
+    Private Shared Function Option2(mailbox As String, name As String) As String
+        Return SystemOption.GetSystemOption(2, PO & "/" & mailbox, name, "", "")
+    End Function
+
+    Private Shared Function MailboxRecord(name As String) As CylaTia.Administration.Mailbox
+        Dim m As New CylaTia.Administration.Mailbox With {.Postoffice = PO, .MailboxName = name, .Limit = -1, .RedirectAddress = "", .RedirectStatus = -1, .Size = -1}
+        Assert.Equal(1, m.GetMailbox())
+        Return m
+    End Function
+
+    Private Shared Function LoginRecord(mailbox As String) As Login
+        Dim l As New Login With {.UserName = mailbox & "@" & PO, .Account = "", .Password = "", .Rights = "", .Description = "", .Status = -1}
+        Return If(l.GetLogin() = 1, l, Nothing)
+    End Function
+
+    Private Shared Function MailFolder(mailbox As String, ParamArray more As String()) As String
+        Dim folder = Path.Combine(MailRoot(), PO, "mailroot", mailbox)
+        For Each part In more
+            folder = Path.Combine(folder, part)
+        Next
+        Return folder
+    End Function
+
+    ' Writes count messages of size bytes into a folder of the mailbox, as the server delivers them.
+    Private Shared Sub Deliver(mailbox As String, folder As String, count As Integer, size As Integer)
+        Dim target = MailFolder(mailbox, folder)
+        IO.Directory.CreateDirectory(target)
+        For i = 1 To count
+            File.WriteAllText(Path.Combine(target, Guid.NewGuid().ToString("N").ToUpperInvariant() & ".MAI"), "Subject: test " & i & vbCrLf & vbCrLf & New String("x"c, size - 20 - CStr(i).Length))
+        Next
+    End Sub
+
     ' The property sheet of one row, with the page titled title in front.
     Private Function OpenSheet(item As String, title As String) As PropertySheetDialog
         Assert.Equal(1, Window.SelectResultItems(item))
@@ -214,6 +274,7 @@ Public Class DomainMailboxTests
         Using p As New Postoffice With {.Name = PO, .Account = "", .Status = 1}
             p.AddPostoffice()
         End Using
+        CylaTia.Provision.ProvisionCylaTia.CreatePostofficeDirectoryStructure(PO)
         For Each d In {"dm-one.test", "dm-two.test"}
             Using dom As New Domain With {.DomainName = d, .AccountName = PO, .Status = 1}
                 dom.AddDomain()
@@ -359,7 +420,7 @@ Public Class DomainMailboxTests
                                      Reply(f, DialogResult.OK)
                                      After(dialog, Sub()
                                                        Fill(dialog, "txtIP", "spam-one.example")
-                                                       Press(dialog, "cmdOK")
+                                                       PressToClose(dialog, "cmdOK")
                                                    End Sub)
                                  End Sub)
         PressOn(sheet, "cmdAdd")
@@ -557,6 +618,300 @@ Public Class DomainMailboxTests
         Assert.True(AddressMap.SMTPMappingExists("dmann@dm-one.test", po2, dest, "") OrElse Domain.DomainExists("dm-one.test", owner, ""))
         Assert.DoesNotContain("dm-five.test", Window.GetResultItems())
         Assert.DoesNotContain("dm-six.test", Window.GetResultItems())
+    End Sub
+
+    <Fact>
+    Public Sub M02_GeneralPageStoresQuotaRightsAndPassword()
+        ShowList("Mailboxes", "dmann")
+        Dim sheet = OpenSheet("dmann", "General")
+        SetOn(sheet, "chkLimited", True)
+        SetOn(sheet, "txtMaxSize", "5000")
+        SetOn(sheet, "cboType", "ADMIN")
+        ' An empty password is refused.
+        SetOn(sheet, "txtPassword", "")
+        Assert.False(sheet.PressOK())
+        SetOn(sheet, "txtPassword", "Changed-90")
+        Assert.True(sheet.PressOK())
+        Assert.DoesNotContain("MessageBox", Seen())
+
+        Assert.Equal(5000, MailboxRecord("dmann").Limit)
+        Dim login = LoginRecord("dmann")
+        Assert.Equal("ADMIN", login.Rights)
+        Assert.Equal("Changed-90", login.Password)
+
+        sheet = OpenSheet("dmann", "General")
+        Assert.Equal(True, GetOn(sheet, "chkLimited"))
+        Assert.Equal("5000", GetOn(sheet, "txtMaxSize"))
+        Assert.Equal("ADMIN", GetOn(sheet, "cboType"))
+        Assert.Equal("Changed-90", GetOn(sheet, "txtPassword"))
+        sheet.PressCancel()
+    End Sub
+
+    <Fact>
+    Public Sub M03_AddressesAndDisplayNameAreStoredAndShownAgain()
+        ShowList("Mailboxes", "dmben")
+        Dim sheet = OpenSheet("dmben", "Addresses")
+        ' An address without a name is refused and the dialog stays open for a good one.
+        Dim dialog As Form = Nothing
+        Answer("frmMapping", Sub(f)
+                                 dialog = f
+                                 Press(f, "cmdOK")
+                             End Sub)
+        Answer("MessageBoxForm", Sub(f)
+                                     Note(f, DialogResult.OK)
+                                     After(dialog, Sub()
+                                                       Fill(dialog, "lstHosts", "dm-two.test")
+                                                       Fill(dialog, "txtEmail", "ben.alias")
+                                                       PressToClose(dialog, "cmdOK")
+                                                   End Sub)
+                                 End Sub)
+        PressOn(sheet, "cmdAddMapping")
+        Answer("frmMapping", Sub(f)
+                                 Fill(f, "lstHosts", "dm-one.test")
+                                 Fill(f, "txtEmail", "benny")
+                                 Press(f, "cmdOK")
+                             End Sub)
+        PressOn(sheet, "cmdAddMapping")
+        SetOn(sheet, "txtFriendlyName", "Ben Example")
+        SetOn(sheet, "cboDefaultAddress", "ben.alias@dm-two.test")
+        Assert.True(sheet.PressOK())
+        Seen()
+        Assert.Contains("You need to enter an email name", MessageTexts())
+
+        Dim po2 As String = "", dest As String = ""
+        For Each address In {"ben.alias@dm-two.test", "benny@dm-one.test"}
+            Assert.True(AddressMap.SMTPMappingExists(address, po2, dest, ""))
+            Assert.Equal("[SF:" & PO & "/dmben]", dest)
+        Next
+        Assert.Equal("ben.alias@dm-two.test", Option2("dmben", "DefaultAddress"))
+
+        sheet = OpenSheet("dmben", "Addresses")
+        Dim shown = ListItems(sheet, "lstMappings")
+        Assert.Contains("ben.alias@dm-two.test", shown)
+        Assert.Contains("benny@dm-one.test", shown)
+        Assert.Equal("Ben Example", GetOn(sheet, "txtFriendlyName"))
+        Assert.Equal("ben.alias@dm-two.test", GetOn(sheet, "cboDefaultAddress"))
+        sheet.PressCancel()
+        ' The list shows the display name.
+        Window.RunVerb(StandardVerbs.Refresh)
+        Assert.True(Window.WaitFor(Function() Row("dmben") IsNot Nothing AndAlso Row("dmben")(5) = "Ben Example", 20000))
+    End Sub
+
+    <Fact>
+    Public Sub M04_RedirectionIsStoredAndShownAgain()
+        ShowList("Mailboxes", "dmann")
+        Dim sheet = OpenSheet("dmann", "Redirection")
+        SetOn(sheet, "chkRedirect", True)
+        ' Redirecting to nobody is refused.
+        Assert.False(sheet.PressOK())
+        For Each target In {"ann.home@example.org", "ann.work@example.net"}
+            Answer("frmRedirectionAddress", Sub(f)
+                                                Fill(f, "txtAddress", target)
+                                                Press(f, "cmdOK")
+                                            End Sub)
+            PressOn(sheet, "cmdAdd")
+        Next
+        SetOn(sheet, "chkKeepCopy", True)
+        Assert.True(sheet.PressOK())
+        Assert.DoesNotContain("MessageBox", Seen())
+
+        Dim m = MailboxRecord("dmann")
+        Assert.Equal(2, m.RedirectStatus)
+        Assert.Equal("[SMTP:ann.home@example.org];[SMTP:ann.work@example.net]", m.RedirectAddress)
+
+        sheet = OpenSheet("dmann", "Redirection")
+        Assert.Equal({"ann.home@example.org", "ann.work@example.net"}, ListItems(sheet, "lstRedirections"))
+        Assert.Equal(True, GetOn(sheet, "chkKeepCopy"))
+        sheet.PressCancel()
+    End Sub
+
+    <Fact>
+    Public Sub M05_AutoresponderIsStoredAndShownAgain()
+        ShowList("Mailboxes", "dmben")
+        Dim sheet = OpenSheet("dmben", "Actions")
+        SetOn(sheet, "chkAutoRespond", True)
+        SetOn(sheet, "txtSubject", "Away this week")
+        SetOn(sheet, "txtMessage", "Back on Monday." & vbCrLf & "Ben")
+        ' A delivery program switched on without a program is refused.
+        SetOn(sheet, "chkPickup", True)
+        Assert.False(sheet.PressOK())
+        SetOn(sheet, "chkPickup", False)
+        ' The Postoffice connector has autoresponders off, which the page warns of.
+        Answer("MessageBoxForm", Sub(f) Note(f, DialogResult.OK))
+        Assert.True(sheet.PressOK())
+        Seen()
+        Assert.Contains("autoresponder are disabled on the Postoffice Connector", MessageTexts())
+
+        Assert.True(File.Exists(MailFolder("dmben", "AUTORESPOND.CFG")))
+        Dim stored = File.ReadAllText(MailFolder("dmben", "AUTORESPOND.CF_"))
+        Assert.Contains("Subject: Away this week", stored)
+        Assert.Contains("Back on Monday.", stored)
+        Assert.Equal("0", Option2("dmben", "MailBox-DropEventStatus"))
+
+        sheet = OpenSheet("dmben", "Actions")
+        Assert.Equal(True, GetOn(sheet, "chkAutoRespond"))
+        Assert.Equal("Away this week", GetOn(sheet, "txtSubject"))
+        Assert.StartsWith("Back on Monday." & vbCrLf & "Ben", CStr(GetOn(sheet, "txtMessage")))
+        sheet.PressCancel()
+    End Sub
+
+    <Fact>
+    Public Sub M06_MessagesAreListedForwardedAndDeleted()
+        NewMailbox("dmivy")
+        NewMailbox("dmjon")
+        Deliver("dmivy", "inbox", 2, 1024)
+        Deliver("dmjon", "inbox", 3, 1024)
+        ShowList("Mailboxes", "dmivy", "dmjon")
+        Dim sheet = OpenSheet("dmivy", "Messages")
+        Assert.Equal(2, Window.Evaluate(Function() CType(OnPage(sheet, "MessagesList"), ListView).Items.Count))
+        ' A sender that is no address is refused; then both messages go to the queue and leave the inbox.
+        Dim dialog As Form = Nothing
+        Answer("frmForwardMail", Sub(f)
+                                     dialog = f
+                                     Fill(f, "txtFrom", "nobody")
+                                     Fill(f, "txtTo", "ivy.new@example.org")
+                                     Fill(f, "chkDelete", True)
+                                     Press(f, "cmdForward")
+                                 End Sub)
+        Answer("MessageBoxForm", Sub(f)
+                                     Note(f, DialogResult.OK)
+                                     After(dialog, Sub()
+                                                       Fill(dialog, "txtFrom", "admin@dm-one.test")
+                                                       PressToClose(dialog, "cmdForward")
+                                                   End Sub)
+                                 End Sub)
+        PressOn(sheet, "cmdForward")
+        Assert.Equal(0, Window.Evaluate(Function() CType(OnPage(sheet, "MessagesList"), ListView).Items.Count))
+        sheet.PressCancel()
+        Seen()
+        Assert.Equal("You need to enter a valid from address.", MessageTexts())
+        Assert.Empty(IO.Directory.GetFiles(MailFolder("dmivy", "inbox"), "*.MAI"))
+        Dim queue = Path.Combine(RegistryAccess.GetRegistryString("SOFTWARE\CylaTia\CylaTia\Connectors", "Connector Root Directory", "", ""), "SF", "inbound")
+        Dim commands = IO.Directory.GetFiles(queue, "*.MAI").Where(Function(c) File.ReadAllText(c).Contains("Recipients=[SMTP:ivy.new@example.org]")).ToArray()
+        Assert.Equal(2, commands.Length)
+        For Each c In commands
+            Assert.True(File.Exists(Path.Combine(queue, "messages", Path.GetFileName(c))))
+        Next
+
+        ' Deleting every inbox message of the other mailbox (General page).
+        sheet = OpenSheet("dmjon", "General")
+        Answer("frmDeleteMessages", Sub(f)
+                                        Fill(f, "optDeleteAll", True)
+                                        Press(f, "cmdDelete")
+                                    End Sub)
+        Answer("MessageBoxForm", Sub(f) Note(f, DialogResult.OK))
+        PressOn(sheet, "cmdDeleteMessages")
+        sheet.PressCancel()
+        Seen()
+        Assert.Equal("Messages have been deleted from the Inbox.", MessageTexts())
+        Assert.Empty(IO.Directory.GetFiles(MailFolder("dmjon", "inbox"), "*.MAI"))
+    End Sub
+
+    ' M07 POP retrieval, M08 filters, M09 WebMail, M10 services and restrictions, M11 contact details and
+    ' M12 spam options are pages of Professional or Enterprise editions: on this Standard server the
+    ' edition check leaves them out and the other pages work.
+    <Theory>
+    <InlineData("POP Retrieval")>
+    <InlineData("Filters")>
+    <InlineData("Web Mail")>
+    <InlineData("Services")>
+    <InlineData("Restrictions")>
+    <InlineData("Contact Details")>
+    <InlineData("Spam")>
+    Public Sub M07_M12_PagesOfHigherEditionsAreLeftOut(page As String)
+        ShowList("Mailboxes", "dmann")
+        Assert.Equal(1, Window.SelectResultItems("dmann"))
+        Dim sheet = Window.OpenPropertySheet(True)
+        Dim titles = Enumerable.Range(0, sheet.PageCount).Select(Function(i) sheet.GetPage(i).Title).ToArray()
+        sheet.PressCancel()
+        Assert.Equal({"General", "Addresses", "Redirection", "Actions", "Messages"}, titles)
+        Assert.DoesNotContain(page, titles)
+        Assert.Equal(CylaTiaEdition.Standard, modLicense.GetCylaTiaEdition(""))
+    End Sub
+
+    <Fact>
+    Public Sub M13_MailboxesAreDisabledAndEnabledWithTheirLogins()
+        NewMailbox("dmeve")
+        NewMailbox("dmfred")
+        ShowList("Mailboxes", "dmeve", "dmfred")
+        Assert.Equal(2, Window.SelectResultItems("dmeve", "dmfred"))
+        ' The status is changed on a worker thread, row by row.
+        Assert.True(Window.RunAction("Disable", True))
+        Assert.True(Window.WaitFor(Function() Row("dmeve")(3) = "Disabled" AndAlso Row("dmfred")(3) = "Disabled", 20000))
+        For Each m In {"dmeve", "dmfred"}
+            Assert.Equal(0, MailboxRecord(m).Status)
+            Assert.Equal(0, LoginRecord(m).Status)
+        Next
+        Assert.Equal(1, Window.SelectResultItems("dmfred"))
+        Assert.True(Window.RunAction("Enable", True))
+        Assert.True(Window.WaitFor(Function() Row("dmfred")(3) = "Enabled", 20000))
+        Assert.Equal(1, MailboxRecord("dmfred").Status)
+        Assert.Equal(1, LoginRecord("dmfred").Status)
+        Assert.Equal(0, MailboxRecord("dmeve").Status)
+        Assert.DoesNotContain("MessageBox", Seen())
+    End Sub
+
+    <Fact>
+    Public Sub M14_MailboxesAreDeletedWithLoginsAddressesAndMail()
+        NewMailbox("dmgus")
+        NewMailbox("dmhal")
+        For Each m In {"dmgus", "dmhal"}
+            Using map As New AddressMap With {.Account = PO, .SourceAddress = "[SMTP:" & m & "@dm-two.test]", .DestinationAddress = "[SF:" & PO & "/" & m & "]", .Scope = ""}
+                map.AddAddressMap()
+            End Using
+            Deliver(m, "inbox", 1, 1024)
+        Next
+        ShowList("Mailboxes", "dmgus", "dmhal")
+        Assert.Equal(2, Window.SelectResultItems("dmgus", "dmhal"))
+        ' Answering No to the confirmation keeps them.
+        Console.MessageBoxAnswer = DialogResult.No
+        Try
+            Assert.True(Window.RunVerb(StandardVerbs.Delete, True))
+        Finally
+            Console.MessageBoxAnswer = DialogResult.Yes
+        End Try
+        Assert.True(CylaTia.Administration.Mailbox.MailboxExists(PO, "dmgus", ""))
+        Assert.True(Window.RunVerb(StandardVerbs.Delete, True))
+        Assert.Contains("MessageBox: Are you sure you wish to delete the 2 selected mailboxes?", Seen())
+
+        Dim po2 As String = "", dest As String = ""
+        For Each m In {"dmgus", "dmhal"}
+            Assert.False(CylaTia.Administration.Mailbox.MailboxExists(PO, m, ""))
+            Assert.Null(LoginRecord(m))
+            Assert.False(AddressMap.SMTPMappingExists(m & "@dm-two.test", po2, dest, ""))
+            Assert.False(IO.Directory.Exists(MailFolder(m)))
+            Assert.DoesNotContain(m, Window.GetResultItems())
+        Next
+        Assert.True(CylaTia.Administration.Mailbox.MailboxExists(PO, "dmann", ""))
+    End Sub
+
+    <Fact>
+    Public Sub M15_ViewInExplorerStopsAtTheWindowsProgram()
+        ShowList("Mailboxes", "dmann")
+        Assert.Equal(1, Window.SelectResultItems("dmann"))
+        ' Explorer is a Windows program, not to be had here: the console says so.
+        Answer("MessageBoxForm", Sub(f) Note(f, DialogResult.OK))
+        Assert.True(Window.RunAction("View in Explorer...", True))
+        Seen()
+        Assert.StartsWith("Could not open Explorer at users mailbox.", MessageTexts())
+        Assert.True(IO.Directory.Exists(MailFolder("dmann")))
+    End Sub
+
+    <Fact>
+    Public Sub M16_MailboxListShowsDiskUsageAndInboxCounts()
+        NewMailbox("dmkim")
+        NewMailbox("dmlee")
+        Deliver("dmkim", "inbox", 3, 2048)
+        Deliver("dmkim", "Sent Items", 1, 1024)
+        Deliver("dmlee", "inbox", 1, 4096)
+        ShowList("Mailboxes", "dmkim", "dmlee")
+        Window.RunVerb(StandardVerbs.Refresh)
+        Assert.True(Window.WaitFor(Function() Row("dmkim") IsNot Nothing AndAlso Row("dmkim")(2) = "3" AndAlso Row("dmlee") IsNot Nothing AndAlso Row("dmlee")(2) = "1", 20000))
+        ' Disk usage in kilobytes of all mail (*.MAI) of the mailbox; messages in its inbox.
+        Assert.Equal({"dmkim", "7", "3", "Enabled"}, Row("dmkim").Take(4).ToArray())
+        Assert.Equal({"dmlee", "4", "1", "Enabled"}, Row("dmlee").Take(4).ToArray())
+        Dim limit = MailboxRecord("dmkim").Limit
+        Assert.Equal(If(limit = -1, "Unlimited", CStr(limit)), Row("dmkim")(4))
     End Sub
 
 End Class
