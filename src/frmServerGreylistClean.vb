@@ -76,11 +76,11 @@ Friend Class frmServerGreylistClean
 	''' The host must be set before ShowDialog, because Load reads msHost.
 	''' </summary>
 	Public Shared Sub FormLoad(ByRef sHost As String)
-		Dim X As frmServerGreylistClean
-		X = New frmServerGreylistClean
-		X.msHost = sHost
-		X.mbChange = False
-		X.ShowDialog()
+		Using X As New frmServerGreylistClean
+			X.msHost = sHost
+			X.mbChange = False
+			X.ShowDialog()
+		End Using
 	End Sub
 	
 	Private Sub frmServerGreylistClean_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
