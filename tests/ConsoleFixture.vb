@@ -37,15 +37,22 @@ Public Class ConsoleFixture
             If f Is Window OrElse Not f.Visible OrElse Not f.Modal OrElse f.Tag Is Me Then Continue For
             f.Tag = Me
             Record(f.GetType().Name & ": " & f.Text & " " & Describe(f))
-            Dim handled As Boolean = False
             Dim handler = OnDialog
-            If handler IsNot Nothing Then handled = handler(f)
-            If Not handled Then f.DialogResult = DialogResult.Cancel : f.Close()
+            Dim form As Form = f
+            ' Posted, so that dialogs the handler's clicks open are watched as well.
+            f.BeginInvoke(New MethodInvoker(Sub()
+                                                If handler Is Nothing OrElse Not handler(form) Then
+                                                    form.DialogResult = DialogResult.Cancel
+                                                    form.Close()
+                                                End If
+                                            End Sub))
         Next
     End Sub
 
     Private Shared Function Describe(f As Control) As String
         Dim texts As New List(Of String)
+        Dim message = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If message IsNot Nothing Then texts.Add(CStr(message.GetValue(f)))
         For Each c As Control In f.Controls
             If TypeOf c Is Label OrElse TypeOf c Is TextBox Then texts.Add(c.Text)
             texts.Add(Describe(c))

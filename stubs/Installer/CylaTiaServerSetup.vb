@@ -118,8 +118,8 @@ Module CylaTiaServerSetup
                     End Using
                     If oComponent.Queue.Length > 0 Then
                         Dim sQueue As String = Folder(sQueues, oComponent.Queue)
-                        Folder(sQueue, "inbound")
-                        If oComponent.Outgoing Then Folder(sQueue, "outgoing")
+                        Folder(Folder(sQueue, "inbound"), "messages")
+                        If oComponent.Outgoing Then Folder(Folder(sQueue, "outgoing"), "messages")
                     End If
                 Next
 

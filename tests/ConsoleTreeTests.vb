@@ -1,0 +1,40 @@
+' The start and the tree: every node opens, shows its view and its property sheet without an exception report.
+Imports Microsoft.ManagementConsole
+Imports MmcHost
+
+<Collection("Console")>
+Public Class ConsoleTreeTests
+    Private ReadOnly Console As ConsoleFixture
+    Private ReadOnly Window As ConsoleWindow
+
+    Public Sub New(fixture As ConsoleFixture)
+        Console = fixture
+        Window = fixture.Window
+        Console.TakeDialogs()
+    End Sub
+
+    Private Sub Visit(node As ScopeNode, path As String, problems As List(Of String))
+        Window.SelectNode(node)
+        Threading.Thread.Sleep(300)
+        If Window.IsActionEnabled("Properties") Then
+            Dim sheet = Window.OpenPropertySheet()
+            If sheet IsNot Nothing Then sheet.PressCancel()
+        End If
+        For Each d In Console.TakeDialogs()
+            If d.StartsWith("ExceptionReport") Then problems.Add(path & ": " & d)
+        Next
+        If Window.LastError IsNot Nothing Then problems.Add(path & ": " & Window.LastError.Message)
+        For Each child As ScopeNode In Window.Evaluate(Function() node.Children.Cast(Of ScopeNode)().ToArray())
+            Visit(child, path & "\" & child.DisplayName, problems)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub EveryNodeOpensWithItsViewAndSheet()
+        Dim root As ScopeNode = Window.Evaluate(Function() Window.SnapIn.RootNode)
+        Assert.Equal("CylaTia Management", root.DisplayName)
+        Dim problems As New List(Of String)
+        Visit(root, root.DisplayName, problems)
+        Assert.True(problems.Count = 0, String.Join(Environment.NewLine, problems))
+    End Sub
+End Class
