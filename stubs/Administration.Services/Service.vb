@@ -61,6 +61,8 @@ Namespace CylaTia.Administration
             Dim rows As New List(Of String())
             If Not ServicesStore.IsLocal(host) Then Return rows
             Dim seen As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
+            ' RegistryAccess's lock: the services are read from worker threads too.
+            SyncLock GetType(RegistryAccess)
             For Each branch As String In Branches
                 Using branchKey As RegistryKey = Registry.LocalMachine.OpenSubKey(ServicesStore.ServerKey & "\" & branch, False)
                     If branchKey Is Nothing Then Continue For
@@ -81,6 +83,7 @@ Namespace CylaTia.Administration
                     Next
                 End Using
             Next
+            End SyncLock
             Return rows
         End Function
 

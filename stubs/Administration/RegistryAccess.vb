@@ -55,10 +55,14 @@ Namespace CylaTia.Administration
 
         Private Function ReadValue(ByVal keyPath As String, ByVal valueName As String, ByVal host As String) As Object
             If HostIsRemote(host) Then Return Nothing
-            Using key As RegistryKey = OpenKey(HKEY_LOCAL_MACHINE, keyPath, False)
-                If key Is Nothing Then Return Nothing
-                Return key.GetValue(valueName)
-            End Using
+            ' One key open at a time (this lock is also Service's): Mono's emulated registry drops a key
+            ' that is still open on one thread when another thread closes a key of the same name.
+            SyncLock GetType(RegistryAccess)
+                Using key As RegistryKey = OpenKey(HKEY_LOCAL_MACHINE, keyPath, False)
+                    If key Is Nothing Then Return Nothing
+                    Return key.GetValue(valueName)
+                End Using
+            End SyncLock
         End Function
 
         Public Function GetRegistryString(ByVal keyPath As String, ByVal valueName As String, ByVal defaultValue As String, Optional ByVal host As String = "") As String
@@ -83,16 +87,20 @@ Namespace CylaTia.Administration
         End Function
 
         Public Sub SetRegistryString(ByVal keyPath As String, ByVal valueName As String, ByVal value As String, Optional ByVal hive As Integer = HKEY_LOCAL_MACHINE)
-            Using key As RegistryKey = OpenKey(hive, keyPath, True)
-                key.SetValue(valueName, If(value, ""), RegistryValueKind.String)
-            End Using
+            SyncLock GetType(RegistryAccess)
+                Using key As RegistryKey = OpenKey(hive, keyPath, True)
+                    key.SetValue(valueName, If(value, ""), RegistryValueKind.String)
+                End Using
+            End SyncLock
             _SettingsCache.Forget(keyPath, valueName)
         End Sub
 
         Public Sub SetRegistryLong(ByVal keyPath As String, ByVal valueName As String, ByVal value As Integer, Optional ByVal hive As Integer = HKEY_LOCAL_MACHINE)
-            Using key As RegistryKey = OpenKey(hive, keyPath, True)
-                key.SetValue(valueName, value, RegistryValueKind.DWord)
-            End Using
+            SyncLock GetType(RegistryAccess)
+                Using key As RegistryKey = OpenKey(hive, keyPath, True)
+                    key.SetValue(valueName, value, RegistryValueKind.DWord)
+                End Using
+            End SyncLock
             _SettingsCache.Forget(keyPath, valueName)
         End Sub
 
@@ -102,9 +110,11 @@ Namespace CylaTia.Administration
         Public Sub DeleteRegistryValue(ByVal keyPath As String, ByVal valueName As String, Optional ByVal hive As Integer = HKEY_LOCAL_MACHINE)
             Dim root As RegistryKey = HiveKey(hive)
             If root Is Nothing Then Exit Sub
-            Using key As RegistryKey = root.OpenSubKey(keyPath, True)
-                If key IsNot Nothing Then key.DeleteValue(valueName, False)
-            End Using
+            SyncLock GetType(RegistryAccess)
+                Using key As RegistryKey = root.OpenSubKey(keyPath, True)
+                    If key IsNot Nothing Then key.DeleteValue(valueName, False)
+                End Using
+            End SyncLock
             _SettingsCache.Forget(keyPath, valueName)
         End Sub
 

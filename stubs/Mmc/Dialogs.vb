@@ -67,7 +67,7 @@ Namespace MmcHost
         ''' </summary>
         Public Sub SetValue(control As Control, value As Object)
             If TypeOf control Is CheckBox Then
-                CType(control, CheckBox).Checked = CBool(value)
+                CType(control, CheckBox).CheckState = If(CBool(value), CheckState.Checked, CheckState.Unchecked) ' as a click does: Mono raises CheckStateChanged only from CheckState
             ElseIf TypeOf control Is RadioButton Then
                 CType(control, RadioButton).Checked = CBool(value)
             ElseIf TypeOf control Is NumericUpDown Then
