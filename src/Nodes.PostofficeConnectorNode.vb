@@ -22,7 +22,7 @@ Public Class PostOfficeConnectorNode
 
                Dim Logs As New LogsNode
                Logs.AddLogFolderChildNode("Activity", modConfig.GetSFActivityLogPath(HostAddress), "POC-Activity-*.log")
-               Logs.AddLogFolderChildNode("Debug", modConfig.GetSFActivityLogPath(HostAddress), "POC-Debug-*.log")
+               Logs.AddLogFolderChildNode("Debug", modConfig.GetSFDebugLogPath(HostAddress), "POC-Debug-*.log")
                Dim Queues As New QueuesNode
                ' Both queue folders list only "*.mai" files.
                Queues.AddQueueFolderChildNode("Inbound", modConfig.GetConnectorInboundDirectory("SF", HostAddress), "*.mai", GetIconIndex("InboundQueue"), False, False, False, False, False)

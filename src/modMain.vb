@@ -1925,7 +1925,7 @@ L0:
                             And sFileCont.IndexOf(vbNewLine & "User=" & sMailbox & vbNewLine) > 0 Then
                         ' Delete this message.
                         Dim infoFile As New System.IO.FileInfo(sFile)
-                        Dim sMessageFile As String = System.IO.Path.Combine(infoFile.DirectoryName, "messages\" & infoFile.Name)
+                        Dim sMessageFile As String = System.IO.Path.Combine(infoFile.DirectoryName, "Messages\" & infoFile.Name)
                         ' The command file goes first. If the body delete then fails, the error is
                         ' swallowed and the body is left behind.
                         infoFile.Delete()

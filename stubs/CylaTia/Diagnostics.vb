@@ -15,9 +15,9 @@ Namespace CylaTia.Forms.Diagnostics
         Inherits UserControl
 
         Private ReadOnly Header As New Label With {.Dock = DockStyle.Top, .Height = 24, .TextAlign = ContentAlignment.MiddleLeft, .Font = New Font(SystemFonts.DefaultFont, FontStyle.Bold)}
-        Private ReadOnly StatusLine As New Label With {.Dock = DockStyle.Top, .Height = 20, .TextAlign = ContentAlignment.MiddleLeft}
+        Private ReadOnly StatusLine As New Label With {.Name = "StatusLine", .Dock = DockStyle.Top, .Height = 20, .TextAlign = ContentAlignment.MiddleLeft}
         Private ReadOnly ConnectionList As New ListView With {.Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True}
-        Private ReadOnly RefreshButton As New Button With {.Text = "Refresh", .Dock = DockStyle.Bottom}
+        Private ReadOnly RefreshButton As New Button With {.Name = "RefreshButton", .Text = "Refresh", .Dock = DockStyle.Bottom}
         Private ReadOnly RefreshTimer As New Timer With {.Interval = 5000}
 
         Private _ServiceName As String
@@ -70,7 +70,7 @@ Namespace CylaTia.Forms.Diagnostics
             Set(ByVal value As String)
                 _ServiceName = value
                 RefreshTimer.Enabled = Not ManualRefresh AndAlso Not String.IsNullOrEmpty(value)
-                If Not String.IsNullOrEmpty(value) AndAlso IsHandleCreated Then RefreshConnections()
+                If Not String.IsNullOrEmpty(value) AndAlso IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf RefreshConnections)) ' once the caller has set the other properties
             End Set
         End Property
 
