@@ -63,26 +63,26 @@ Namespace CylaTia.Administration
             Dim seen As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
             ' RegistryAccess's lock: the services are read from worker threads too.
             SyncLock GetType(RegistryAccess)
-            For Each branch As String In Branches
-                Using branchKey As RegistryKey = Registry.LocalMachine.OpenSubKey(ServicesStore.ServerKey & "\" & branch, False)
-                    If branchKey Is Nothing Then Continue For
-                    Dim names As String() = branchKey.GetSubKeyNames()
-                    Array.Sort(names, StringComparer.OrdinalIgnoreCase)
-                    For Each name As String In names
-                        Using component As RegistryKey = branchKey.OpenSubKey(name, False)
-                            If component Is Nothing Then Continue For
-                            Dim serviceName As String = CStr(If(component.GetValue("ServiceName"), "")).Trim()
-                            If serviceName.Length = 0 OrElse Not seen.Add(serviceName) Then Continue For
-                            Dim display As String = CStr(If(component.GetValue("DisplayName"), "")).Trim()
-                            If display.Length = 0 Then
-                                display = RegistryAccess.GetRegistryString("SYSTEM\CurrentControlSet\Services\" & serviceName, "DisplayName", "", "")
-                            End If
-                            If display.Length = 0 Then display = name & " (" & serviceName & ")"
-                            rows.Add(New String() {serviceName, display, CStr(ReadState(serviceName))})
-                        End Using
-                    Next
-                End Using
-            Next
+                For Each branch As String In Branches
+                    Using branchKey As RegistryKey = Registry.LocalMachine.OpenSubKey(ServicesStore.ServerKey & "\" & branch, False)
+                        If branchKey Is Nothing Then Continue For
+                        Dim names As String() = branchKey.GetSubKeyNames()
+                        Array.Sort(names, StringComparer.OrdinalIgnoreCase)
+                        For Each name As String In names
+                            Using component As RegistryKey = branchKey.OpenSubKey(name, False)
+                                If component Is Nothing Then Continue For
+                                Dim serviceName As String = CStr(If(component.GetValue("ServiceName"), "")).Trim()
+                                If serviceName.Length = 0 OrElse Not seen.Add(serviceName) Then Continue For
+                                Dim display As String = CStr(If(component.GetValue("DisplayName"), "")).Trim()
+                                If display.Length = 0 Then
+                                    display = RegistryAccess.GetRegistryString("SYSTEM\CurrentControlSet\Services\" & serviceName, "DisplayName", "", "")
+                                End If
+                                If display.Length = 0 Then display = name & " (" & serviceName & ")"
+                                rows.Add(New String() {serviceName, display, CStr(ReadState(serviceName))})
+                            End Using
+                        Next
+                    End Using
+                Next
             End SyncLock
             Return rows
         End Function
