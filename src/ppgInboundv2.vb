@@ -161,9 +161,9 @@ Friend Class ppgInboundv2
 
 
         sValue = GetSMTPMaxMessageSize(msHost)
-        ' A stored "-1" loads as 0, and any other value is converted to Integer, so "20480"
-        ' becomes 20480. IIf evaluates both branches.
-        m_txtMaxMessageSize = IIf(sValue = "-1", 0, sValue)
+        ' A stored "-1" or an unset value loads as 0, and any other value is converted to Integer,
+        ' so "20480" becomes 20480. IIf evaluates both branches.
+        m_txtMaxMessageSize = IIf(sValue = "-1" OrElse sValue = "", 0, sValue)
         m_chkEnforceSize = (GetEnforceInboundSize(msHost) = 1)
         m_chkAlternateListen = (GetSMTPAlternatePortEnabled(msHost) = 1)
         m_txtAlternatePort = GetSMTPAlternatePort(msHost)
