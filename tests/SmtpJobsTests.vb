@@ -336,7 +336,6 @@ Public Class SmtpJobsTests
                                        Press(f, "cmdCancel")
                                    End Sub)
         PressOn(sheet, "cmdIPs")
-        AnswerMessageBox(DialogResult.Yes)
         Assert.True(sheet.PressOK())
         DialogsWithoutErrors()
         Assert.Equal(1, SmtpLong("Allow SMTP Relay"))
@@ -359,9 +358,40 @@ Public Class SmtpJobsTests
     End Sub
 
     <Fact>
+    Public Sub S17_OpeningRelayToEveryoneIsWarnedAboutAndCanBeRefused()
+        Dim sheet = OpenSmtpPage("Relay")
+        SetOn(sheet, "chkAllowRelay", True)
+        SetOn(sheet, "chkRelayforIP", True)
+        Answer("frmAccessControl", Sub(f)
+                                       ControlValues.SetValue(ControlValues.FindControl(f, "optGrant"), True)
+                                       AnswerMessageBox(DialogResult.Yes)
+                                       Press(f, "cmdCancel")
+                                   End Sub)
+        PressOn(sheet, "cmdIPs")
+        Assert.Equal(1, Administration.GetDefaultAccessAuthorization("RELAY", ""))
+        SetOn(sheet, "chkPOPBeforeSMTP", True)
+        SetOn(sheet, "txtTime", "25")
+        AnswerMessageBox(DialogResult.No)
+        Assert.False(sheet.PressOK())
+        Assert.NotEqual(25, RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia\Providers\Authentication", "POP Before SMTP Time", 0, ""))
+        Assert.Equal(2, DialogsWithoutErrors().Count(Function(d) d.StartsWith("MessageBoxForm: Warning!")))
+
+        Answer("frmAccessControl", Sub(f)
+                                       ControlValues.SetValue(ControlValues.FindControl(f, "optDeny"), True)
+                                       Press(f, "cmdCancel")
+                                   End Sub)
+        PressOn(sheet, "cmdIPs")
+        Assert.Equal(0, Administration.GetDefaultAccessAuthorization("RELAY", ""))
+        sheet.PressCancel()
+    End Sub
+
+    <Fact>
     Public Sub S18_DnsBlacklistsAreDefinedChosenAndShownAgain()
         Dim sheet = OpenSmtpPage("DNS Blacklisting")
         Answer("frmBlacklistEdit", Sub(f)
+                                       AnswerInputBox("Enter blacklist service name", "")
+                                       Press(f, "cmdAddBlacklist")
+                                       If CType(ControlValues.FindControl(f, "lstRBLs"), ListBox).Items.Contains("") Then Throw New Exception("empty name taken")
                                        For Each bl In {"Job12a Zone", "Job12b Zone"}
                                            AnswerInputBox("Enter blacklist service name", bl)
                                            Press(f, "cmdAddBlacklist")
@@ -485,6 +515,22 @@ Public Class SmtpJobsTests
                            list.SetItemChecked(list.Items.IndexOf("EXPN"), False)
                        End Sub)
         SetOn(sheet, "cboInboundDeliveries", "Require authentication for all connections")
+        Dim editorError As String = Nothing
+        Answer("frmScript", Sub(f)
+                                Try
+                                    Press(f, "cmdEditScript")
+                                Catch ex As ComponentModel.Win32Exception
+                                    editorError = ex.Message
+                                End Try
+                                ControlValues.SetValue(ControlValues.FindControl(f, "chkMAILFROM"), True)
+                                ControlValues.SetValue(ControlValues.FindControl(f, "chkDATA"), True)
+                                Press(f, "cmdOK")
+                            End Sub)
+        PressOn(sheet, "cmdScripting")
+        ' The script is written, then opened in notepad, a Windows program.
+        Assert.NotNull(editorError)
+        Dim script = IO.Path.Combine(RegistryAccess.GetRegistryString("SOFTWARE\CylaTia\CylaTia", "Configuration Directory", "", ""), "Scripts", "SMTP-Inbound.VBS")
+        Assert.Contains("function ME_MAIL()", IO.File.ReadAllText(script))
         Assert.True(sheet.PressOK())
         DialogsWithoutErrors()
         Assert.Equal("X-Job12-Original-To", SmtpString("Alternate CatchAll Header"))
@@ -492,6 +538,8 @@ Public Class SmtpJobsTests
         Assert.Equal(1, SmtpLong("VRFY", "\commands"))
         Assert.Equal(0, SmtpLong("EXPN", "\commands"))
         Assert.Equal(1, Settings.GetForceAuthenticationForLocalDelivery(""))
+        Assert.Equal(1, SmtpLong("MAIL Script Status", "\Scripts"))
+        Assert.Equal(0, SmtpLong("RCPT Script Status", "\Scripts"))
 
         sheet = OpenSmtpPage("Advanced SMTP")
         Assert.Equal("X-Job12-Original-To", GetOn(sheet, "txtHeader"))
