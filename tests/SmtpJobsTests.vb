@@ -5,10 +5,11 @@ Imports MmcHost
 
 <Collection("Console")>
 Public Class SmtpJobsTests
+    Implements IDisposable
     Private Const SmtpKey As String = "SOFTWARE\CylaTia\CylaTia\Connectors\SMTP"
     Private ReadOnly Console As ConsoleFixture
     Private ReadOnly Window As ConsoleWindow
-    ' Answers for the modal forms the pages open, taken in order: form type name and what to do with it.
+    ' Answers for the modal forms the pages open, taken in order: form type name or title, and what to do with it.
     Private ReadOnly Answers As New List(Of KeyValuePair(Of String, Action(Of Form)))
     Private ReadOnly AnswerFailures As New List(Of String)
 
@@ -17,6 +18,10 @@ Public Class SmtpJobsTests
         Window = fixture.Window
         Console.TakeDialogs()
         Console.OnDialog = AddressOf AnswerDialog
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Console.OnDialog = Nothing
     End Sub
 
 #Region "Helpers"
