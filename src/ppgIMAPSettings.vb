@@ -50,6 +50,7 @@ Friend Class ppgIMAPSettings
         chkXLIST.Checked = CylaTia.Administration.modConfig.IMAPExtension_Enabled("XLIST")
         ' Any non-zero value counts as enforced, and a missing value reads as 0.
         chkEnforceQuotas.Checked = (0 <> RegistryAccess.GetRegistryLong(IMAP_RegRoot, "Enforce quota", 0L, msHost))
+        txtUploadSize.Text = CStr(RegistryAccess.GetRegistryLong(IMAP_RegRoot, "APPEND Max Message Size", 0L, msHost))
         chkQuotas.Visible = (mVersion > 9 AndAlso Not nMEEdition = CylaTia.CylaTiaEdition.MEES)
 
 
