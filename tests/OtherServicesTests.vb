@@ -2,6 +2,7 @@
 Imports CylaTia.Administration
 Imports Microsoft.ManagementConsole
 Imports MmcHost
+Imports CylaTia.Administration.Console
 
 <Collection("Console")>
 Public Class OtherServicesTests
@@ -340,5 +341,77 @@ Public Class OtherServicesTests
         Assert.Equal("Messages are moved to Junk E-mail folder", sheet.GetValue("cboJunkSetting"))
         sheet.PressCancel()
         AssertNoExceptionReport()
+    End Sub
+    ' Standard edition (no product code written): the nodes of the Professional and Enterprise
+    ' services are left out of the tree, while the others stay.
+    <Theory>
+    <InlineData("S09", "POP Retrieval")>
+    <InlineData("S11", "SMS")>
+    <InlineData("S27", "ActiveSync")>
+    <InlineData("S28", "CalDAV/CardDAV")>
+    <InlineData("S29", "Exchange Web Services")>
+    <InlineData("S32", "LDAP")>
+    <InlineData("S33", "Management")>
+    <InlineData("S34", "Management")>
+    <InlineData("S38", "Synchronization")>
+    <InlineData("S39", "SyncML")>
+    <InlineData("S41", "XMPP")>
+    Public Sub EditionGatedServiceIsLeftOutOfStandard(job As String, node As String)
+        Assert.NotNull(job)
+        Assert.Equal(CylaTia.CylaTiaEdition.CylaTiaStandard, CType(modLicense.GetCylaTiaEdition(""), CylaTia.CylaTiaEdition))
+        Assert.NotNull(Window.WaitForNode(30000, Connectors.Concat({"POP"}).ToArray()))
+        Assert.Null(Window.FindNode(Connectors.Concat({node}).ToArray()))
+        Assert.True(OpenServicePage("POP", "Advanced").PressCancel())
+        AssertNoExceptionReport()
+    End Sub
+
+    <Fact>
+    Public Sub S43_ArchivingPageIsLeftOutOfStandard()
+        Dim sheet = OpenServicePage("MTA", "General")
+        Assert.Equal(1, sheet.PageCount)
+        sheet.PressCancel()
+        AssertNoExceptionReport()
+    End Sub
+
+    <Theory>
+    <InlineData("S45", "Domain Keys (DKIM)")>
+    <InlineData("S46", "Advertising")>
+    Public Sub EditionGatedExtensionIsLeftOutOfStandard(job As String, node As String)
+        Assert.NotNull(job)
+        Assert.NotNull(Window.WaitForNode(30000, "Servers", "localhost", "Extensions", "Message Filter"))
+        Assert.Null(Window.FindNode("Servers", "localhost", "Extensions", node))
+        AssertNoExceptionReport()
+    End Sub
+
+    ' Search indexing shows when the server has mailbox search enabled; the console builds its
+    ' services once, so a console started after the value is set shows the node.
+    <Fact>
+    Public Sub S40_SearchIndexingSettingsAreStoredAndShownAgain()
+        Const Options = "SOFTWARE\CylaTia\CylaTia\Services\WEBMAIL\Options"
+        Assert.Null(Window.FindNode(Connectors.Concat({"Search Indexing"}).ToArray()))
+        RegistryAccess.SetRegistryLong(Options, "Mailbox Search Enabled", 1)
+        Dim other = ConsoleWindow.Start(Function() New BrateTecSnapIn())
+        Try
+            Dim path = Connectors.Concat({"Search Indexing"}).ToArray()
+            Assert.NotNull(other.WaitForNode(30000, path))
+            other.SelectNode(path)
+            Dim sheet = other.OpenPropertySheet()
+            Assert.Equal("General", sheet.GetPage(0).Title)
+            Assert.Equal(True, sheet.GetValue("chkSearchEnabled"))
+            sheet.SetValue("chkActivityLog", True)
+            Assert.True(sheet.PressOK())
+            Assert.Equal(1, RegLong("SOFTWARE\CylaTia\CylaTia\Services\MEMIS", "Activity Log Enabled"))
+
+            other.SelectNode(path)
+            sheet = other.OpenPropertySheet()
+            Assert.Equal(True, sheet.GetValue("chkActivityLog"))
+            Assert.EndsWith("MailboxSearchIndexing", CStr(sheet.GetValue("txtLogPath")))
+            sheet.SetValue("chkSearchEnabled", False)
+            Assert.True(sheet.PressOK())
+            Assert.Equal(0, RegLong(Options, "Mailbox Search Enabled"))
+        Finally
+            other.CloseConsole()
+        End Try
+        Assert.Contains(Console.TakeDialogs(), Function(d) d.Contains("Search Indexing service"))
     End Sub
 End Class
