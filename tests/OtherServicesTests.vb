@@ -414,4 +414,40 @@ Public Class OtherServicesTests
         End Try
         Assert.Contains(Console.TakeDialogs(), Function(d) d.Contains("Search Indexing service"))
     End Sub
+    ' SSL is stored when asked for, but without a default certificate the page warns that one must be chosen.
+    <Fact>
+    Public Sub POPSSLWithoutCertificateIsStoredWithAWarning()
+        Dim sheet = OpenServicePage("POP", "General")
+        sheet.SetValue("chkSSL", True)
+        Assert.True(sheet.PressOK())
+        Assert.Contains(Console.TakeDialogs(), Function(d) d.Contains("no certificate configured"))
+        Assert.Equal(1, RegLong("SOFTWARE\CylaTia\CylaTia\Services\POP", "Listen Port SSL Enabled"))
+        sheet = OpenServicePage("POP", "General")
+        Assert.Equal(True, sheet.GetValue("chkSSL"))
+        sheet.SetValue("chkSSL", False)
+        Assert.True(sheet.PressOK())
+        Assert.DoesNotContain(Console.TakeDialogs(), Function(d) d.Contains("no certificate configured"))
+        Assert.Equal(0, RegLong("SOFTWARE\CylaTia\CylaTia\Services\POP", "Listen Port SSL Enabled"))
+    End Sub
+
+    ' With autoresponders off the reply mode is not written, so the stored one comes back when they are on again.
+    <Fact>
+    Public Sub AutoresponderReplyModeIsKeptWhileAutorespondersAreOff()
+        Dim sheet = OpenServicePage("Postoffice", "General")
+        sheet.SetValue("chkAutoresponders", True)
+        sheet.SetValue("cboAutoResponderReplyMode", "Send one response per sender per day")
+        Assert.True(sheet.PressOK())
+        sheet = OpenServicePage("Postoffice", "General")
+        sheet.SetValue("chkAutoresponders", False)
+        Assert.False(CType(sheet.FindControl("cboAutoResponderReplyMode"), ComboBox).Enabled)
+        Assert.True(sheet.PressOK())
+        Const Key = "SOFTWARE\CylaTia\CylaTia\Connectors\SF"
+        Assert.Equal(0, RegLong(Key, "Auto Responders Enabled"))
+        Assert.Equal(1, RegLong(Key, "Auto Responder Reply Mode"))
+        sheet = OpenServicePage("Postoffice", "General")
+        Assert.Equal(False, sheet.GetValue("chkAutoresponders"))
+        Assert.Equal("Send one response per sender per day", sheet.GetValue("cboAutoResponderReplyMode"))
+        sheet.PressCancel()
+        AssertNoExceptionReport()
+    End Sub
 End Class
