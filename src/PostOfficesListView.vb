@@ -17,12 +17,13 @@ Public Class PostOfficesListView
 
     Protected Overrides Sub OnSelectionAction(ByVal action As Microsoft.ManagementConsole.Action, ByVal status As Microsoft.ManagementConsole.AsyncStatus)
         MyBase.OnSelectionAction(action, status)
-        ' The action uses the scope node's display name, not the selected rows. A name
-        ' containing a space is refused with an error and no action runs.
-        If Not PostOfficesScopeNode.DisplayName.Contains(" ") Then
-            PostOfficeNode.HandlePostOfficeAction(CType(action, ActionsPaneItem).Tag, PostOfficesScopeNode.DisplayName, PostOfficesScopeNode, Me.HostAddress)
+        ' The action uses the selected row's name (Enable and Disable are the base's). Several rows
+        ' ("2 Selected Objects") or a name containing a space are refused with an error and no action runs.
+        If action.Tag = "EnableSelection" Or action.Tag = "DisableSelection" Then
+        ElseIf Not Me.SelectionData.DisplayName.Contains(" ") Then
+            PostOfficeNode.HandlePostOfficeAction(CType(action, ActionsPaneItem).Tag, Me.SelectionData.DisplayName, PostOfficesScopeNode, Me.HostAddress)
         Else
-            MessageBox.Show("Postoffice name not allowed: " & PostOfficesScopeNode.DisplayName, "Illegal Postoffice Name", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Postoffice name not allowed: " & Me.SelectionData.DisplayName, "Illegal Postoffice Name", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
     End Sub
 
@@ -46,7 +47,7 @@ Public Class PostOfficesListView
         AddColumn("PostOffice", 300, False, HorizontalAlignment.Left)
         AddColumn("Status", 100, True, HorizontalAlignment.Left)
 
-        Me.SelectionData.EnabledStandardVerbs = Me.SelectionData.EnabledStandardVerbs Or StandardVerbs.Properties
+        Me.SelectionData.EnabledStandardVerbs = Me.SelectionData.EnabledStandardVerbs Or StandardVerbs.Properties Or StandardVerbs.Delete
 
         PostOfficeNode.CreatePostOfficeActions(Me.SelectionData.ActionsPaneItems)
 

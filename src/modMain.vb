@@ -668,7 +668,7 @@ L0:
 
     Public Function GetDirectoryFileCount(ByRef sDir As String, _
                                           Optional ByRef sMask As String = "") As Integer
-        Return IO.Directory.GetFiles(sDir, sMask).Length
+        Return IO.Directory.GetFiles(sDir, If(String.IsNullOrEmpty(sMask), "*", sMask)).Length
     End Function
 
 #End Region

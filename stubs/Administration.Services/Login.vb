@@ -138,13 +138,13 @@ Namespace CylaTia.Administration
             Return 0
         End Function
 
-        ''' <summary>Deletes the logins matching UserName (and Account when set).</summary>
+        ''' <summary>Deletes the logins matching UserName and Account ("" = any, not both: a postoffice's logins go with it).</summary>
         Public Sub RemoveLogin()
             Dim path As String = StorePath()
-            If path.Length = 0 OrElse String.IsNullOrEmpty(UserName) Then Return
+            If path.Length = 0 OrElse (String.IsNullOrEmpty(UserName) AndAlso String.IsNullOrEmpty(Account)) Then Return
             SyncLock ServicesStore.Gate
                 Dim rows As List(Of String()) = ServicesStore.ReadTable(path, Width)
-                If rows.RemoveAll(Function(row) String.Equals(row(0), UserName, StringComparison.OrdinalIgnoreCase) AndAlso
+                If rows.RemoveAll(Function(row) ServicesStore.Same(UserName, row(0)) AndAlso
                                       ServicesStore.Same(Account, row(2))) > 0 Then
                     ServicesStore.WriteTable(path, rows)
                 End If

@@ -620,7 +620,12 @@ Namespace CylaTia.Provision
                                           Path.Combine(Path.Combine(ServerPaths.MailRoot(), postoffice), "VCFROOT")}
                 Directory.CreateDirectory(folder)
             Next
+            ' Callers spell the mail folder "mailroot" and "MAILROOT", one folder on Windows; elsewhere a link joins them.
+            Dim upper As String = Path.Combine(Path.Combine(ServerPaths.MailRoot(), postoffice), "MAILROOT")
+            If Environment.OSVersion.Platform = PlatformID.Unix AndAlso Not Directory.Exists(upper) Then symlink("mailroot", upper)
         End Sub
+
+        Private Declare Function symlink Lib "libc" (ByVal target As String, ByVal linkPath As String) As Integer
 
         ''' <summary>Writes the stored postoffice defaults as options of the postoffice.</summary>
         Public Shared Sub ApplyPostofficeDefaults(ByVal postoffice As String)
