@@ -212,6 +212,16 @@ Public Class PostofficeTests
         Dim mapPo As String = Nothing, mapMailbox As String = Nothing
         Assert.True(AddressMap.SMTPMappingExists("bob@users.test", mapPo, mapMailbox, ""))
         Assert.Equal("poUsers", mapPo)
+
+        ' From Post Offices, each address goes to the postoffice named after its domain, made when missing.
+        IO.File.WriteAllLines(file, {"hal@imp-one.test,Pass-13", "ivy@imp-two.test,Pass-14"})
+        Window.SelectNode("Messaging Manager", "Post Offices")
+        seen = RunAction("Import Users...", Dialog("frmImportTXTUsers", "cmdImport", "txtFile", file, "_optPassword_0", True, "_optQuota_1", True))
+        Assert.Contains("Mailboxes created.", Boxes(seen))
+        Assert.Equal({"hal"}, MailboxNames("imp-one.test"))
+        Assert.Equal({"ivy"}, MailboxNames("imp-two.test"))
+        Assert.True(Domain.DomainExists("imp-two.test", po, ""))
+        Assert.Equal("imp-two.test", po)
     End Sub
 
     <Fact>
