@@ -118,8 +118,9 @@ Module CylaTiaServerSetup
                     End Using
                     If oComponent.Queue.Length > 0 Then
                         Dim sQueue As String = Folder(sQueues, oComponent.Queue)
-                        Folder(sQueue, "inbound")
-                        If oComponent.Outgoing Then Folder(sQueue, "outgoing")
+                        ' Each queue keeps its message bodies in a Messages folder beside the command files.
+                        Folder(Folder(sQueue, "inbound"), "Messages")
+                        If oComponent.Outgoing Then Folder(Folder(sQueue, "outgoing"), "Messages")
                     End If
                 Next
 
