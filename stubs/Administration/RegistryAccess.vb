@@ -14,6 +14,13 @@ Namespace CylaTia.Administration
         Private _SettingsCache As New RegistrySettingsCache
 
         ''' <summary>
+        ''' Held while a key is open. Mono's file-backed registry drops a key's values for every holder
+        ''' when one of two threads holding the same key closes it (the Windows registry does not), so
+        ''' opening, using and closing a key is one step; CylaTiaRegistry takes the same lock.
+        ''' </summary>
+        Private ReadOnly KeyLock As Object = GetType(RegistryKey)
+
+        ''' <summary>
         ''' Read-through cache of registry values, keyed by key path, value name and host. Writes
         ''' made through this module drop the cached copy of the value they change.
         ''' </summary>
@@ -55,10 +62,12 @@ Namespace CylaTia.Administration
 
         Private Function ReadValue(ByVal keyPath As String, ByVal valueName As String, ByVal host As String) As Object
             If HostIsRemote(host) Then Return Nothing
-            Using key As RegistryKey = OpenKey(HKEY_LOCAL_MACHINE, keyPath, False)
-                If key Is Nothing Then Return Nothing
-                Return key.GetValue(valueName)
-            End Using
+            SyncLock KeyLock
+                Using key As RegistryKey = OpenKey(HKEY_LOCAL_MACHINE, keyPath, False)
+                    If key Is Nothing Then Return Nothing
+                    Return key.GetValue(valueName)
+                End Using
+            End SyncLock
         End Function
 
         Public Function GetRegistryString(ByVal keyPath As String, ByVal valueName As String, ByVal defaultValue As String, Optional ByVal host As String = "") As String
@@ -83,16 +92,20 @@ Namespace CylaTia.Administration
         End Function
 
         Public Sub SetRegistryString(ByVal keyPath As String, ByVal valueName As String, ByVal value As String, Optional ByVal hive As Integer = HKEY_LOCAL_MACHINE)
-            Using key As RegistryKey = OpenKey(hive, keyPath, True)
-                key.SetValue(valueName, If(value, ""), RegistryValueKind.String)
-            End Using
+            SyncLock KeyLock
+                Using key As RegistryKey = OpenKey(hive, keyPath, True)
+                    key.SetValue(valueName, If(value, ""), RegistryValueKind.String)
+                End Using
+            End SyncLock
             _SettingsCache.Forget(keyPath, valueName)
         End Sub
 
         Public Sub SetRegistryLong(ByVal keyPath As String, ByVal valueName As String, ByVal value As Integer, Optional ByVal hive As Integer = HKEY_LOCAL_MACHINE)
-            Using key As RegistryKey = OpenKey(hive, keyPath, True)
-                key.SetValue(valueName, value, RegistryValueKind.DWord)
-            End Using
+            SyncLock KeyLock
+                Using key As RegistryKey = OpenKey(hive, keyPath, True)
+                    key.SetValue(valueName, value, RegistryValueKind.DWord)
+                End Using
+            End SyncLock
             _SettingsCache.Forget(keyPath, valueName)
         End Sub
 
@@ -102,9 +115,11 @@ Namespace CylaTia.Administration
         Public Sub DeleteRegistryValue(ByVal keyPath As String, ByVal valueName As String, Optional ByVal hive As Integer = HKEY_LOCAL_MACHINE)
             Dim root As RegistryKey = HiveKey(hive)
             If root Is Nothing Then Exit Sub
-            Using key As RegistryKey = root.OpenSubKey(keyPath, True)
-                If key IsNot Nothing Then key.DeleteValue(valueName, False)
-            End Using
+            SyncLock KeyLock
+                Using key As RegistryKey = root.OpenSubKey(keyPath, True)
+                    If key IsNot Nothing Then key.DeleteValue(valueName, False)
+                End Using
+            End SyncLock
             _SettingsCache.Forget(keyPath, valueName)
         End Sub
 

@@ -32,6 +32,9 @@ Namespace CylaTia
 
         Friend Const RootPath As String = "SOFTWARE\CylaTia\CylaTia"
 
+        ''' <summary>The lock RegistryAccess holds while a key is open (Mono's registry loses values when two threads hold one key).</summary>
+        Private Shared ReadOnly KeyLock As Object = GetType(RegistryKey)
+
         Private Sub New()
         End Sub
 
@@ -49,12 +52,14 @@ Namespace CylaTia
         End Function
 
         Public Shared Function GetValue(ByVal subPath As String, ByVal valueName As String, ByVal defaultValue As Object) As Object
-            Using key As RegistryKey = OpenKey(subPath, False)
-                If key Is Nothing Then Return defaultValue
-                Dim value As Object = key.GetValue(valueName)
-                If value Is Nothing Then Return defaultValue
-                Return value
-            End Using
+            SyncLock KeyLock
+                Using key As RegistryKey = OpenKey(subPath, False)
+                    If key Is Nothing Then Return defaultValue
+                    Dim value As Object = key.GetValue(valueName)
+                    If value Is Nothing Then Return defaultValue
+                    Return value
+                End Using
+            End SyncLock
         End Function
 
         Public Shared Function GetBooleanValue(ByVal subPath As String, ByVal valueName As String, ByVal defaultValue As Boolean) As Boolean
@@ -68,15 +73,17 @@ Namespace CylaTia
         End Function
 
         Public Shared Sub SetValue(ByVal subPath As String, ByVal valueName As String, ByVal value As Object)
-            Using key As RegistryKey = CreateKey(subPath)
-                If TypeOf value Is Boolean Then
-                    key.SetValue(valueName, If(CBool(value), 1, 0), RegistryValueKind.DWord)
-                ElseIf TypeOf value Is Integer OrElse TypeOf value Is Short OrElse TypeOf value Is Byte Then
-                    key.SetValue(valueName, CInt(value), RegistryValueKind.DWord)
-                Else
-                    key.SetValue(valueName, If(value Is Nothing, "", value.ToString()), RegistryValueKind.String)
-                End If
-            End Using
+            SyncLock KeyLock
+                Using key As RegistryKey = CreateKey(subPath)
+                    If TypeOf value Is Boolean Then
+                        key.SetValue(valueName, If(CBool(value), 1, 0), RegistryValueKind.DWord)
+                    ElseIf TypeOf value Is Integer OrElse TypeOf value Is Short OrElse TypeOf value Is Byte Then
+                        key.SetValue(valueName, CInt(value), RegistryValueKind.DWord)
+                    Else
+                        key.SetValue(valueName, If(value Is Nothing, "", value.ToString()), RegistryValueKind.String)
+                    End If
+                End Using
+            End SyncLock
         End Sub
 
         Friend Shared Function GetString(ByVal subPath As String, ByVal valueName As String) As String
