@@ -62,7 +62,7 @@ Namespace CylaTia.Administration
             If Not ServicesStore.IsLocal(host) Then Return rows
             Dim seen As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
             ' RegistryAccess's lock: the services are read from worker threads too.
-            SyncLock GetType(RegistryAccess)
+            SyncLock GetType(Microsoft.Win32.RegistryKey)
                 For Each branch As String In Branches
                     Using branchKey As RegistryKey = Registry.LocalMachine.OpenSubKey(ServicesStore.ServerKey & "\" & branch, False)
                         If branchKey Is Nothing Then Continue For

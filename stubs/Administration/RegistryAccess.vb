@@ -14,6 +14,13 @@ Namespace CylaTia.Administration
         Private _SettingsCache As New RegistrySettingsCache
 
         ''' <summary>
+        ''' Held while a key is open. Mono's file-backed registry drops a key's values for every holder
+        ''' when one of two threads holding the same key closes it (the Windows registry does not), so
+        ''' opening, using and closing a key is one step; CylaTiaRegistry takes the same lock.
+        ''' </summary>
+        Private ReadOnly KeyLock As Object = GetType(RegistryKey)
+
+        ''' <summary>
         ''' Read-through cache of registry values, keyed by key path, value name and host. Writes
         ''' made through this module drop the cached copy of the value they change.
         ''' </summary>
@@ -55,9 +62,7 @@ Namespace CylaTia.Administration
 
         Private Function ReadValue(ByVal keyPath As String, ByVal valueName As String, ByVal host As String) As Object
             If HostIsRemote(host) Then Return Nothing
-            ' One key open at a time (this lock is also Service's): Mono's emulated registry drops a key
-            ' that is still open on one thread when another thread closes a key of the same name.
-            SyncLock GetType(RegistryAccess)
+            SyncLock KeyLock
                 Using key As RegistryKey = OpenKey(HKEY_LOCAL_MACHINE, keyPath, False)
                     If key Is Nothing Then Return Nothing
                     Return key.GetValue(valueName)
@@ -87,7 +92,7 @@ Namespace CylaTia.Administration
         End Function
 
         Public Sub SetRegistryString(ByVal keyPath As String, ByVal valueName As String, ByVal value As String, Optional ByVal hive As Integer = HKEY_LOCAL_MACHINE)
-            SyncLock GetType(RegistryAccess)
+            SyncLock KeyLock
                 Using key As RegistryKey = OpenKey(hive, keyPath, True)
                     key.SetValue(valueName, If(value, ""), RegistryValueKind.String)
                 End Using
@@ -96,7 +101,7 @@ Namespace CylaTia.Administration
         End Sub
 
         Public Sub SetRegistryLong(ByVal keyPath As String, ByVal valueName As String, ByVal value As Integer, Optional ByVal hive As Integer = HKEY_LOCAL_MACHINE)
-            SyncLock GetType(RegistryAccess)
+            SyncLock KeyLock
                 Using key As RegistryKey = OpenKey(hive, keyPath, True)
                     key.SetValue(valueName, value, RegistryValueKind.DWord)
                 End Using
@@ -110,7 +115,7 @@ Namespace CylaTia.Administration
         Public Sub DeleteRegistryValue(ByVal keyPath As String, ByVal valueName As String, Optional ByVal hive As Integer = HKEY_LOCAL_MACHINE)
             Dim root As RegistryKey = HiveKey(hive)
             If root Is Nothing Then Exit Sub
-            SyncLock GetType(RegistryAccess)
+            SyncLock KeyLock
                 Using key As RegistryKey = root.OpenSubKey(keyPath, True)
                     If key IsNot Nothing Then key.DeleteValue(valueName, False)
                 End Using
