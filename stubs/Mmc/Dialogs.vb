@@ -62,12 +62,13 @@ Namespace MmcHost
         End Function
 
         ''' <summary>
-        ''' Check boxes and radio buttons take a Boolean, numeric boxes and track bars a number, date
+        ''' Check boxes (set as a click sets them, raising CheckedChanged and CheckStateChanged) and radio
+        ''' buttons take a Boolean, numeric boxes and track bars a number, date
         ''' pickers a date, list and combo boxes the text of an item (or free text), others their Text.
         ''' </summary>
         Public Sub SetValue(control As Control, value As Object)
             If TypeOf control Is CheckBox Then
-                CType(control, CheckBox).Checked = CBool(value)
+                CType(control, CheckBox).CheckState = If(CBool(value), CheckState.Checked, CheckState.Unchecked)
             ElseIf TypeOf control Is RadioButton Then
                 CType(control, RadioButton).Checked = CBool(value)
             ElseIf TypeOf control Is NumericUpDown Then
