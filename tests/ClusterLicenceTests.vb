@@ -64,7 +64,7 @@ Public Class ClusterLicenceTests
         form.BeginInvoke(Sub() ControlValues.Press(ControlValues.FindControl(form, name)))
     End Sub
 
-    ''' <summary>Answers the next message box (of any console thread) with the button given and returns its caption and text.</summary>
+    ''' <summary>Answers the message box in front with the button given and returns its caption and text.</summary>
     Private Function Answer(result As DialogResult) As String
         Dim box As Form = WaitForForm("MessageBoxForm")
         Dim textField = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
@@ -132,7 +132,7 @@ Public Class ClusterLicenceTests
                 Assert.Null(key.GetValue("Product Code"))
                 Assert.Null(key.GetValue("License Key"))
             End Using
-            Assert.Equal(0, RegistryAccess.GetRegistryLong(ServerKey & "\Providers", "Platform", 0, ""))
+            Assert.Null(RegistryAccess.GetRegistryString(ServerKey & "\Providers", "Platform", Nothing, ""))
         Finally
             If second IsNot Nothing Then second.CloseConsole()
             Console.OnDialog = Nothing
@@ -367,12 +367,21 @@ Public Class ClusterLicenceTests
 
     <Fact>
     Public Sub C07_ServerGeneralSettingsAreStoredAndShownAgain()
-        For Each name In {"clu-po1", "clu-po2"}
-            Dim po As New Postoffice With {.Name = name, .Account = name, .Status = 1}
-            po.Host = ""
+        Dim postoffices = {"clu-po1", "clu-po2"}.Select(Function(name) New Postoffice With {.Name = name, .Account = name, .Status = 1}).ToArray()
+        For Each po In postoffices
             po.SetHost()
             po.AddPostoffice()
         Next
+        Try
+            ChangeServerGeneralSettings()
+        Finally
+            For Each po In postoffices
+                po.RemovePostoffice()
+            Next
+        End Try
+    End Sub
+
+    Private Sub ChangeServerGeneralSettings()
         Dim sheet = OpenSheet("Servers", "localhost")
         SelectPage(sheet, "General")
         Assert.False(CType(sheet.FindControl("ProvisioningContainer"), Control).Visible)
