@@ -358,7 +358,7 @@ Public Class MailboxesListView
                         ' Only *.MAI files are counted. The inbox count looks at the Inbox
                         ' folder itself and not its subfolders.
                         Mailbox = GetDirectorySize(MailboxPath, "*.MAI")
-                        oInboxDirectory = New DirectoryInfo(oMailboxDirectory.FullName + "\Inbox")
+                        oInboxDirectory = New DirectoryInfo(oMailboxDirectory.FullName + "\inbox")
                         If oInboxDirectory.Exists Then
                             MessageCount = oInboxDirectory.GetFiles("*.MAI").Length
                         Else

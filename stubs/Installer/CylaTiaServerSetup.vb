@@ -151,6 +151,12 @@ Module CylaTiaServerSetup
             For Each sFolder As String In Folders
                 Directory.CreateDirectory(sFolder)
             Next
+            ' Callers spell the Postoffice connector's queue "SF\Inbound" and its bodies "messages" too, one folder
+            ' each on Windows; elsewhere links join them.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                symlink("inbound", Path.Combine(Path.Combine(sQueues, "SF"), "Inbound"))
+                symlink("Messages", Path.Combine(Path.Combine(Path.Combine(sQueues, "SF"), "inbound"), "messages"))
+            End If
 
             Console.WriteLine("CylaTia server set up under " & sRoot)
             Return 0
@@ -166,6 +172,8 @@ Module CylaTiaServerSetup
         If Not Folders.Contains(sPath) Then Folders.Add(sPath)
         Return sPath
     End Function
+
+    Private Declare Function symlink Lib "libc" (ByVal target As String, ByVal linkPath As String) As Integer
 
     Private Sub SetString(ByVal oKey As RegistryKey, ByVal sName As String, ByVal sValue As String)
         oKey.SetValue(sName, sValue, RegistryValueKind.String)
