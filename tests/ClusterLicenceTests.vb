@@ -451,6 +451,7 @@ Public Class ClusterLicenceTests
 
     Private Function ShowDashboard() As Control
         Window.SelectNode("Messaging Manager")
+        Window.CloseViews(Window.SnapIn.RootNode)
         Window.SelectNode(Window.SnapIn.RootNode)
         Dim dashboard = Window.CurrentControl
         Assert.Equal("DashboardViewControl", dashboard.GetType().Name)

@@ -36,12 +36,21 @@ Public Class ConsoleFixture
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             If f Is Window OrElse Not f.Visible OrElse Not f.Modal OrElse f.Tag Is Me Then Continue For
             f.Tag = Me
+            ' Mono's finalizer of an undisposed, closed dialog can take the runner down: dialogs are left to their callers.
+            f.Owner = Nothing
+            GC.SuppressFinalize(f)
             Record(f.GetType().Name & ": " & f.Text & " " & Describe(f))
             Dim handler = OnDialog
             Dim form As Form = f
             ' Posted, so that dialogs the handler's clicks open are watched as well.
             f.BeginInvoke(New MethodInvoker(Sub()
-                                                If handler Is Nothing OrElse Not handler(form) Then
+                                                Dim handled As Boolean = False
+                                                Try
+                                                    handled = handler IsNot Nothing AndAlso handler(form)
+                                                Catch ex As Exception
+                                                    Record("OnDialog failed: " & ex.ToString())
+                                                End Try
+                                                If Not handled Then
                                                     form.DialogResult = DialogResult.Cancel
                                                     form.Close()
                                                 End If

@@ -260,7 +260,7 @@ Public Class FilterSpamTests
                                                Press(f, "cmdOK")
                                            End Sub))
         Assert.True(Window.RunAction(action))
-        Assert.Contains("MessageBoxForm: Error ", Console.TakeDialogs())
+        Assert.Contains(Console.TakeDialogs(), Function(d) d.StartsWith("MessageBoxForm: Error "))
     End Sub
 
     Private Shared Function ListFile(name As String) As String()

@@ -390,7 +390,12 @@ Public Class OtherServicesTests
         Const Options = "SOFTWARE\CylaTia\CylaTia\Services\WEBMAIL\Options"
         Assert.Null(Window.FindNode(Connectors.Concat({"Search Indexing"}).ToArray()))
         RegistryAccess.SetRegistryLong(Options, "Mailbox Search Enabled", 1)
-        Dim other = ConsoleWindow.Start(Function() New BrateTecSnapIn())
+        ' A second console, on the first one's thread (Mono's X11 driver wants one UI thread).
+        Dim other = Window.Evaluate(Function()
+                                        Dim w As New ConsoleWindow(New BrateTecSnapIn())
+                                        w.Show()
+                                        Return w
+                                    End Function)
         Try
             Dim path = Connectors.Concat({"Search Indexing"}).ToArray()
             Assert.NotNull(other.WaitForNode(30000, path))

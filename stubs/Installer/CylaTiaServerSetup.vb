@@ -63,6 +63,9 @@ Module CylaTiaServerSetup
     }
 
     Private ReadOnly Folders As New List(Of String)
+    Private ReadOnly Links As New List(Of String())
+
+    Private Declare Function symlink Lib "libc" (ByVal target As String, ByVal linkPath As String) As Integer
 
     Function Main(ByVal args As String()) As Integer
         If args.Length <> 1 OrElse String.IsNullOrEmpty(args(0).Trim()) Then
@@ -119,8 +122,13 @@ Module CylaTiaServerSetup
                     If oComponent.Queue.Length > 0 Then
                         Dim sQueue As String = Folder(sQueues, oComponent.Queue)
                         ' Each queue keeps its message bodies in a Messages folder beside the command files.
-                        Folder(Folder(sQueue, "inbound"), "Messages")
-                        If oComponent.Outgoing Then Folder(Folder(sQueue, "outgoing"), "Messages")
+                        ' src spells these folders in either case (Windows paths ignore it); links join the spellings.
+                        For Each sSide As String In If(oComponent.Outgoing, {"inbound", "outgoing"}, {"inbound"})
+                            Dim sSideFolder As String = Folder(sQueue, sSide)
+                            Folder(sSideFolder, "Messages")
+                            Links.Add({Path.Combine(sQueue, Char.ToUpper(sSide(0)) & sSide.Substring(1)), sSide})
+                            Links.Add({Path.Combine(sSideFolder, "messages"), "Messages"})
+                        Next
                     End If
                 Next
 
@@ -151,6 +159,11 @@ Module CylaTiaServerSetup
             For Each sFolder As String In Folders
                 Directory.CreateDirectory(sFolder)
             Next
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                For Each oLink As String() In Links
+                    If Not Directory.Exists(oLink(0)) Then symlink(oLink(1), oLink(0))
+                Next
+            End If
 
             Console.WriteLine("CylaTia server set up under " & sRoot)
             Return 0

@@ -652,6 +652,18 @@ Namespace MmcHost
             If wanted.Count > 0 AndAlso OpenedNodes.Contains(node) AndAlso Not tn.IsExpanded AndAlso tn.TreeView IsNot Nothing Then tn.Expand()
         End Sub
 
+        ''' <summary>Closes the views kept for a node that is not shown, as closing its window does in MMC: the next selection makes a new view.</summary>
+        Public Sub CloseViews(node As ScopeNode)
+            Execute(Sub() CloseViewsHere(node))
+        End Sub
+
+        Private Sub CloseViewsHere(node As ScopeNode)
+            For Each view As FormView In CachedViews.FindAll(Function(v) v.ScopeNode Is node AndAlso v IsNot _CurrentView)
+                CachedViews.Remove(view)
+                view.OnShutdown(New SyncStatus(Me))
+            Next
+        End Sub
+
         ''' <summary>Drops a tree node that left the tree, and its descendants, from the map.</summary>
         Private Sub Forget(tn As TreeNode)
             Dim node As ScopeNode = TryCast(tn.Tag, ScopeNode)
@@ -660,10 +672,7 @@ Namespace MmcHost
                 If TreeNodes.TryGetValue(node, mapped) AndAlso mapped Is tn AndAlso node.Parent Is Nothing Then
                     TreeNodes.Remove(node)
                     OpenedNodes.Remove(node)
-                    For Each view As FormView In CachedViews.FindAll(Function(v) v.ScopeNode Is node AndAlso v IsNot _CurrentView)
-                        CachedViews.Remove(view)
-                        view.OnShutdown(New SyncStatus(Me))
-                    Next
+                    CloseViewsHere(node)
                 End If
             End If
             For Each child As TreeNode In tn.Nodes
