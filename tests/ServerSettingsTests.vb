@@ -223,4 +223,34 @@ Public Class ServerSettingsTests
         Assert.Equal(5000, MailboxLimit("p17office", "carl"))
         Assert.Equal(5000, MailboxLimit("p17office", "dora"))
     End Sub
+    ' Sets one setting in the defaults grid and presses OK, as a user edits the cell.
+    Private Shared Function EditDefault(name As String, value As String, Optional seen As List(Of String) = Nothing) As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim grid = TryCast(ControlValues.FindControl(f, "SettingsView"), DataGridView)
+                   If grid Is Nothing Then Return False
+                   Dim row = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = name)
+                   If seen IsNot Nothing Then seen.Add(CStr(row.Cells(1).Value))
+                   If value IsNot Nothing Then row.Cells(1).Value = value
+                   CType(f.AcceptButton, Button).PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    <Fact>
+    Public Sub P02_PostofficeDefaultsAreStoredAndShownAgain()
+        Window.SelectNode("Messaging Manager", "Post Offices")
+        Console.OnDialog = EditDefault("Geo-Login-Mode", "2")
+        Try
+            Assert.True(Window.RunAction("Configure Postoffice Defaults..."))
+            Dim stored = IO.File.ReadAllLines(IO.Path.Combine(RegistryAccess.GetRegistryString(Root, "Configuration Directory", "", ""), "POSTOFFICE.DEF"))
+            Assert.Contains("Geo-Login-Mode=2", stored)
+
+            Dim seen As New List(Of String)
+            Console.OnDialog = EditDefault("Geo-Login-Mode", Nothing, seen)
+            Assert.True(Window.RunAction("Configure Postoffice Defaults..."))
+            Assert.Equal({"2"}, seen)
+        Finally
+            Console.OnDialog = Nothing
+        End Try
+    End Sub
 End Class
