@@ -202,22 +202,6 @@ Namespace CylaTiaAdministrationRecordsStore
             Return values
         End Function
 
-        ''' <summary>Sets one named value of an option file ("name TAB value" lines), keeping the others.</summary>
-        Friend Shared Sub WriteValue(ByVal path As String, ByVal name As String, ByVal value As String)
-            SyncLock Gate
-                Dim rows As List(Of String()) = ReadTable(path, 2)
-                Dim found As Boolean = False
-                For Each row As String() In rows
-                    If String.Equals(row(0), name, StringComparison.OrdinalIgnoreCase) Then
-                        row(1) = If(value, "")
-                        found = True
-                    End If
-                Next
-                If Not found Then rows.Add(New String() {name, If(value, "")})
-                WriteTable(path, rows)
-            End SyncLock
-        End Sub
-
     End Class
 
     ''' <summary>
