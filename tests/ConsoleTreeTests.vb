@@ -38,4 +38,25 @@ Public Class ConsoleTreeTests
         Visit(root, root.DisplayName, problems)
         Assert.True(problems.Count = 0, String.Join(Environment.NewLine, problems))
     End Sub
+    <Fact>
+    Public Sub AListSortsByAColumnClick()
+        Assert.NotNull(Window.WaitForNode(20000, "Servers", "localhost", "System", "Services Status"))
+        Window.SelectNode("Servers", "localhost", "System", "Services Status")
+        Assert.True(Window.WaitFor(Function() Window.GetResultItems().Length > 1))
+        Dim click = Sub()
+                        Window.Execute(Sub()
+                                           Dim list = CType(ControlValues.FindControl(Window.CurrentControl, "List"), ListView)
+                                           list.GetType().GetMethod("OnColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list, {New ColumnClickEventArgs(0)})
+                                       End Sub)
+                    End Sub
+        Dim names = Window.GetResultItems()
+        click()
+        Dim first = Window.GetResultItems()
+        click()
+        Dim second = Window.GetResultItems()
+        ' The list loads sorted on its first column, so the first click turns the order round and the second back.
+        Assert.Equal(names.OrderBy(Function(n) n, StringComparer.CurrentCultureIgnoreCase), second)
+        Assert.Equal(second.Reverse(), first)
+        Assert.Empty(Console.TakeDialogs())
+    End Sub
 End Class
