@@ -10,7 +10,18 @@ Option Explicit On
 Friend Class frm24XSMSConfig
 	Inherits System.Windows.Forms.Form
 	
-	Const DEVICE_KEY As String = "SOFTWARE\CylaTia\CylaTia\Connectors\SMS\Devices\24X"
+	' The gateway whose account this is; frmIntelliSMSConfig keeps the same fields for its own gateway.
+	Protected Overridable ReadOnly Property Gateway As String
+		Get
+			Return "24X"
+		End Get
+	End Property
+
+	Private ReadOnly Property DEVICE_KEY As String
+		Get
+			Return "SOFTWARE\CylaTia\CylaTia\Connectors\SMS\Devices\" & Gateway
+		End Get
+	End Property
 	
 	Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
 		Me.Close()
@@ -18,7 +29,7 @@ Friend Class frm24XSMSConfig
 	
 	Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
 		If String.IsNullOrEmpty(txtUsername.Text.Trim()) Then
-			MessageBox.Show("You must enter the username of your 24X account.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+			MessageBox.Show("You must enter the username of your " & Gateway & " account.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 			txtUsername.Focus()
 			Exit Sub
 		End If
@@ -30,6 +41,8 @@ Friend Class frm24XSMSConfig
 	End Sub
 	
 	Private Sub frm24XSMSConfig_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+		Me.Text = Gateway & " Gateway"
+		lblInfo.Text = "Enter the details of your " & Gateway & " account. Messages are sent through the " & Gateway & " gateway."
 		' Missing values read as empty, so a gateway that was never set up opens with empty boxes.
 		txtUsername.Text = RegistryAccess.GetRegistryString(DEVICE_KEY, "Username", "", "")
 		txtPassword.Text = RegistryAccess.GetRegistryString(DEVICE_KEY, "Password", "", "")

@@ -2,37 +2,15 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' Account details for the IntelliSMS SMS gateway, opened from ppgSMSGeneral when "IntelliSMS" is
-''' the chosen gateway. They are kept beside the active device setting, under
-''' Connectors\SMS\Devices\IntelliSMS ("Username", "Password", "Sender ID"), like the port that
-''' frmGenericSMSConfig keeps for a local device.
+''' Account details for the IntelliSMS SMS gateway, opened from ppgSMSGeneral when "IntelliSMS" is the
+''' chosen gateway: the 24X form's fields, kept under Connectors\SMS\Devices\IntelliSMS.
 ''' </summary>
 Friend Class frmIntelliSMSConfig
-	Inherits System.Windows.Forms.Form
-	
-	Const DEVICE_KEY As String = "SOFTWARE\CylaTia\CylaTia\Connectors\SMS\Devices\IntelliSMS"
-	
-	Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
-		Me.Close()
-	End Sub
-	
-	Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
-		If String.IsNullOrEmpty(txtUsername.Text.Trim()) Then
-			MessageBox.Show("You must enter the username of your IntelliSMS account.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-			txtUsername.Focus()
-			Exit Sub
-		End If
-		' Every value is written on OK, so clearing a box clears the stored value.
-		modRegistry.SetRegistryString(DEVICE_KEY, "Username", txtUsername.Text.Trim(), "")
-		modRegistry.SetRegistryString(DEVICE_KEY, "Password", txtPassword.Text, "")
-		modRegistry.SetRegistryString(DEVICE_KEY, "Sender ID", txtSender.Text.Trim(), "")
-		Me.Close()
-	End Sub
-	
-	Private Sub frmIntelliSMSConfig_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-		' Missing values read as empty, so a gateway that was never set up opens with empty boxes.
-		txtUsername.Text = RegistryAccess.GetRegistryString(DEVICE_KEY, "Username", "", "")
-		txtPassword.Text = RegistryAccess.GetRegistryString(DEVICE_KEY, "Password", "", "")
-		txtSender.Text = RegistryAccess.GetRegistryString(DEVICE_KEY, "Sender ID", "", "")
-	End Sub
+	Inherits frm24XSMSConfig
+
+	Protected Overrides ReadOnly Property Gateway As String
+		Get
+			Return "IntelliSMS"
+		End Get
+	End Property
 End Class
