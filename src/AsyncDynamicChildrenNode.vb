@@ -58,10 +58,12 @@ Public Class AsyncDynamicChildrenNode
                 ' add to lists that are half cleared.
                 Children.Clear()
                 ChildStatusNodes.Clear()
-                If ListView IsNot Nothing Then
-                    ListView.Clear()
-                End If
             End SyncLock
+            ' Clearing the list waits for the snap-in's thread, which takes the lock in
+            ' AddStatusNode, so it runs outside the lock.
+            If ListView IsNot Nothing Then
+                ListView.Clear()
+            End If
 
             If Progress Is Nothing Then
                 Progress = New Progress

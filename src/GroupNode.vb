@@ -123,8 +123,8 @@ Public Class GroupNode
         Try
             Dim FileName As String
             ' For example, ConfigurationDirectory D:\Cfg, post office Main and group Sales give
-            ' D:\Cfg\Postoffices\Main\GROUPS\Sales.TAB.
-            FileName = String.Format("{0}\Postoffices\{1}\GROUPS\{2}.TAB", ConfigurationDirectory.FullName, PostOfficeName, GroupName)
+            ' D:\Cfg\postoffices\Main\GROUPS\Sales.TAB.
+            FileName = String.Format("{0}\postoffices\{1}\GROUPS\{2}.TAB", ConfigurationDirectory.FullName, PostOfficeName, GroupName)
 
             ExportTabFile(FileName)
         Catch ex As Exception

@@ -45,6 +45,7 @@ Public Class GroupsNode
                     AddGroup(cpgGroup.Group)
                 End If
             End If
+            frmNewGroup.Dispose()
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
         End Try

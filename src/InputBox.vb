@@ -20,9 +20,10 @@ Public Class InputBox
     ''' False.
     ''' </summary>
     Shared Function GetInput(ByVal Title As String, ByVal Message As String, ByRef Input As String) As Boolean
-        Dim dlg As New InputBox(Title, Message, Input)
-        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then Input = dlg.Input
-        Return dlg.DialogResult = Windows.Forms.DialogResult.OK
+        Using dlg As New InputBox(Title, Message, Input)
+            If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then Input = dlg.Input
+            Return dlg.DialogResult = Windows.Forms.DialogResult.OK
+        End Using
     End Function
 
     Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click

@@ -30,7 +30,7 @@ Public Class ListMembersListView
 
         ' Captured before any deletion, so the loop and the count in the message refer to the
         ' selection as it was when Delete was chosen.
-        Dim selectedItems As ArrayList = SelectedItems
+        Dim selectedItems As ArrayList = Me.SelectedItems
 
         Dim confirmationMessage As String
 

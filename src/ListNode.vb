@@ -97,8 +97,8 @@ Public Class ListNode
     Public Shared Sub ExportMembers(ByVal PostOfficeName As String, ByVal ListName As String)
         Try
             ' For example, ConfigurationDirectory "C:\Config", post office "Sales" and list
-            ' "News" give "C:\Config\Postoffices\Sales\LISTS\News.TAB".
-            Dim FileName As String = String.Format("{0}\Postoffices\{1}\LISTS\{2}.TAB", CylaTia.CylaTiaConfiguration.ConfigurationDirectory.FullName, PostOfficeName, ListName)
+            ' "News" give "C:\Config\postoffices\Sales\LISTS\News.TAB".
+            Dim FileName As String = String.Format("{0}\postoffices\{1}\LISTS\{2}.TAB", CylaTia.CylaTiaConfiguration.ConfigurationDirectory.FullName, PostOfficeName, ListName)
             ExportTabFile(FileName)
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)

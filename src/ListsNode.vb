@@ -57,6 +57,7 @@ Public Class ListsNode
                     Me.ListsList.SelectItem(ppgList.List.ListName)
                 End If
             End If
+            NewListDlg.Dispose()
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
         End Try

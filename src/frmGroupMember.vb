@@ -145,6 +145,7 @@ Public Shared Function GetAddress(ByRef sPostoffice As String, ByRef sGroup As S
 
     bRefresh = [oF].mbRefresh
     GetAddress = [oF].msAddress
+    [oF].Dispose()
 
 End Function
 

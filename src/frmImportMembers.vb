@@ -45,6 +45,7 @@ Friend Class frmImportMembers
       Call LoadColumns()
       Call Preview()
     End If
+    oFile.Dispose()
 
   End Sub
 
@@ -207,5 +208,6 @@ Friend Class frmImportMembers
     myMemberImport.msPostoffice = sPostoffice
     myMemberImport.TargetList = TargetList
     myMemberImport.ShowDialog()
+    myMemberImport.Dispose()
   End Sub
 End Class

@@ -153,6 +153,7 @@ Friend Class frmMapping
             oFrm.ShowDialog()
 
             AddMapping = oFrm.msMapping
+            oFrm.Dispose()
 
         Catch exc As Exception
 

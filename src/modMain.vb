@@ -3078,6 +3078,7 @@ L0:
         If (dialog.ShowDialog() = Windows.Forms.DialogResult.OK) Then
             System.IO.File.Copy(FilePath, dialog.FileName, True)
         End If
+        dialog.Dispose()
     End Sub
 
 #Region "UTF-8 support for addresses"

@@ -43,6 +43,9 @@ Namespace MmcHost
         Private ReadOnly OpenedNodes As New HashSet(Of ScopeNode)
         Private _SelectedNode As ScopeNode
         Private _CurrentView As FormView
+        ' Form views kept while their node is not shown, as MMC caches up to ten (least recently used last out).
+        Private ReadOnly CachedViews As New List(Of FormView)
+        Private Const ViewCacheSize As Integer = 10
         Private _CurrentControl As Control
         Private SelectingByCode As Boolean
 
@@ -431,6 +434,10 @@ Namespace MmcHost
             If e.Cancel Then Return
             Try
                 ShutdownView()
+                For Each view As FormView In CachedViews.ToArray()
+                    CachedViews.Remove(view)
+                    view.OnShutdown(New SyncStatus(Me))
+                Next
             Catch ex As Exception
                 _LastError = ex
             End Try
@@ -552,7 +559,7 @@ Namespace MmcHost
                 ShutdownView()
                 _SelectedNode = Nothing
                 Dim sel As TreeNode = Tree.SelectedNode
-                If sel IsNot Nothing AndAlso TypeOf sel.Tag Is ScopeNode Then
+                If sel IsNot Nothing AndAlso TypeOf sel.Tag Is ScopeNode AndAlso (CType(sel.Tag, ScopeNode).Parent IsNot Nothing OrElse sel.Tag Is _SnapIn.RootNode) Then
                     Try
                         SelectScopeNode(CType(sel.Tag, ScopeNode))
                     Catch ex As Exception
@@ -653,6 +660,10 @@ Namespace MmcHost
                 If TreeNodes.TryGetValue(node, mapped) AndAlso mapped Is tn AndAlso node.Parent Is Nothing Then
                     TreeNodes.Remove(node)
                     OpenedNodes.Remove(node)
+                    For Each view As FormView In CachedViews.FindAll(Function(v) v.ScopeNode Is node AndAlso v IsNot _CurrentView)
+                        CachedViews.Remove(view)
+                        view.OnShutdown(New SyncStatus(Me))
+                    Next
                 End If
             End If
             For Each child As TreeNode In tn.Nodes
@@ -708,7 +719,8 @@ Namespace MmcHost
         Private Sub Tree_AfterSelect(sender As Object, e As TreeViewEventArgs)
             If SelectingByCode Then Return
             Dim node As ScopeNode = TryCast(e.Node.Tag, ScopeNode)
-            If node Is Nothing Then Return
+            ' A node the snap-in took out of the tree (the tree view selects another while it drops them) is not shown.
+            If node Is Nothing OrElse (node.Parent Is Nothing AndAlso node IsNot _SnapIn.RootNode) Then Return
             Try
                 SelectScopeNode(node)
             Catch ex As Exception
@@ -726,10 +738,10 @@ Namespace MmcHost
 
 #Region "Result pane"
 
-        ''' <summary>Selecting a node: the old view is shut down, the node opened (OnExpand the first time) and its view shown.</summary>
+        ''' <summary>Selecting a node: the old view is hidden (kept in the cache), the node opened (OnExpand the first time) and its view shown.</summary>
         Private Sub SelectScopeNode(node As ScopeNode)
             If node Is _SelectedNode AndAlso _CurrentControl IsNot Nothing Then Return
-            ShutdownView()
+            HideView()
             _SelectedNode = node
             ExpandNode(node)
             ShowView(node)
@@ -745,12 +757,27 @@ Namespace MmcHost
             If description Is Nothing Then Return
 
             If TypeOf description Is FormViewDescription AndAlso description.ViewType IsNot Nothing AndAlso GetType(FormView).IsAssignableFrom(description.ViewType) Then
+                Dim cached As FormView = CachedViews.Find(Function(v) v.ScopeNode Is node AndAlso v.GetType() Is description.ViewType)
+                If cached IsNot Nothing Then
+                    ' A cached view comes back as it was left, without a second OnInitialize.
+                    CachedViews.Remove(cached)
+                    CachedViews.Add(cached)
+                    _CurrentView = cached
+                    ShowResultControl(cached.Control)
+                    Return
+                End If
                 Dim formDescription As FormViewDescription = CType(description, FormViewDescription)
                 Dim view As FormView = CType(CreateInstance(description.ViewType), FormView)
                 Dim ctl As Control = CType(CreateInstance(formDescription.ControlType), Control)
                 view.Attach(node, _SnapIn, Me, ctl)
                 ctl.Dock = DockStyle.Fill
                 _CurrentView = view
+                CachedViews.Add(view)
+                If CachedViews.Count > ViewCacheSize Then
+                    Dim oldest As FormView = CachedViews(0)
+                    CachedViews.RemoveAt(0)
+                    oldest.OnShutdown(New SyncStatus(Me))
+                End If
                 ShowResultControl(ctl)
                 If TypeOf ctl Is IFormViewControl Then CType(ctl, IFormViewControl).Initialize(view)
                 RunWithStatus(Sub(status) view.OnInitialize(status))
@@ -782,11 +809,19 @@ Namespace MmcHost
         ''' </summary>
         Private Sub ShutdownView()
             Dim view As FormView = _CurrentView
+            HideView()
+            If view IsNot Nothing Then
+                CachedViews.Remove(view)
+                view.OnShutdown(New SyncStatus(Me))
+            End If
+        End Sub
+
+        ''' <summary>The view leaves the pane and stays cached (see ShowView).</summary>
+        Private Sub HideView()
             _CurrentView = Nothing
             _CurrentControl = Nothing
             ResultPane.Controls.Clear()
             ResultHeader.Text = String.Empty
-            If view IsNot Nothing Then view.OnShutdown(New SyncStatus(Me))
         End Sub
 
         Private Shared Function MakeHtmlPane(description As HtmlViewDescription) As Control

@@ -67,7 +67,8 @@ Namespace MmcHost
         ''' </summary>
         Public Sub SetValue(control As Control, value As Object)
             If TypeOf control Is CheckBox Then
-                CType(control, CheckBox).Checked = CBool(value)
+                ' Through CheckState, as a click goes: Mono's Checked setter raises no CheckStateChanged.
+                CType(control, CheckBox).CheckState = If(CBool(value), CheckState.Checked, CheckState.Unchecked)
             ElseIf TypeOf control Is RadioButton Then
                 CType(control, RadioButton).Checked = CBool(value)
             ElseIf TypeOf control Is NumericUpDown Then
