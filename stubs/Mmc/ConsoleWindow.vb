@@ -559,7 +559,7 @@ Namespace MmcHost
                 ShutdownView()
                 _SelectedNode = Nothing
                 Dim sel As TreeNode = Tree.SelectedNode
-                If sel IsNot Nothing AndAlso TypeOf sel.Tag Is ScopeNode Then
+                If sel IsNot Nothing AndAlso TypeOf sel.Tag Is ScopeNode AndAlso (CType(sel.Tag, ScopeNode).Parent IsNot Nothing OrElse sel.Tag Is _SnapIn.RootNode) Then
                     Try
                         SelectScopeNode(CType(sel.Tag, ScopeNode))
                     Catch ex As Exception
@@ -728,7 +728,8 @@ Namespace MmcHost
         Private Sub Tree_AfterSelect(sender As Object, e As TreeViewEventArgs)
             If SelectingByCode Then Return
             Dim node As ScopeNode = TryCast(e.Node.Tag, ScopeNode)
-            If node Is Nothing Then Return
+            ' A node the snap-in took out of the tree (the tree view selects another while it drops them) is not shown.
+            If node Is Nothing OrElse (node.Parent Is Nothing AndAlso node IsNot _SnapIn.RootNode) Then Return
             Try
                 SelectScopeNode(node)
             Catch ex As Exception
