@@ -81,6 +81,8 @@ Module CylaTiaServerSetup
                 ' Folders of the server (modConfig, CylaTiaConfiguration); a non-empty Bad Mail Directory
                 ' is what modLicense.ServerComponentIsInstalled takes for an installed server.
                 SetString(oServer, "Data Directory", sData)
+                ' The programs' folder (modLibrary.GetApplicationDirectory): the web applications' NET<name> folders.
+                SetString(oServer, "Application Directory", sData)
                 SetString(oServer, "Configuration Directory", Folder(sRoot, "Config"))
                 SetString(oServer, "Mail Root", sMailRoot)
                 SetString(oServer, "Bad Mail Directory", Folder(sRoot, "BadMail"))

@@ -24,7 +24,7 @@ Namespace MmcHost
         Private Destroyed As Boolean
         Private ClosingFromWindow As Boolean
 
-        ''' <summary>Sets each page's ParentSheet, builds the tabs, then initialises the pages and activates the first.</summary>
+        ''' <summary>Sets each page's ParentSheet and initialises it, builds the tabs, then activates the first page.</summary>
         Friend Sub New(title As String, pages As PropertyPage())
             Me.Pages = pages
             _Sheet = New PropertySheet(Me)
@@ -38,6 +38,9 @@ Namespace MmcHost
             Dim pageSize As New Size(300, 200)
             For Each page As PropertyPage In pages
                 page.SetParentSheet(_Sheet)
+                ' MMC initialises a page while its control sits in a native page window (no managed
+                ' parent, so the control counts as visible); it joins its tab afterwards.
+                page.OnInitialize()
                 Dim tab As New TabPage(page.Title)
                 Dim ctl As Control = page.Control
                 If ctl IsNot Nothing Then
@@ -67,9 +70,6 @@ Namespace MmcHost
             AddHandler Tabs.Selecting, AddressOf Tabs_Selecting
             AddHandler Tabs.Selected, AddressOf Tabs_Selected
 
-            For Each page As PropertyPage In pages
-                page.OnInitialize()
-            Next
             If pages.Length > 0 Then
                 ActiveIndex = 0
                 pages(0).OnSetActive()
