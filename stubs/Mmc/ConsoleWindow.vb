@@ -559,7 +559,7 @@ Namespace MmcHost
                 ShutdownView()
                 _SelectedNode = Nothing
                 Dim sel As TreeNode = Tree.SelectedNode
-                If sel IsNot Nothing AndAlso TypeOf sel.Tag Is ScopeNode Then
+                If sel IsNot Nothing AndAlso TypeOf sel.Tag Is ScopeNode AndAlso (CType(sel.Tag, ScopeNode).Parent IsNot Nothing OrElse sel.Tag Is _SnapIn.RootNode) Then
                     Try
                         SelectScopeNode(CType(sel.Tag, ScopeNode))
                     Catch ex As Exception
@@ -652,6 +652,18 @@ Namespace MmcHost
             If wanted.Count > 0 AndAlso OpenedNodes.Contains(node) AndAlso Not tn.IsExpanded AndAlso tn.TreeView IsNot Nothing Then tn.Expand()
         End Sub
 
+        ''' <summary>Closes the views kept for a node that is not shown, as closing its window does in MMC: the next selection makes a new view.</summary>
+        Public Sub CloseViews(node As ScopeNode)
+            Execute(Sub() CloseViewsHere(node))
+        End Sub
+
+        Private Sub CloseViewsHere(node As ScopeNode)
+            For Each view As FormView In CachedViews.FindAll(Function(v) v.ScopeNode Is node AndAlso v IsNot _CurrentView)
+                CachedViews.Remove(view)
+                view.OnShutdown(New SyncStatus(Me))
+            Next
+        End Sub
+
         ''' <summary>Drops a tree node that left the tree, and its descendants, from the map.</summary>
         Private Sub Forget(tn As TreeNode)
             Dim node As ScopeNode = TryCast(tn.Tag, ScopeNode)
@@ -660,10 +672,7 @@ Namespace MmcHost
                 If TreeNodes.TryGetValue(node, mapped) AndAlso mapped Is tn AndAlso node.Parent Is Nothing Then
                     TreeNodes.Remove(node)
                     OpenedNodes.Remove(node)
-                    For Each view As FormView In CachedViews.FindAll(Function(v) v.ScopeNode Is node AndAlso v IsNot _CurrentView)
-                        CachedViews.Remove(view)
-                        view.OnShutdown(New SyncStatus(Me))
-                    Next
+                    CloseViewsHere(node)
                 End If
             End If
             For Each child As TreeNode In tn.Nodes
@@ -719,7 +728,8 @@ Namespace MmcHost
         Private Sub Tree_AfterSelect(sender As Object, e As TreeViewEventArgs)
             If SelectingByCode Then Return
             Dim node As ScopeNode = TryCast(e.Node.Tag, ScopeNode)
-            If node Is Nothing Then Return
+            ' A node the snap-in took out of the tree (the tree view selects another while it drops them) is not shown.
+            If node Is Nothing OrElse (node.Parent Is Nothing AndAlso node IsNot _SnapIn.RootNode) Then Return
             Try
                 SelectScopeNode(node)
             Catch ex As Exception
