@@ -84,9 +84,9 @@ Friend Class ppgDomainBlacklist
 
                 .Account = msAccount
                 .BannedDomainName = ""
-                ' Apply rewrites the whole list. Every entry for this domain is removed first,
-                ' then each listed domain is added back.
-                .Status = -1
+                ' Apply rewrites the whole list. Every blacklist entry (status 1) for this domain is
+                ' removed first, then each listed domain is added back; restriction entries stay.
+                .Status = 1
                 .TargetDomainName = msDomain
                 .RemoveBlacklist()
 

@@ -407,6 +407,10 @@ Public Class DomainMailboxTests
 
     <Fact>
     Public Sub D03_DomainBlacklistIsStoredAndShownAgain()
+        ' A domain this one may send to (a restriction entry of the same store), which the blacklist leaves alone.
+        Using allowed As New DomainBlacklist With {.Account = PO, .TargetDomainName = "dm-one.test", .BannedDomainName = "friend.example", .Status = BlacklistStatus.ALLOWED}
+            allowed.AddBlacklist()
+        End Using
         ShowList("Domains", "dm-one.test")
         Dim sheet = OpenSheet("dm-one.test", "Blacklist")
         ' A name that is no domain is refused and the dialog stays open for a good one.
@@ -442,6 +446,10 @@ Public Class DomainMailboxTests
             End If
         End Using
         Assert.Equal({"spam-one.example", "spam-two.example"}, banned.ToArray())
+        Using allowed As New DomainBlacklist With {.Account = PO, .TargetDomainName = "dm-one.test", .BannedDomainName = "friend.example"}
+            Assert.Equal(1, allowed.GetBlacklist())
+            Assert.Equal(BlacklistStatus.ALLOWED, allowed.Status)
+        End Using
 
         sheet = OpenSheet("dm-one.test", "Blacklist")
         Assert.Equal({"spam-one.example", "spam-two.example"}, ListItems(sheet, "lstDomains"))
