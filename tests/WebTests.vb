@@ -139,8 +139,8 @@ Public Class WebTests
         Return Not dialogs.Any(Function(d) d.StartsWith("ExceptionReport") OrElse d.Contains("Error"))
     End Function
 
-    ' New Host Header... on a service node: host name, IP, port and, for WebMail, the second base listed
-    ' with its second skin, a postoffice and a language. Returns the base chosen ("" when none).
+    ' New Host Header... on a service node: host name, IP, port, the second base listed with its second skin,
+    ' a language and (WebMail) a postoffice. Returns the base chosen.
     Private Function AddHostHeader(service As String, host As String, ip As String, port As String, Optional postoffice As String = Nothing) As String
         SelectService(service)
         Dim chosen As String = ""
@@ -149,13 +149,12 @@ Public Class WebTests
                 SetIn(f, "txtHostName", host)
                 SetIn(f, "cboIPAddress", ip)
                 SetIn(f, "txtPort", port)
+                ' The first base listed is stored as none (the default), so the second is chosen.
                 Dim bases = CType(ControlValues.FindControl(f, "cboBase"), ComboBox)
-                If bases.Items.Count > 1 Then
-                    chosen = CStr(bases.Items(1))
-                    bases.SelectedIndex = 1
-                    SetIn(f, "cboSkin", If(chosen = "WebClassic", "Green", "Light"))
-                    SetIn(f, "cboLanguage", "Deutsch")
-                End If
+                chosen = CStr(bases.Items(1))
+                bases.SelectedIndex = 1
+                SetIn(f, "cboSkin", If(chosen = "WebClassic", "Green", "Light"))
+                SetIn(f, "cboLanguage", "Deutsch")
                 If postoffice IsNot Nothing Then SetIn(f, "cboPostoffice", postoffice)
                 Click(f, "OKButton")
             End Sub)))
@@ -186,7 +185,7 @@ Public Class WebTests
         Assert.Equal("127.0.0.1", sheet.GetValue("cboIPAddress"))
         Assert.Equal("w01office", sheet.GetValue("cboPostoffice"))
         Assert.Equal("Deutsch", sheet.GetValue("cboLanguage"))
-        If base <> "" Then Assert.Equal(base, sheet.GetValue("cboBase"))
+        Assert.Equal(base, sheet.GetValue("cboBase"))
         sheet.PressCancel()
     End Sub
 
