@@ -10,8 +10,7 @@ Imports CylaTia.Administration
 Namespace CylaTiaAdministrationServicesStore
 
     Friend NotInheritable Class ServicesStore
-
-        Friend Const ServerKey As String = "SOFTWARE\CylaTia\CylaTia"
+        Inherits TableStore
 
         ' One lock for every read-modify-write of a store file in this process.
         Friend Shared ReadOnly Gate As New Object
@@ -19,30 +18,10 @@ Namespace CylaTiaAdministrationServicesStore
         Private Sub New()
         End Sub
 
-        ''' <summary>True when host names this machine ("" or Nothing = local).</summary>
-        Friend Shared Function IsLocal(ByVal host As String) As Boolean
-            Return Not RegistryAccess.HostIsRemote(If(host, ""))
-        End Function
-
         ''' <summary>The configuration directory of host, or "" when it has none or is remote.</summary>
         Friend Shared Function ConfigDirectory(ByVal host As String) As String
             If Not IsLocal(host) Then Return ""
             Return RegistryAccess.GetRegistryString(ServerKey, "Configuration Directory", "", "").Trim()
-        End Function
-
-        ''' <summary>
-        ''' The child called name of parent. An existing child whose name differs only in case is used,
-        ''' as on Windows; otherwise the path of a new child.
-        ''' </summary>
-        Friend Shared Function Child(ByVal parent As String, ByVal name As String) As String
-            Dim path As String = System.IO.Path.Combine(parent, name)
-            If System.IO.Directory.Exists(path) OrElse File.Exists(path) Then Return path
-            If System.IO.Directory.Exists(parent) Then
-                For Each entry As String In System.IO.Directory.GetFileSystemEntries(parent)
-                    If String.Equals(System.IO.Path.GetFileName(entry), name, StringComparison.OrdinalIgnoreCase) Then Return entry
-                Next
-            End If
-            Return path
         End Function
 
         ''' <summary>A file or folder of host's configuration directory; "" when there is none.</summary>
@@ -68,102 +47,6 @@ Namespace CylaTiaAdministrationServicesStore
             Return ConfigPath(host, "filters")
         End Function
 
-        Friend Shared Function Encode(ByVal value As String) As String
-            If value Is Nothing Then Return ""
-            Return value.Replace("%", "%25").Replace(vbTab, "%09").Replace(vbCr, "%0D").Replace(vbLf, "%0A")
-        End Function
-
-        Friend Shared Function Decode(ByVal value As String) As String
-            If value.IndexOf("%"c) < 0 Then Return value
-            Return value.Replace("%09", vbTab).Replace("%0D", vbCr).Replace("%0A", vbLf).Replace("%25", "%")
-        End Function
-
-        ''' <summary>The rows of a store file, each padded to width fields; none when it does not exist.</summary>
-        Friend Shared Function ReadTable(ByVal path As String, ByVal width As Integer) As List(Of String())
-            Dim rows As New List(Of String())
-            If String.IsNullOrEmpty(path) OrElse Not File.Exists(path) Then Return rows
-            For Each line As String In File.ReadAllLines(path, Encoding.UTF8)
-                If line.Length = 0 Then Continue For
-                Dim parts() As String = line.Split(ControlChars.Tab)
-                Dim row(Math.Max(width, parts.Length) - 1) As String
-                For i As Integer = 0 To row.Length - 1
-                    row(i) = If(i < parts.Length, Decode(parts(i)), "")
-                Next
-                rows.Add(row)
-            Next
-            Return rows
-        End Function
-
-        ''' <summary>Rewrites a store file with rows (its folder is created when missing).</summary>
-        Friend Shared Sub WriteTable(ByVal path As String, ByVal rows As IEnumerable(Of String()))
-            Dim folder As String = System.IO.Path.GetDirectoryName(path)
-            If Not System.IO.Directory.Exists(folder) Then System.IO.Directory.CreateDirectory(folder)
-            Dim text As New StringBuilder
-            For Each row As String() In rows
-                Dim fields(row.Length - 1) As String
-                For i As Integer = 0 To row.Length - 1
-                    fields(i) = Encode(row(i))
-                Next
-                text.Append(String.Join(vbTab, fields)).Append(vbCrLf)
-            Next
-            File.WriteAllText(path, text.ToString(), New UTF8Encoding(False))
-        End Sub
-
-        ''' <summary>String criterion: "" (or Nothing) matches anything, otherwise equal ignoring case.</summary>
-        Friend Shared Function Same(ByVal criterion As String, ByVal value As String) As Boolean
-            If String.IsNullOrEmpty(criterion) Then Return True
-            Return String.Equals(criterion, value, StringComparison.OrdinalIgnoreCase)
-        End Function
-
-        ''' <summary>Numeric criterion: -1 matches anything, otherwise equal.</summary>
-        Friend Shared Function SameNumber(ByVal criterion As Long, ByVal value As String) As Boolean
-            If criterion = -1 Then Return True
-            Return criterion = ToNumber(value)
-        End Function
-
-        Friend Shared Function ToNumber(ByVal value As String) As Long
-            Dim result As Long
-            If Long.TryParse(value, result) Then Return result
-            Return 0
-        End Function
-
-        ''' <summary>A numeric field to store: -1 (unset, "any") becomes the given default.</summary>
-        Friend Shared Function Stored(ByVal value As Long, ByVal unsetDefault As Long) As String
-            If value = -1 Then Return CStr(unsetDefault)
-            Return CStr(value)
-        End Function
-
-    End Class
-
-    ''' <summary>
-    ''' The position of a find-first/find-next enumeration: the rows read at find-first and the index of the
-    ''' next row to look at. Each find-next filters with the fields current at that call.
-    ''' </summary>
-    Friend NotInheritable Class FindCursor
-        Private ReadOnly mRows As List(Of String())
-        Private mPosition As Integer
-
-        Friend Sub New(ByVal rows As List(Of String()))
-            mRows = rows
-            mPosition = 0
-        End Sub
-
-        ''' <summary>The 1-based position of the row last looked at.</summary>
-        Friend ReadOnly Property Position As Integer
-            Get
-                Return mPosition
-            End Get
-        End Property
-
-        ''' <summary>The next row accepted by matches, or Nothing when there is none.</summary>
-        Friend Function NextMatch(ByVal matches As Func(Of String(), Boolean)) As String()
-            While mPosition < mRows.Count
-                Dim row As String() = mRows(mPosition)
-                mPosition += 1
-                If matches(row) Then Return row
-            End While
-            Return Nothing
-        End Function
     End Class
 
 End Namespace
