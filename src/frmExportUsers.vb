@@ -71,7 +71,7 @@ Friend Class frmExportUsers
                         .Limit = -1
                         .RedirectAddress = ""
                         .RedirectStatus = -1
-                        If lstFields.GetItemChecked(5) Then
+                        If lstFields.GetItemChecked(7) Then
                             .Size = -1
                         Else
                             .Size = -4
@@ -130,7 +130,7 @@ Friend Class frmExportUsers
                                 .Limit = -1
                                 .RedirectAddress = ""
                                 .RedirectStatus = -1
-                                If lstFields.GetItemChecked(5) Then
+                                If lstFields.GetItemChecked(7) Then
                                     .Size = -1
                                 Else
                                     .Size = -4

@@ -350,7 +350,14 @@ Public Class PostofficeTests
         sheet = OpenPage("General")
         Assert.Equal("CORP", sheet.GetValue("txtWindowsDomainName"))
         Assert.Equal(True, sheet.GetValue("chkAutoCreate"))
-        sheet.PressCancel()
+        ' The LDAP search settings alone are edited.
+        sheet.SetValue("txtSearchFilter", "(uid=%s)")
+        sheet.SetValue("txtSearchUserDN", "cn=search,dc=pages,dc=test")
+        sheet.SetValue("txtSearchUserPassword", "Search-8")
+        Assert.True(sheet.PressOK())
+        Assert.Equal("(uid=%s)", PostofficeOption("poPagesA", "LDAPFilter"))
+        Assert.Equal("cn=search,dc=pages,dc=test", PostofficeOption("poPagesA", "LDAPSearchUserDN"))
+        Assert.Equal("Search-8", PostofficeOption("poPagesA", "LDAPSearchUserPassword"))
         Assert.Empty(Console.TakeDialogs())
     End Sub
 
@@ -413,20 +420,20 @@ Public Class PostofficeTests
         Assert.Empty(CreatePostoffice("poExportOther", "Secret-14"))
         CreateMailbox("poExport", "dave", "Pass-31")
         CreateMailbox("poExport", "erin", "Pass-32")
-        File.WriteAllText(Path.Combine(Inbox("poExport", "dave"), "1.MAI"), "x")
+        File.WriteAllText(Path.Combine(Inbox("poExport", "dave"), "1.MAI"), New String("x"c, 2048))
         Dim target = Path.Combine(Path.GetTempPath(), "poExport-" & Guid.NewGuid().ToString("N") & ".csv")
         SelectPostoffice("poExport")
         Dim seen = RunAction("Export Users...",
                              Function(f)
                                  If f.GetType().Name <> "frmExportUsers" Then Return False
                                  Dim fields = CType(ControlValues.FindControl(f, "lstFields"), CheckedListBox)
-                                 For Each i In {1, 5, 8}
+                                 For Each i In {1, 7, 8}
                                      fields.SetItemChecked(i, True)
                                  Next
                                  Return Fill(f, "cmdExport", "txtFile", target, "rdoComma", True)
                              End Function)
         Assert.True(Boxes(seen).Contains("Users exported"), Boxes(seen))
-        Assert.Equal({"dave@poExport,-1,1", "erin@poExport,-1,0", "postmaster@poExport,-1,0"},
+        Assert.Equal({"dave@poExport,2,1", "erin@poExport,0,0", "postmaster@poExport,0,0"},
                      File.ReadAllLines(target).OrderBy(Function(l) l).ToArray())
     End Sub
 
