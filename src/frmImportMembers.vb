@@ -176,9 +176,8 @@ Friend Class frmImportMembers
 
       cboEmail.Items.Clear()
       cboPassword.Items.Clear()
-      ' Split with a character array breaks on any one of those characters, not on the whole
-      ' sequence.
-      asItems = sString.Split(msDelimiter.ToCharArray)
+      ' Split on the whole delimiter, as the preview and the import do.
+      asItems = sString.Split(New String() {msDelimiter}, StringSplitOptions.None)
       lCount = 1
 
       For Each sItem In asItems

@@ -141,16 +141,19 @@ Public Class GroupListDirectoryTests
         Return Lines(ConfigFile("postoffices", GroupPO, "GROUPS.TAB")).FirstOrDefault(Function(l) l.StartsWith(name & vbTab))
     End Function
 
-    ''' <summary>Imports the e-mail column of a comma-separated file (first line a header) through frmImportMembers.</summary>
+    ''' <summary>Imports the e-mail column of a comma-separated file with quoted fields (first line a header) through frmImportMembers.</summary>
     Private Function ImportMembers(file As String, onSelection As Boolean) As String()
         Console.OnDialog = Function(f)
                                If f.GetType().Name = "frmImportMembers" Then
                                    Return Later(f, Sub(d)
-                                                       SetValue(d, "cboQualifier", "none")
-                                                       Press(d, "cmdFile")
-                                                       SetValue(d, "chkIgnoreFirst", True)
-                                                       SetValue(d, "cboEmail", "2: mail")
-                                                       Press(d, "cmdImport")
+                                                       Try
+                                                           Press(d, "cmdFile")
+                                                           SetValue(d, "chkIgnoreFirst", True)
+                                                           SetValue(d, "cboEmail", "2: mail")
+                                                           Press(d, "cmdImport")
+                                                       Finally
+                                                           If d.Visible Then d.Close() ' a column not offered
+                                                       End Try
                                                    End Sub)
                                End If
                                Return f.Text = "Open" AndAlso AnswerFileDialog(f, file)
@@ -292,7 +295,7 @@ Public Class GroupListDirectoryTests
     Public Sub G04_MembersAreImportedAndExported()
         NewGroup("g04group", "g04group")
         SelectUnder(GroupPO, GroupDomain, "Groups", "g04group")
-        Dim source = TempFile("g04.csv", "name,mail", "Carl,carl@far17.test", "Dora,dora@far17.test")
+        Dim source = TempFile("g04.csv", """name"",""mail"",""id""", """Carl"",""carl@far17.test"",""1""", """Dora"",""dora@far17.test"",""2""")
         AssertNoErrors(ImportMembers(source, False))
 
         Dim expected = {"[SMTP:carl@far17.test]", "[SMTP:dora@far17.test]"}
@@ -519,7 +522,7 @@ Public Class GroupListDirectoryTests
     Public Sub LS04_MembersAreImportedAndExported()
         NewList("ls04list")
         SelectUnder(ListPO, ListDomain, "Lists", "ls04list")
-        Dim source = TempFile("ls04.csv", "name,mail", "Gus,gus@far17.test", "Hana,hana@far17.test", "Self,ls04list@" & ListDomain, "Bad,nobody")
+        Dim source = TempFile("ls04.csv", """name"",""mail"",""id""", """Gus"",""gus@far17.test"",""1""", """Hana"",""hana@far17.test"",""2""", """Self"",""ls04list@" & ListDomain & """,""3""", """Bad"",""nobody"",""4""")
         Dim dialogs = ImportMembers(source, False)
         AssertNoErrors(dialogs)
         Assert.Contains(dialogs, Function(d) d.StartsWith("MessageBoxForm: Error"))
