@@ -3026,8 +3026,8 @@ L0:
                     'Remove lock status for new email
                     ResetMessage(pathD, 1)
                 End If
+                bResult = True
             End If
-            bResult = True
         Catch ex As Exception
             bResult = False
         End Try

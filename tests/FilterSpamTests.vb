@@ -207,8 +207,10 @@ Public Class FilterSpamTests
         Dim quarantine = Folder("Quarantine Directory")
         WriteMessage(quarantine, "q02a.mai", "q02-a@sender.example", "q02-a@rcpt.example", "Q02 first")
         WriteMessage(quarantine, "q02b.mai", "q02-b@sender.example", "q02-b@rcpt.example", "Q02 second")
+        WriteMessage(quarantine, "q02c.mai", "q02-c@sender.example", "q02-c@rcpt.example", "Q02 without body")
+        File.Delete(Path.Combine(quarantine, "Messages", "q02c.mai"))
         Reselect("Messaging Manager", "Quarantine")
-        WaitForItems("q02a.mai", "q02b.mai")
+        WaitForItems("q02a.mai", "q02b.mai", "q02c.mai")
 
         AnswerDelivery(True)
         Assert.True(Window.RunAction("Deliver All Messages..."))
@@ -217,7 +219,10 @@ Public Class FilterSpamTests
             Assert.Contains("Status=UnDelivered", File.ReadAllLines(Path.Combine(SmtpInbound(), name)))
             Assert.DoesNotContain("X-MEFilter", File.ReadAllText(Path.Combine(SmtpInbound(), "Messages", name)))
         Next
-        Assert.DoesNotContain(Window.GetResultItems(), Function(i) i.StartsWith("q02"))
+        ' A message whose body is missing is not delivered: it stays in Quarantine and in the list.
+        Assert.True(File.Exists(Path.Combine(quarantine, "q02c.mai")))
+        Assert.Contains(Console.TakeDialogs(), Function(d) d.Contains("Failed to deliver 1 of the quarantined messages."))
+        Assert.Equal({"q02c.mai"}, Window.GetResultItems().Where(Function(i) i.StartsWith("q02")).ToArray())
         AssertNoErrors()
     End Sub
 
