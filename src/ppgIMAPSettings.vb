@@ -97,13 +97,11 @@ Friend Class ppgIMAPSettings
             If pnUploadSize.Visible Then
                 Dim intUploadSize As Integer = 0
 
-                ' A non-numeric or out-of-range size resets the box to 0 and returns without
-                ' saving it or the Enforce quota setting. Settings written above this point stay
-                ' saved.
+                ' A non-numeric or out-of-range size resets the box to 0 and is not saved; the
+                ' settings after it are still written.
                 If Not Integer.TryParse(txtUploadSize.Text, intUploadSize) Then
                     txtUploadSize.Text = CStr(0)
                     Dirty = True
-                    Return
                 Else
                     modRegistry.SetRegistryLong(IMAP_RegRoot, "APPEND Max Message Size", intUploadSize, msHost)
 

@@ -233,7 +233,7 @@ Public Class OtherServicesTests
         Assert.True(sheet.PressApply())
         Assert.Equal("0", sheet.GetValue("txtUploadSize"))
         Assert.Equal(5242880, RegLong(Key, "APPEND Max Message Size"))
-        Assert.Equal(1, RegLong(Key, "Enforce quota"))
+        Assert.Equal(0, RegLong(Key, "Enforce quota"))
         sheet.PressCancel()
         AssertNoExceptionReport()
     End Sub
