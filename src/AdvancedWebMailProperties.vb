@@ -57,7 +57,7 @@ Public Class AdvancedWebMailProperties
 
             SettingControls.WriteCheckbox(chkwebmailSMS, "webmailSMS", Nothing)
 
-            If chkwebmailSignUp.Visible Then
+            If CylaTia.Administration.modConfig.GetProductVersion("") >= 10 Then
                 SettingControls.WriteCheckbox(chkwebmailSignUp, "sysSignUpStatus", Nothing)
             End If
 

@@ -9,6 +9,7 @@ Friend Class ppgOutbound
 
     Private mbServiceRestartNeeded As Boolean
     Private msHost As String
+    Private mbTLSAllowed As Boolean
 
     Private Sub cboIP_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboIP.SelectedIndexChanged
         Dirty = True
@@ -127,6 +128,7 @@ Friend Class ppgOutbound
             bAllowed = True
         End If
 
+        mbTLSAllowed = bAllowed
         If bAllowed Then
             frTLS.Visible = True
             chkTLS.Checked = modConfig.GetOutboundTLS(msHost) = 1
@@ -174,7 +176,7 @@ Friend Class ppgOutbound
 
             ' TLS is written only when its frame is shown, so a hidden setting keeps its stored
             ' value.
-            If frTLS.Visible Then
+            If mbTLSAllowed Then
                 modConfig.SetOutboundTLS(CInt(IIf(chkTLS.Checked, 1, 0)), msHost)
             End If
             ' Edits to thread count, timeout and poll interval mark the page dirty but don't set

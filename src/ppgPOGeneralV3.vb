@@ -305,7 +305,7 @@ Friend Class ppgPOGeneralV3
     End Sub
 
 
-    Private Sub txtLDAPDN_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLDAPDN.TextChanged
+    Private Sub txtLDAPDN_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLDAPDN.TextChanged, txtSearchFilter.TextChanged, txtSearchUserDN.TextChanged, txtSearchUserPassword.TextChanged
         Dirty = True
     End Sub
 

@@ -226,7 +226,7 @@ Friend Class ppgSecurityv2
 
             ' The per-hour limit is written only when its controls are shown, which needs product
             ' version 5 or later.
-            If chkLimitRecipientsPerHour.Visible Then
+            If modConfig.GetCylaTiaProductVersion(msHost) >= 5 Then
                 modConfig.SetRecipientLimitPerHourEnabled(IIf(Me.chkLimitRecipientsPerHour.Checked, 1, 0), msHost)
                 modConfig.SetRecipientLimitPerHour(Me.txtRecipientsPerHourLimit.Text, msHost)
             End If

@@ -155,12 +155,12 @@ Friend Class ppgWhitelist
 				SetRegistryLong(sRK, Value, 0, msHost)
 			Next
 
-			' Visibility reflects the product version checks in Initialise, so older servers never
-			' receive settings they do not support.
-			If frOutboundWhitelist.Visible = True Then
+			' The product version checks of Initialise, so older servers never receive settings they
+			' do not support.
+			If GetCylaTiaProductVersion(msHost) >= 3 Then
 				SetOutboundWhiteListEnabled(IIf(chkOutboundWhitelist.Checked, 1, 0), msHost)
 			End If
-			If grpWhitelistAuthorizedRecipients.Visible Then
+			If GetCylaTiaProductVersion(msHost) >= 11 Then
 				Me.ApplyWhitelistAuthorizedRecipientValues()
 			End If
 

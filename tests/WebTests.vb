@@ -487,6 +487,8 @@ Public Class WebTests
         Assert.True(sheet.SelectPage(Array.IndexOf(Titles(sheet), "Advanced")))
         sheet.SetValue("RequestContentLengthLimitInput", 50)
         sheet.SetValue("cboServiceScreen", "Disabled")
+        sheet.SetValue("chkwebmailSignUp", True)
+        Assert.True(sheet.SelectPage(0))
         Assert.True(sheet.PressOK())
         Dim dialogs = Console.TakeDialogs()
         Assert.True(NoErrors(dialogs), String.Join(" | ", dialogs))
@@ -498,6 +500,7 @@ Public Class WebTests
         Assert.Equal(1, RegistryAccess.GetRegistryLong(WebMailOptions, "Logging Status", -1, ""))
         Assert.Equal("1,4", RegistryAccess.GetRegistryString(WebMailOptions, "Log Events", "", ""))
         Assert.Equal(0, RegistryAccess.GetRegistryLong(WebMailOptions, "Services", -1, ""))
+        Assert.Equal(1, RegistryAccess.GetRegistryLong(WebMailOptions, "SignUp Status", -1, ""))
         Assert.Equal(CStr(50 * 1024 * 1024), App("CylaTia WebMail", "/")(5))
 
         sheet = OpenPage("WebMail", "General")
