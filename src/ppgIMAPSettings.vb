@@ -90,11 +90,11 @@ Friend Class ppgIMAPSettings
 
             ' The checkbox is hidden for version 9 or lower and for the MEES edition. In that case
             ' the stored QUOTA setting is left as it is.
-            If chkQuotas.Visible Then
+            If mVersion > 9 AndAlso Not CylaTia.Administration.modLicense.GetCylaTiaEdition(msHost) = CylaTia.CylaTiaEdition.MEES Then
                 CylaTia.Administration.modConfig.SetIMAPExtensionEnabled("QUOTA", chkQuotas.Checked)
             End If
 
-            If pnUploadSize.Visible Then
+            If mVersion >= 11 Then
                 Dim intUploadSize As Integer = 0
 
                 ' A non-numeric or out-of-range size resets the box to 0 and is not saved; the

@@ -239,9 +239,9 @@ Friend Class ppgPOGeneralV3
                     .Value = IIf(chkForceNT.Checked, "1", "0")
                     .SetOption()
 
-                    ' Search settings are written only while their panel is shown. When it is
-                    ' hidden, the stored values are left as they were.
-                    If panelLDAPExtra.Visible Then
+                    ' Search settings are written only where Initialise shows their panel. Elsewhere
+                    ' the stored values are left as they were.
+                    If modLicense.GetInstalledProductVersion() >= 11 Or RegistryAccess.GetRegistryLong("SOFTWARE\cylatia\cylatia\providers\authentication", "LDAP Search", 0, "") = 1 Then
                         .ValueName = "LDAPFilter"
                         .Value = txtSearchFilter.Text
                         .SetOption()

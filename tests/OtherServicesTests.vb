@@ -214,6 +214,8 @@ Public Class OtherServicesTests
         sheet.SetValue("chkXLIST", True)
         sheet.SetValue("chkEnforceQuotas", True)
         sheet.SetValue("txtUploadSize", "5242880")
+        sheet.SetValue("chkQuotas", True)
+        Assert.True(sheet.SelectPage(0)) ' OK from the General page
         Assert.True(sheet.PressOK())
         Const Key = "SOFTWARE\CylaTia\CylaTia\Services\IMAP"
         Assert.Equal(1, RegLong(Key, "StartTLS"))
@@ -221,6 +223,7 @@ Public Class OtherServicesTests
         Assert.Equal(1, RegLong(Key, "Allow Plain Authentication"))
         Assert.Equal(5242880, RegLong(Key, "APPEND Max Message Size"))
         Assert.Equal(1, RegLong(Key, "Enforce quota"))
+        Assert.Equal(1, RegLong(Key & "\Extensions\QUOTA", "Status"))
 
         sheet = OpenServicePage("IMAP", "Settings")
         Assert.Equal(True, sheet.GetValue("imapStartTLS"))

@@ -354,6 +354,7 @@ Public Class PostofficeTests
         sheet.SetValue("txtSearchFilter", "(uid=%s)")
         sheet.SetValue("txtSearchUserDN", "cn=search,dc=pages,dc=test")
         sheet.SetValue("txtSearchUserPassword", "Search-8")
+        Assert.True(sheet.SelectPage(1)) ' OK from the Outbound page
         Assert.True(sheet.PressOK())
         Assert.Equal("(uid=%s)", PostofficeOption("poPagesA", "LDAPFilter"))
         Assert.Equal("cn=search,dc=pages,dc=test", PostofficeOption("poPagesA", "LDAPSearchUserDN"))
