@@ -90,20 +90,18 @@ Friend Class ppgIMAPSettings
 
             ' The checkbox is hidden for version 9 or lower and for the MEES edition. In that case
             ' the stored QUOTA setting is left as it is.
-            If chkQuotas.Visible Then
+            If mVersion > 9 AndAlso Not CylaTia.Administration.modLicense.GetCylaTiaEdition(msHost) = CylaTia.CylaTiaEdition.MEES Then
                 CylaTia.Administration.modConfig.SetIMAPExtensionEnabled("QUOTA", chkQuotas.Checked)
             End If
 
-            If pnUploadSize.Visible Then
+            If mVersion >= 11 Then
                 Dim intUploadSize As Integer = 0
 
-                ' A non-numeric or out-of-range size resets the box to 0 and returns without
-                ' saving it or the Enforce quota setting. Settings written above this point stay
-                ' saved.
+                ' A non-numeric or out-of-range size resets the box to 0 and is not saved; the
+                ' settings after it are still written.
                 If Not Integer.TryParse(txtUploadSize.Text, intUploadSize) Then
                     txtUploadSize.Text = CStr(0)
                     Dirty = True
-                    Return
                 Else
                     modRegistry.SetRegistryLong(IMAP_RegRoot, "APPEND Max Message Size", intUploadSize, msHost)
 
