@@ -82,11 +82,12 @@ Namespace CylaTia.Forms
 
             ButtonRow = New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .FlowDirection = FlowDirection.RightToLeft, .Height = 38, .Padding = New Padding(4)}
             Dim body As New Panel With {.Dock = DockStyle.Fill, .Padding = New Padding(6)}
+            Dim controlSize As Size = control.Size ' before docking fits the control to the panel
             control.Dock = DockStyle.Fill
             body.Controls.Add(control)
             Controls.Add(body)
             Controls.Add(ButtonRow)
-            ClientSize = New Size(Math.Max(control.Width, 240) + 12, control.Height + 12 + ButtonRow.Height)
+            ClientSize = New Size(Math.Max(controlSize.Width, 240) + 12, controlSize.Height + 12 + ButtonRow.Height)
 
             Select Case buttons
                 Case MessageBoxButtons.OK

@@ -131,9 +131,8 @@ Namespace MmcHost
             Dim created As New ManualResetEvent(False)
             Dim t As New Thread(Sub()
                                     Try
-                                        window = New ConsoleWindow(createSnapIn())
+                                        window = Create(createSnapIn())
                                         window.TestDriven = True
-                                        AddHandler Application.ThreadException, Sub(s, e) window._LastError = e.Exception
                                     Catch ex As Exception
                                         failure = ex
                                         created.Set()
@@ -149,6 +148,17 @@ Namespace MmcHost
             If failure IsNot Nothing Then Throw New InvalidOperationException("Creating the console failed", failure)
             If Not window.InitializedEvent.WaitOne(timeoutMilliseconds) Then Throw New TimeoutException("The snap-in's OnInitialize did not finish")
             If window.InitializeError IsNot Nothing Then Throw New InvalidOperationException("The snap-in's OnInitialize failed", window.InitializeError)
+            Return window
+        End Function
+
+        ''' <summary>
+        ''' The console window for the snap-in, made on this thread as the start program and Start make it: as in MMC,
+        ''' an error that escapes the console's and its dialogs' handlers on this thread is reported and the console goes on.
+        ''' </summary>
+        Public Shared Function Create(snapIn As SnapIn) As ConsoleWindow
+            Application.SetUnhandledExceptionMode(UnhandledExceptionMode.CatchException)
+            Dim window As New ConsoleWindow(snapIn)
+            AddHandler Application.ThreadException, Sub(s, e) window.ReportError(e.Exception)
             Return window
         End Function
 
@@ -836,7 +846,7 @@ Namespace MmcHost
         Private Shared Function MakeHtmlPane(description As HtmlViewDescription) As Control
             Dim pane As New Panel With {.Dock = DockStyle.Fill, .BackColor = SystemColors.Window}
             Dim caption As New Label With {.Text = "This page is shown in a web browser:", .AutoSize = True, .Location = New Point(12, 12)}
-            Dim link As New LinkLabel With {.Name = "HtmlViewAddress", .AutoSize = True, .Location = New Point(12, 36)}
+            Dim link As New LinkLabel With {.Name = "HtmlViewAddress", .AutoSize = True, .UseMnemonic = False, .Location = New Point(12, 36)}
             If description.Url IsNot Nothing Then link.Text = description.Url.ToString()
             AddHandler link.LinkClicked, Sub()
                                              Try

@@ -37,7 +37,7 @@ Module StartConsole
             Return 1
         End Try
 
-        Application.Run(New MmcHost.ConsoleWindow(snapIn))
+        Application.Run(MmcHost.ConsoleWindow.Create(snapIn))
         Return 0
     End Function
 
