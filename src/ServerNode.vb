@@ -114,6 +114,7 @@ Public Class ServerNode
                             If .RemoveServer() <> 1 Then MsgBox("Unable to remove")
                         End With
 
+                        CType(Me.Parent, ServersNode).ServerNames.Remove(DisplayName)
                         Me.Parent.Children.Remove(Me)
                     Else
                         MsgBox("Cannot remove localhost node")

@@ -8,7 +8,7 @@ Public Class ServersNode
     Inherits ScopeNodeBase
     Private _LocalIdentity As String = Nothing
     Private PopulationStatus As AsyncStatus
-    Private ServerNames As New SortedList(Of String, String)
+    Friend ServerNames As New SortedList(Of String, String)
     Public Shared ClusterUserName As String
     Public Shared ClusterPassword As String
     Public Sub Configure()

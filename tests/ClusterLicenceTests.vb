@@ -355,6 +355,9 @@ Public Class ClusterLicenceTests
         Assert.Null(Window.FindNode("Servers", host))
         Assert.DoesNotContain(ServerRows(), Function(r) r.StartsWith(host & vbTab))
         Assert.Empty(Console.TakeDialogs())
+        ' Added back in the same session, it is shown again.
+        AddClusterNode(host)
+        Assert.NotNull(Window.WaitForNode(10000, "Servers", host))
     End Sub
 
     <Fact>
