@@ -16,9 +16,9 @@ Friend Class frmConfigureSiteSkins
 
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdOK.Click
         Proceed = True
-        ' Hide rather than Close. Proceed tells the caller which button ended the dialog, and
-        ' closing from the title bar does not set it.
-        Me.Hide()
+        ' Proceed tells the caller which button ended the dialog, and closing from the title bar
+        ' does not set it. The dialog ends undisposed, so the caller still reads the choices.
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub frmConfigureSiteSkins_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load

@@ -249,6 +249,7 @@ Public Class WebTests
         Assert.True(NoErrors(dialogs), String.Join(" | ", dialogs))
         Assert.Equal("Dark", HostSettings("w02a.example.com")(2))
         Assert.Equal("Dark", HostSettings("w02b.example.com")(2))
+        Assert.True(Window.Evaluate(Function() Window.Enabled), "console enabled")
 
         ' Delete one binding (the confirmation answered Yes).
         Assert.True(Window.WaitFor(Function() Window.SelectResultItems("w02b.example.com") = 1, 10000))
