@@ -129,7 +129,7 @@ Partial Public Class ppgListOptions
                 If (obj.PostingMode = 2) Then
                     ' Checking button 2 on the line above raised CheckedChanged, which already
                     ' enabled the box.
-                    Me.txtPassword.BackColor = ColorTranslator.FromOle(&H80000005)
+                    Me.txtPassword.BackColor = SystemColors.Window
                 End If
 
                 Me.optReplyMode(obj.ReplyToMode).Checked = True
@@ -163,10 +163,10 @@ Partial Public Class ppgListOptions
                 ' The prefix box state is therefore set here rather than left to the handler.
                 If obj.SubjectPrefixStatus = 2 Then
                     Me.txtSubjectPrefix.Enabled = True
-                    Me.txtSubjectPrefix.BackColor = ColorTranslator.FromOle(&H80000005)
+                    Me.txtSubjectPrefix.BackColor = SystemColors.Window
                 Else
                     Me.txtSubjectPrefix.Enabled = False
-                    Me.txtSubjectPrefix.BackColor = ColorTranslator.FromOle(&H8000000F)
+                    Me.txtSubjectPrefix.BackColor = SystemColors.Control
                 End If
 
                 ' Assigning Text raises TextChanged, so loading also sets Dirty.
@@ -187,12 +187,12 @@ Partial Public Class ppgListOptions
             Me.Dirty = True
             If m = 2 Then
                 Me.txtPassword.Enabled = True
-                Me.txtPassword.BackColor = ColorTranslator.FromOle(&H80000005)
+                Me.txtPassword.BackColor = SystemColors.Window
 
             Else
 
                 Me.txtPassword.Enabled = False
-                Me.txtPassword.BackColor = ColorTranslator.FromOle(&H8000000F)
+                Me.txtPassword.BackColor = SystemColors.Control
 
             End If
         End If
@@ -242,10 +242,10 @@ Partial Public Class ppgListOptions
             ' this controls access to the <edit>
             If mIndex = 2 Then
                 Me.txtSubjectPrefix.Enabled = True
-                Me.txtSubjectPrefix.BackColor = ColorTranslator.FromOle(&H80000005)
+                Me.txtSubjectPrefix.BackColor = SystemColors.Window
             Else
                 Me.txtSubjectPrefix.Enabled = False
-                Me.txtSubjectPrefix.BackColor = ColorTranslator.FromOle(&H8000000F)
+                Me.txtSubjectPrefix.BackColor = SystemColors.Control
             End If
         End If
     End Sub
