@@ -46,10 +46,24 @@ Public Class ServerSettingsTests
     <Fact>
     Public Sub S03_DataLocationsAreStoredAndShownAgain()
         Dim server As String = Environment.GetEnvironmentVariable("CYLATIA_TEST_ROOT")
-        Dim saved = {"Data Directory", "Configuration Directory", "Bad Mail Directory", "Quarantine Directory"}.ToDictionary(Function(n) n, Function(n) RegistryAccess.GetRegistryString(Root, n, "", ""))
+        Dim saved = {"Data Directory", "Configuration Directory", "Bad Mail Directory", "Quarantine Directory", "Mail Root"}.ToDictionary(Function(n) n, Function(n) RegistryAccess.GetRegistryString(Root, n, "", ""))
+        Using po As New Postoffice
+            po.Host = "" : po.SetHost()
+            po.Name = "s03office" : po.Account = "s03office" : po.Status = 1
+            po.AddPostoffice()
+        End Using
         Try
+            ' Changing only the mail root sets the folders under the data folder again: the postoffices stay.
             Dim sheet = OpenManagerPage("General")
             Assert.Equal(saved("Data Directory"), sheet.GetValue("txtDataDir"))
+            sheet.SetValue("txtMailRoot", server)
+            Assert.True(sheet.PressOK())
+            Assert.Equal(server, RegistryAccess.GetRegistryString(Root, "Mail Root", "", ""))
+            Window.SelectNode("Messaging Manager", "Post Offices")
+            Window.RunVerb(Microsoft.ManagementConsole.StandardVerbs.Refresh)
+            Assert.True(Window.WaitFor(Function() Window.GetResultItems().Contains("s03office")))
+
+            sheet = OpenManagerPage("General")
             sheet.SetValue("txtDataDir", server)
             Assert.True(sheet.PressOK())
             Assert.Equal(server & "\Config", RegistryAccess.GetRegistryString(Root, "Configuration Directory", "", ""))

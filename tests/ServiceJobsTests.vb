@@ -157,11 +157,14 @@ Public Class ServiceJobsTests
         Dim status As String = Path.Combine(Environment.GetEnvironmentVariable("CYLATIA_TEST_ROOT"), "Logs", "IMAP.TXT")
         File.WriteAllLines(status, {"Client" & vbTab & "User" & vbTab & "State", "10.1.1.5:51000" & vbTab & "s26a@example.test" & vbTab & "SELECTED", "10.1.1.6:51010" & vbTab & "s26b@example.test" & vbTab & "AUTH"})
         Try
+            ' The IMAP service is started from its node; the view shows the state kept for it.
+            Window.SelectNode(Under("IMAP"))
+            If Not Window.IsActionEnabled("Stop") Then Assert.True(Window.RunAction("Start"))
             Window.SelectNode(Under("IMAP", "Connections"))
             Assert.True(Window.WaitFor(Function() Window.GetResultItems().Length = 2))
             Assert.Equal({"10.1.1.5:51000", "10.1.1.6:51010"}, Window.GetResultItems())
             Assert.Equal({"s26a@example.test", "s26b@example.test"}, Column(1))
-            Assert.Equal("IMAP: 2 connection(s) - service not available", Window.GetViewValue("StatusLine"))
+            Assert.Equal("IMAP: 2 connection(s) - service running", Window.GetViewValue("StatusLine"))
 
             ' A client leaves; Refresh shows what the service lists now, and none once the list is gone.
             File.WriteAllLines(status, {"Client" & vbTab & "User" & vbTab & "State", "10.1.1.6:51010" & vbTab & "s26b@example.test" & vbTab & "AUTH"})

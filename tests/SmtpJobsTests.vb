@@ -402,6 +402,11 @@ Public Class SmtpJobsTests
                                            Press(f, "cmdAddBlacklist")
                                            ControlValues.SetValue(ControlValues.FindControl(f, "txtDNS"), bl.Replace(" ", "").ToLower() & ".smtpjobs.test")
                                        Next
+                                       ' A third is added and removed again (the confirmation answered Yes).
+                                       AnswerInputBox("Enter blacklist service name", "Job12c Zone")
+                                       Press(f, "cmdAddBlacklist")
+                                       Answer("MessageBoxForm", Sub(box) box.DialogResult = DialogResult.Yes)
+                                       Press(f, "cmdRemoveBlacklist")
                                        Press(f, "cmdSave")
                                    End Sub)
         PressOn(sheet, "cmdConfigure")
@@ -420,6 +425,7 @@ Public Class SmtpJobsTests
         Assert.Equal(1, SmtpLong("RDNS Handling Mode"))
         Assert.Equal("job12azone.smtpjobs.test", SmtpString("Name Server", "\Reverse DNS Blacklist\Job12a_Zon"))
         Assert.Equal(1, SmtpLong("Status", "\Reverse DNS Blacklist\Job12b_Zon"))
+        Assert.Equal("<none>", SmtpString("Name", "\Reverse DNS Blacklist\Job12c_Zon"))
 
         sheet = OpenSmtpPage("DNS Blacklisting")
         Assert.Equal({"Job12a Zone", "Job12b Zone"}, ItemsOf(sheet, "lstDNSBlacklist").Where(Function(s) s.StartsWith("Job12")).OrderBy(Function(s) s).ToArray())

@@ -24,19 +24,15 @@ Public Class WebTests
     End Sub
 
 #Region "Helpers"
-    ' The web applications' bases as an installed server has them: two WebMail bases with their skins, two
-    ' WebAdmin bases, and the languages WebMail offers.
+    ' Beside the installed bases (WebClassic with skin Blue for both applications, English): a second skin, a
+    ' second WebMail base with two skins, a second WebAdmin base and a second language.
     Private Shared Sub MakeBases()
-        For Each skin In {"WebClassic\skins\Blue", "WebClassic\skins\Green", "WebModern\skins\Dark", "WebModern\skins\Light"}
+        For Each skin In {"WebClassic\skins\Green", "WebModern\skins\Dark", "WebModern\skins\Light"}
             IO.Directory.CreateDirectory(Path.Combine(AppDir, "NETWebMail", skin.Replace("\"c, Path.DirectorySeparatorChar)))
         Next
-        For Each base In {"WebClassic", "WebModern"}
-            File.WriteAllText(Path.Combine(AppDir, "NETWebMail", base, "default.aspx"), "")
-        Next
-        For Each base In {"W05Blue", "W05Grey"}
-            IO.Directory.CreateDirectory(Path.Combine(AppDir, "NETWebAdmin", base, "skins"))
-        Next
-        If Not File.Exists(Path.Combine(AppDir, "LANGUAGES.TAB")) Then File.WriteAllText(Path.Combine(AppDir, "LANGUAGES.TAB"), "en" & vbTab & "English" & vbCrLf & "de" & vbTab & "Deutsch" & vbCrLf)
+        File.WriteAllText(Path.Combine(AppDir, "NETWebMail", "WebModern", "default.aspx"), "")
+        IO.Directory.CreateDirectory(Path.Combine(AppDir, "NETWebAdmin", "W05Grey", "skins"))
+        If Not File.ReadAllText(Path.Combine(AppDir, "LANGUAGES.TAB")).Contains("Deutsch") Then File.AppendAllText(Path.Combine(AppDir, "LANGUAGES.TAB"), "de" & vbTab & "Deutsch" & vbCrLf)
     End Sub
 
     Private Shared Sub MakePostoffice(name As String)
@@ -193,13 +189,19 @@ Public Class WebTests
     Public Sub W01_AHostHeaderWithoutNameIsRefused()
         SelectService("WebMail")
         Dim stayed As Boolean = False
-        Run("New Host Header...", Handlers("NewItem", New Action(Of Form)(
+        Dim offered As String() = {}
+        Dim dialogs = Run("New Host Header...", Handlers("NewItem", New Action(Of Form)(
             Sub(f)
+                SetIn(f, "cboBase", "WebClassic")
+                offered = {"cboBase", "cboSkin"}.SelectMany(Function(c) CType(ControlValues.FindControl(f, c), ComboBox).Items.Cast(Of Object)().Select(Function(i) CStr(i))).ToArray()
                 SetIn(f, "txtPort", "8089")
                 Click(f, "OKButton")
                 stayed = f.Visible
             End Sub)))
         Assert.True(stayed)
+        Assert.True(NoErrors(dialogs), String.Join(" | ", dialogs))
+        Assert.Contains("WebClassic", offered)
+        Assert.Contains("Blue", offered)
         Assert.DoesNotContain(Rows("WEBSERVER.TAB"), Function(r) r(0) = "BINDING" AndAlso r(4) = "8089")
     End Sub
 
@@ -446,9 +448,9 @@ Public Class WebTests
         Assert.Equal("W05Grey", RegistryAccess.GetRegistryString(Root & "\Services\WebAdmin\Options", "DefaultBase", "", ""))
         sheet = OpenPage("WebAdmin", "General")
         Assert.Equal("W05Grey", sheet.GetValue("cboBase"))
-        sheet.SetValue("cboBase", "W05Blue")
+        sheet.SetValue("cboBase", "WebClassic")
         Assert.True(sheet.PressOK())
-        Assert.Equal("W05Blue", RegistryAccess.GetRegistryString(Root & "\Services\WebAdmin\Options", "DefaultBase", "", ""))
+        Assert.Equal("WebClassic", RegistryAccess.GetRegistryString(Root & "\Services\WebAdmin\Options", "DefaultBase", "", ""))
     End Sub
 
     <Fact>

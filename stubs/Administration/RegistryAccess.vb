@@ -1,5 +1,6 @@
 ' Stand-in for the mail server's administration library (CylaTia.Administration): registry access.
-' Reads and writes HKLM\<key path> of the local machine through Microsoft.Win32.Registry.
+' Reads and writes HKLM\<key path> of the local machine through Microsoft.Win32.Registry. The server's keys
+' are in the 32-bit view (SOFTWARE\Wow6432Node\CylaTia\CylaTia); the installer links SOFTWARE\CylaTia to them.
 ' A remote host is not to be had: reads for another host give the default, writes fail.
 Imports Microsoft.Win32
 

@@ -1,5 +1,6 @@
 ' Stand-in for the mail server's diagnostics controls (CylaTia.Forms.Diagnostics): the live view of a
-' service's current connections, read from the status file the service keeps in the logging folder.
+' service's current connections, read from the status file the service keeps in the logging folder, and the
+' service's state, as the services stand-in keeps it (no Windows service manager here).
 Imports System.Drawing
 Imports System.IO
 Imports System.Windows.Forms
@@ -8,7 +9,8 @@ Namespace CylaTia.Forms.Diagnostics
 
     ''' <summary>
     ''' Shows the connections a service lists in &lt;LoggingDirectory&gt;\&lt;ServiceName&gt;.TXT (first line the
-    ''' column headings, then one tab-separated line per connection) and the state of its Windows service.
+    ''' column headings, then one tab-separated line per connection) and the state of its Windows service
+    ''' (HKLM\SOFTWARE\CylaTia\CylaTia\Service States, one value a service: 4 running, else stopped).
     ''' Refreshes every five seconds unless ManualRefresh; the header collapses the list when Collapsible.
     ''' </summary>
     Public Class RealTimeServiceActivityMonitor
@@ -133,13 +135,7 @@ Namespace CylaTia.Forms.Diagnostics
 
         Private Function WindowsServiceState() As String
             If String.IsNullOrEmpty(WindowsServiceID) Then Return "state unknown"
-            Try
-                Using service As New ServiceProcess.ServiceController(WindowsServiceID)
-                    Return service.Status.ToString().ToLowerInvariant()
-                End Using
-            Catch ex As Exception
-                Return "not available"
-            End Try
+            Return If(CInt(CylaTiaRegistry.GetValue("Service States", WindowsServiceID, 1)) = 4, "running", "stopped")
         End Function
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)

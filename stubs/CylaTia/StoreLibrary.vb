@@ -127,9 +127,22 @@ Namespace CylaTia
             WriteCurrentEntry(False)
         End Sub
 
-        ''' <summary>Stores the current entry as a new entry.</summary>
+        ''' <summary>Stores the current entry as a new entry and lists it in its postoffice's directory.</summary>
         Public Shared Sub Directory_CreateEntry()
             WriteCurrentEntry(True)
+            Dim entry As IDictionary(Of String, String) = CurrentEntry()
+            Dim record As Object = AdministrationObjects.CreateBound("Directory", "")
+            Try
+                record.Account = Prop(entry, "POSTOFFICE")
+                record.DirectoryEntryID = Prop(entry, "DIRECTORYID")
+                record.DirectoryLocatorID = Prop(entry, "DLID")
+                record.DisplayName = Prop(entry, "DISPLAYNAME")
+                record.MailAddress = "[SMTP:" & Prop(entry, "PR_EMAIL_ADDRESS") & "]"
+                record.EntryType = 0
+                record.AddDirectory()
+            Finally
+                AdministrationObjects.Dispose(record)
+            End Try
         End Sub
 
         Private Shared Sub WriteCurrentEntry(ByVal asNew As Boolean)

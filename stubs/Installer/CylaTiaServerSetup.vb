@@ -1,13 +1,15 @@
 ' Stand-in for the mail server's installer: leaves behind what an installed local server has for the console
 ' to read, the registry values under HKLM\SOFTWARE\CylaTia\CylaTia and the folders they name, all under the
-' root folder given on the command line. It writes no licence key, product code or name, Platform value or
-' registration: editions and licences stay as the code has them without those.
+' root folder given on the command line. The server's keys are in the 32-bit view, where Windows keeps them for
+' a 64-bit process (SOFTWARE\Wow6432Node); Mono's registry does not redirect, so the plain spelling is linked
+' to them. It writes no licence key, product code or name, Platform value or registration: editions and
+' licences stay as the code has them without those.
 Imports System.IO
 Imports Microsoft.Win32
 
 Module CylaTiaServerSetup
 
-    Private Const SERVER_KEY As String = "SOFTWARE\CylaTia\CylaTia"
+    Private Const SERVER_KEY As String = "SOFTWARE\Wow6432Node\CylaTia\CylaTia"
 
     ' Installed major version, read as Registration\Product Version (modLicense, modConfig).
     Private Const PRODUCT_VERSION As Integer = 11
@@ -79,6 +81,7 @@ Module CylaTiaServerSetup
             Dim sQueues As String = Folder(sRoot, "Queues")
             Dim sMailRoot As String = Folder(sRoot, "MailRoot")
             Dim sData As String = Folder(sRoot, "Data")
+            Dim sWebMailBase As String = Folder(Folder(sData, "NETWebMail"), "WebClassic")
 
             Using oServer As RegistryKey = Registry.LocalMachine.CreateSubKey(SERVER_KEY)
                 ' Folders of the server (modConfig, CylaTiaConfiguration); a non-empty Bad Mail Directory
@@ -86,10 +89,11 @@ Module CylaTiaServerSetup
                 SetString(oServer, "Data Directory", sData)
                 ' The programs' folder (modLibrary.GetApplicationDirectory): the web applications' NET<name> folders.
                 SetString(oServer, "Application Directory", sData)
-                SetString(oServer, "Configuration Directory", Folder(sRoot, "Config"))
+                ' Under the data folder, as the General page sets them from it (ppgGeneralOptionsV2).
+                SetString(oServer, "Configuration Directory", Folder(sData, "Config"))
                 SetString(oServer, "Mail Root", sMailRoot)
-                SetString(oServer, "Bad Mail Directory", Folder(sRoot, "BadMail"))
-                SetString(oServer, "Quarantine Directory", Folder(sRoot, "Quarantine"))
+                SetString(oServer, "Bad Mail Directory", Folder(sData, "Bad Mail"))
+                SetString(oServer, "Quarantine Directory", Folder(sData, "Quarantine"))
                 ' Base log folders, which the per-service values fall back to.
                 SetString(oServer, "Activity Log Directory", sLogs)
                 SetString(oServer, "Debug Log File Directory", Folder(sLogs, "Debug"))
@@ -144,13 +148,15 @@ Module CylaTiaServerSetup
                 End Using
 
                 ' The web applications, installed as ASP.NET ones (WebMailIsInstalled, WebAdminIsInstalled,
-                ' GetWebAppBaseRoot: <application folder>\NET<name>).
+                ' GetWebAppBaseRoot: <application folder>\NET<name>), each with one base: <base>\skins\<skin>
+                ' (WebMail's with one skin and a page, as IsValidBaseFolder asks).
                 For Each sApplication As String In {"WebMail", "WebAdmin"}
                     Using oKey As RegistryKey = oServer.CreateSubKey("Services\" & sApplication)
                         SetString(oKey, "ApplicationType", "ASPX")
                     End Using
-                    Folder(sData, "NET" & sApplication)
+                    Folder(Folder(Folder(sData, "NET" & sApplication), "WebClassic"), "skins")
                 Next
+                Folder(Path.Combine(sWebMailBase, "skins"), "Blue")
 
                 ' The address map provider (ListNode, GroupNode), the tab-delimited files of the stores.
                 Using oProvider As RegistryKey = oServer.CreateSubKey("Providers\Address Map")
@@ -161,6 +167,12 @@ Module CylaTiaServerSetup
             For Each sFolder As String In Folders
                 Directory.CreateDirectory(sFolder)
             Next
+            File.WriteAllText(Path.Combine(sWebMailBase, "default.aspx"), "")
+            ' The languages WebMail offers (modSkins.LoadLanguageList): code and name, tab-separated.
+            File.WriteAllText(Path.Combine(sData, "LANGUAGES.TAB"), "en" & vbTab & "English" & vbCrLf)
+            ' Mono keeps HKLM in folders under MONO_REGISTRY_PATH, key names in lower case.
+            Dim sRegistry As String = Environment.GetEnvironmentVariable("MONO_REGISTRY_PATH")
+            If Not String.IsNullOrEmpty(sRegistry) Then Links.Add({Path.Combine(sRegistry, "LocalMachine", "software", "cylatia"), Path.Combine("wow6432node", "cylatia")})
             If Environment.OSVersion.Platform = PlatformID.Unix Then
                 For Each oLink As String() In Links
                     If Not Directory.Exists(oLink(0)) Then symlink(oLink(1), oLink(0))
