@@ -10,6 +10,7 @@ Friend Class ppgIMAPSettings
 
     Dim mEnterpriseInstalled As Boolean
     Dim mVersion As Int16
+    Dim mQuotasShown As Boolean
 
     Const IMAP_RegRoot As String = "SOFTWARE\cylatia\cylatia\services\IMAP"
 
@@ -51,7 +52,8 @@ Friend Class ppgIMAPSettings
         ' Any non-zero value counts as enforced, and a missing value reads as 0.
         chkEnforceQuotas.Checked = (0 <> RegistryAccess.GetRegistryLong(IMAP_RegRoot, "Enforce quota", 0L, msHost))
         txtUploadSize.Text = CStr(RegistryAccess.GetRegistryLong(IMAP_RegRoot, "APPEND Max Message Size", 0L, msHost))
-        chkQuotas.Visible = (mVersion > 9 AndAlso Not nMEEdition = CylaTia.CylaTiaEdition.MEES)
+        mQuotasShown = (mVersion > 9 AndAlso Not nMEEdition = CylaTia.CylaTiaEdition.MEES)
+        chkQuotas.Visible = mQuotasShown
 
 
         If chkQuotas.Visible Then
@@ -90,7 +92,7 @@ Friend Class ppgIMAPSettings
 
             ' The checkbox is hidden for version 9 or lower and for the MEES edition. In that case
             ' the stored QUOTA setting is left as it is.
-            If mVersion > 9 AndAlso Not CylaTia.Administration.modLicense.GetCylaTiaEdition(msHost) = CylaTia.CylaTiaEdition.MEES Then
+            If mQuotasShown Then
                 CylaTia.Administration.modConfig.SetIMAPExtensionEnabled("QUOTA", chkQuotas.Checked)
             End If
 

@@ -47,11 +47,7 @@ Public Class ServerSettingsTests
     Public Sub S03_DataLocationsAreStoredAndShownAgain()
         Dim server As String = Environment.GetEnvironmentVariable("CYLATIA_TEST_ROOT")
         Dim saved = {"Data Directory", "Configuration Directory", "Bad Mail Directory", "Quarantine Directory", "Mail Root"}.ToDictionary(Function(n) n, Function(n) RegistryAccess.GetRegistryString(Root, n, "", ""))
-        Using po As New Postoffice
-            po.Host = "" : po.SetHost()
-            po.Name = "s03office" : po.Account = "s03office" : po.Status = 1
-            po.AddPostoffice()
-        End Using
+        MakeMailboxes("s03office")
         Try
             ' Changing only the mail root sets the folders under the data folder again: the postoffices stay.
             Dim sheet = OpenManagerPage("General")
