@@ -182,7 +182,7 @@ Friend Class frmBlacklistEdit
                 lblPathLabel.Text = "Zone:"
         End Select
         Me.txtDNS.Text = msKeys(sKey).sDNS
-        Me.cboType.SelectedItem = msKeys(sKey).sRecordType
+        Me.cboType.SelectedIndex = Array.IndexOf(New Integer() {1, 2, 12, 15}, msKeys(sKey).sRecordType)
         Me.txtResponse.Text = msKeys(sKey).sResponse
         Me.lblInfo.Text = msKeys(sKey).sInfo
         Me.cmdRemoveBlacklist.Enabled = (msKeys(sKey).sCustom = 1)

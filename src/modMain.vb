@@ -1197,9 +1197,8 @@ L0:
                             If Not bIgnoreFirst AndAlso Not String.IsNullOrEmpty(sLine) Then
                                 Try
                                     Dim sAddress As String = CylaTia.Administration.modConfig.GetListItem(sLine, sDelimiter, nEmailCol).Trim
-                                    If sAddress.StartsWith("""") And sAddress.EndsWith("""") Then
-                                        sAddress = sAddress.Substring(1, sAddress.Length - 2)
-                                    End If
+                                    ' The qualifier is folded into the delimiter, so the first and last fields keep one quote each.
+                                    sAddress = sAddress.Trim(""""c)
                                     sAddress = CylaTia.Administration.modConfig.GetSMTPAddress(sAddress)
 
                                     If ValidEmail(sAddress) Then
@@ -2997,7 +2996,7 @@ L0:
 
     ''' <summary>
     ''' The body is expected in a Messages folder beside the command file and is moved to
-    ''' sDestination\Messages. If the body is missing, nothing moves and True is still returned.
+    ''' sDestination\Messages. If the body is missing, nothing moves and False is returned.
     ''' </summary>
     Public Function CopyMailMessage(CommandFile As IO.FileInfo, sDestination As String, _
                                     Optional AddFilterHeader As Boolean = False) As Boolean

@@ -142,14 +142,14 @@ Public Class GroupListDirectoryTests
     End Function
 
     ''' <summary>Imports the e-mail column of a comma-separated file with quoted fields (first line a header) through frmImportMembers.</summary>
-    Private Function ImportMembers(file As String, onSelection As Boolean) As String()
+    Private Function ImportMembers(file As String, onSelection As Boolean, column As String) As String()
         Console.OnDialog = Function(f)
                                If f.GetType().Name = "frmImportMembers" Then
                                    Return Later(f, Sub(d)
                                                        Try
                                                            Press(d, "cmdFile")
                                                            SetValue(d, "chkIgnoreFirst", True)
-                                                           SetValue(d, "cboEmail", "2: mail")
+                                                           SetValue(d, "cboEmail", column)
                                                            Press(d, "cmdImport")
                                                        Finally
                                                            If d.Visible Then d.Close() ' a column not offered
@@ -295,8 +295,9 @@ Public Class GroupListDirectoryTests
     Public Sub G04_MembersAreImportedAndExported()
         NewGroup("g04group", "g04group")
         SelectUnder(GroupPO, GroupDomain, "Groups", "g04group")
-        Dim source = TempFile("g04.csv", """name"",""mail"",""id""", """Carl"",""carl@far17.test"",""1""", """Dora"",""dora@far17.test"",""2""")
-        AssertNoErrors(ImportMembers(source, False))
+        ' The first column keeps the qualifier's opening quote, the last its closing one.
+        Dim source = TempFile("g04.csv", """mail"",""name"",""id""", """carl@far17.test"",""Carl"",""1""", """dora@far17.test"",""Dora"",""2""")
+        AssertNoErrors(ImportMembers(source, False, "1: ""mail"))
 
         Dim expected = {"[SMTP:carl@far17.test]", "[SMTP:dora@far17.test]"}
         Assert.Equal(expected, Lines(ConfigFile("postoffices", GroupPO, "GROUPS", "g04group.TAB")))
@@ -527,8 +528,8 @@ Public Class GroupListDirectoryTests
     Public Sub LS04_MembersAreImportedAndExported()
         NewList("ls04list")
         SelectUnder(ListPO, ListDomain, "Lists", "ls04list")
-        Dim source = TempFile("ls04.csv", """name"",""mail"",""id""", """Gus"",""gus@far17.test"",""1""", """Hana"",""hana@far17.test"",""2""", """Self"",""ls04list@" & ListDomain & """,""3""", """Bad"",""nobody"",""4""")
-        Dim dialogs = ImportMembers(source, False)
+        Dim source = TempFile("ls04.csv", """name"",""id"",""mail""", """Gus"",""1"",""gus@far17.test""", """Hana"",""2"",""hana@far17.test""", """Self"",""3"",""ls04list@" & ListDomain & """", """Bad"",""4"",""nobody""")
+        Dim dialogs = ImportMembers(source, False, "3: mail""")
         AssertNoErrors(dialogs)
         Assert.Contains(dialogs, Function(d) d.StartsWith("MessageBoxForm: Error"))
 

@@ -409,6 +409,7 @@ Public Class SmtpJobsTests
                                            Press(f, "cmdAddBlacklist")
                                            ControlValues.SetValue(ControlValues.FindControl(f, "txtDNS"), bl.Replace(" ", "").ToLower() & ".smtpjobs.test")
                                        Next
+                                       ControlValues.SetValue(ControlValues.FindControl(f, "cboType"), "Mail Exchanger (MX)")
                                        ' A third is added and removed again (the confirmation answered Yes).
                                        AnswerInputBox("Enter blacklist service name", "Job12c Zone")
                                        Press(f, "cmdAddBlacklist")
@@ -432,12 +433,26 @@ Public Class SmtpJobsTests
         Assert.Equal(1, SmtpLong("RDNS Handling Mode"))
         Assert.Equal("job12azone.smtpjobs.test", SmtpString("Name Server", "\Reverse DNS Blacklist\Job12a_Zon"))
         Assert.Equal(1, SmtpLong("Status", "\Reverse DNS Blacklist\Job12b_Zon"))
+        Assert.Equal(15, SmtpLong("Record Type", "\Reverse DNS Blacklist\Job12b_Zon"))
         Assert.Equal("<none>", SmtpString("Name", "\Reverse DNS Blacklist\Job12c_Zon"))
 
         sheet = OpenSmtpPage("DNS Blacklisting")
         Assert.Equal({"Job12a Zone", "Job12b Zone"}, ItemsOf(sheet, "lstDNSBlacklist").Where(Function(s) s.StartsWith("Job12")).OrderBy(Function(s) s).ToArray())
         Assert.Equal(True, GetOn(sheet, "chkEnableRBL"))
         Assert.Equal("Mark the email as spam", GetOn(sheet, "cboRBLAction"))
+        ' The editor shows a stored entry's type; removing the last custom entries leaves the shipped ones.
+        Answer("frmBlacklistEdit", Sub(f)
+                                       Dim list = CType(ControlValues.FindControl(f, "lstRBLs"), ListBox)
+                                       For Each bl In {"Job12a Zone", "Job12b Zone"}
+                                           list.SelectedItem = bl
+                                           If bl = "Job12b Zone" AndAlso Not "Mail Exchanger (MX)".Equals(ControlValues.GetValue(ControlValues.FindControl(f, "cboType"))) Then Throw New Exception("type not shown")
+                                           Answer("MessageBoxForm", Sub(box) box.DialogResult = DialogResult.Yes)
+                                           Press(f, "cmdRemoveBlacklist")
+                                       Next
+                                       If String.Join(",", list.Items.Cast(Of String)().OrderBy(Function(s) s)) <> "SpamCop,Spamhaus ZEN" Then Throw New Exception("shipped services not listed")
+                                       Press(f, "cmdClose")
+                                   End Sub)
+        PressOn(sheet, "cmdConfigure")
         sheet.PressCancel()
         DialogsWithoutErrors()
     End Sub

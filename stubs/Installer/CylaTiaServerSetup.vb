@@ -147,6 +147,24 @@ Module CylaTiaServerSetup
                     SetString(oFilter, "Activity Log Directory", Folder(sLogs, "Filters"))
                 End Using
 
+                ' The DNS blacklist services the server ships (frmBlacklistSelection.LoadBLItems): key, name, zone
+                ' and description; not custom, so the editor keeps them, and disabled until the DNS Blacklisting
+                ' page chooses them. Zone lookups (Type 0) of address records answered with 127.0.0.2.
+                For Each asService As String() In {
+                    New String() {"SPAMHAUS", "Spamhaus ZEN", "zen.spamhaus.org", "Spamhaus' combined list of spam sources, exploited hosts and dynamic addresses."},
+                    New String() {"SPAMCOP", "SpamCop", "bl.spamcop.net", "Addresses that SpamCop users have reported sending spam."}}
+                    Using oKey As RegistryKey = oServer.CreateSubKey("Connectors\SMTP\Reverse DNS Blacklist\" & asService(0))
+                        SetString(oKey, "Name", asService(1))
+                        SetString(oKey, "Name Server", asService(2))
+                        SetString(oKey, "Description", asService(3))
+                        SetString(oKey, "Response", "127.0.0.2")
+                        For Each sValue As String In {"Custom", "Status", "Type"}
+                            oKey.SetValue(sValue, 0, RegistryValueKind.DWord)
+                        Next
+                        oKey.SetValue("Record Type", 1, RegistryValueKind.DWord)
+                    End Using
+                Next
+
                 ' The web applications, installed as ASP.NET ones (WebMailIsInstalled, WebAdminIsInstalled,
                 ' GetWebAppBaseRoot: <application folder>\NET<name>), each with one base: <base>\skins\<skin>
                 ' (WebMail's with one skin and a page, as IsValidBaseFolder asks).
