@@ -62,7 +62,8 @@ Public Class AbuseDetectionListView
     End Sub
 
     Private Sub AddFile(ByVal sFile As String, ByRef nKey As Integer, ByVal sService As String)
-        ' Each file must exist, because TextFieldParser throws from its constructor otherwise.
+        ' A missing file is skipped, because TextFieldParser throws from its constructor otherwise.
+        If Not File.Exists(sFile) Then Return
         Using parser As New TextFieldParser(sFile)
             parser.TextFieldType = FieldType.Delimited
             parser.SetDelimiters(ControlChars.Tab)
