@@ -32,6 +32,7 @@ Public Class AdministrationWebServicesConfiguration
                 lstAddress.Items.Add(Address.GetPropertyAsString(0, ""))
             Loop Until Not Address.FindNext()
         Catch ex As Exception
+            MessageBox.Show("Failed to load IP Address masks: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
