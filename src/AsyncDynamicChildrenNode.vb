@@ -135,7 +135,7 @@ Public Class AsyncDynamicChildrenNode
             SyncLock ChildrenMutex
 
                 ' Children is cleared but ChildStatusNodes is not, so only names not already
-                ' registered are added below.
+                ' registered are added below. Children is then rebuilt from ChildStatusNodes.
                 Children.Clear()
 
                 Dim Instances As New List(Of Object)
@@ -145,14 +145,14 @@ Public Class AsyncDynamicChildrenNode
                     Dim i As Object = pair.Value
                     If ChildStatusNodes.ContainsKey(Node.DisplayName) = False Then
                         ChildStatusNodes.Add(Node.DisplayName, Node)
-                        ' Position comes from the full sorted key list, so StatusNodes follows
-                        ' name order. Instances stays in input order.
-                        StatusNodes.Insert(ChildStatusNodes.IndexOfKey(Node.DisplayName), Node)
+                        ' StatusNodes and Instances stay in input order. Children takes its
+                        ' name order from the full sorted list below.
+                        StatusNodes.Add(Node)
                         Instances.Add(i)
                     End If
                 Next
 
-                Dim lstNodes As DynamicStatusNode() = StatusNodes.ToArray
+                Dim lstNodes As DynamicStatusNode() = New List(Of DynamicStatusNode)(ChildStatusNodes.Values).ToArray
                 Children.AddRange(lstNodes)
                 ' Children and the list view are filled in the same locked step.
                 Me.AddItemsToList(Instances)
