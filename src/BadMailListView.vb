@@ -34,7 +34,7 @@ Public Class BadMailListView
     ''' </summary>
     Private Sub DeliverMessages(ByVal Messages As List(Of FileInfo))
         Dim ctl As New ProcessQuarantineOptionsControl
-        Dim frm As New UserControlHostForm(ctl, "Deliver Quarantined Items", MessageBoxButtons.OKCancel)
+        Using frm As New UserControlHostForm(ctl, "Deliver Quarantined Items", MessageBoxButtons.OKCancel)
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim Failures As Integer = 0
             For Each mailFile As FileInfo In Messages
@@ -47,6 +47,7 @@ Public Class BadMailListView
                 MessageBox.Show(String.Format("Failed to deliver {0} of the bad mail messages.", Failures), "Failures Encountered", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         End If
+        End Using
     End Sub
 
     Public Sub DeliverAllMessages()
