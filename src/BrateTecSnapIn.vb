@@ -341,10 +341,11 @@ Public Class BrateTecSnapIn : Inherits SnapIn
     End Sub
 
     Public Shared Sub EditFile(ByVal FilePath As String)
-        Dim p As New System.Diagnostics.Process
-        p.StartInfo.FileName = "notepad"
-        p.StartInfo.Arguments = FilePath
-        p.Start()
+        Using p As New System.Diagnostics.Process
+            p.StartInfo.FileName = "notepad"
+            p.StartInfo.Arguments = FilePath
+            p.Start()
+        End Using
     End Sub
 
     Public Shared Sub ViewFile(ByVal File As System.IO.FileInfo)
