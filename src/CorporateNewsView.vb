@@ -47,7 +47,7 @@ Public Class CorporateNewsView
             ServicePointManager.SecurityProtocol = CType(Default2, SecurityProtocolType)
 
             Dim apiRequest As WebRequest = WebRequest.Create("https://www.vendor-news.example/rss")
-            Dim weatherResponse As WebResponse = apiRequest.GetResponse
+            Using weatherResponse As WebResponse = apiRequest.GetResponse
             Dim stream As Stream = weatherResponse.GetResponseStream
 
             Dim serviceFeedSettings As XmlReaderSettings = New XmlReaderSettings()
@@ -62,6 +62,7 @@ Public Class CorporateNewsView
             ' The path is relative to the document root, so only an RSS 2.0 "rss" root yields
             ' items. Any other shape gives zero items and an empty grid.
             oNodes = serviceFeedDoc.SelectNodes("rss/channel/item")
+            End Using
 
             sNewsMessage = ""
             sHyperLink = ""
@@ -171,9 +172,9 @@ Public Class CorporateNewsView
             If e.ColumnIndex = 1 AndAlso e.RowIndex >= 0 AndAlso _
             NewsView.DataSource IsNot Nothing AndAlso _
             String.IsNullOrEmpty(NewsView.Rows(e.RowIndex).Cells(1).ErrorText) Then
-                sLink = NewsView.DataSource.rows(e.RowIndex)("link")
+                sLink = CType(NewsView.Rows(e.RowIndex).DataBoundItem, DataRowView)("link")
                 If sLink.Length = 0 Then
-                    MsgBox(NewsView.DataSource.rows(e.RowIndex)("title"), MsgBoxStyle.Critical, "Error")
+                    MsgBox(CType(NewsView.Rows(e.RowIndex).DataBoundItem, DataRowView)("title"), MsgBoxStyle.Critical, "Error")
                 Else
                     ' Only absolute http or https links are opened, so a feed entry cannot launch
                     ' a local file or another scheme.
@@ -184,7 +185,7 @@ Public Class CorporateNewsView
                 End If
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
     End Sub
 
