@@ -204,6 +204,8 @@ Public Class CountryAuthentication
         Dim oSysOpt As New CylaTia.Administration.SystemOption
 
         With oSysOpt
+            .Host = msHost
+            .SetHost()
             If msMailbox.Length > 0 Then
                 .Scope = ConfigSubject.MailboxOptions
                 .Query = msPostoffice & "/" & msMailbox
