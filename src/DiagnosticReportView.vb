@@ -21,7 +21,7 @@ Public Class DiagnosticReportView
 
     Public Shared Sub ExecuteDiagnosticReport(ByVal Progress As Progress, Optional ByVal SendToSupport As Boolean = False)
 
-        Dim Process As New Process
+        Using Process As New Process
         Process.StartInfo.WorkingDirectory = CylaTiaConfiguration.ApplicationDirectory.FullName
         Process.StartInfo.FileName = "mediag.exe"
         Process.StartInfo.Arguments = "/noshow"
@@ -43,6 +43,7 @@ Public Class DiagnosticReportView
             Progress.Increment()
 
         End While
+        End Using
 
         Progress.Complete()
 
