@@ -112,7 +112,7 @@ Public Class DirectoryListView
             For Each o In SelectedItems
                 ' A fresh object per entry, so no value from the previous lookup carries into this
                 ' one.
-                Dim oDirectory As Directory = New Directory
+                Using oDirectory As Directory = New Directory
 
                 oDirectory.Host = HostAddress
                 oDirectory.SetHost()
@@ -138,6 +138,7 @@ Public Class DirectoryListView
                         szAllVCFs = szAllVCFs + File.ReadAllText(vcf.FullName)
                     End If
                 End If
+                End Using
             Next
 
             ' Replaces any existing file. If nothing was found, an empty file is written.
@@ -253,7 +254,7 @@ Public Class DirectoryListView
                     If (oRows.Count >= 200000) Then
                         ' The batch is copied because oRows is cleared right after this, before
                         ' the queued call runs.
-                        Me.SnapIn.BeginInvoke(New Action(Of List(Of Object))(AddressOf AddDirectoryEntriesToCache), CloneList(oRows))
+                        Me.SnapIn.BeginInvoke(New Action(Of List(Of Object))(AddressOf AddDirectoryEntriesToCache), New List(Of Object)(oRows))
                         oRows.Clear()
                     End If
 
@@ -280,7 +281,7 @@ Public Class DirectoryListView
 
         ' Sends the last rows that did not fill a batch.
         If oRows.Count > 0 Then
-            Me.SnapIn.BeginInvoke(New Action(Of List(Of Object))(AddressOf AddDirectoryEntriesToCache), CloneList(oRows))
+            Me.SnapIn.BeginInvoke(New Action(Of List(Of Object))(AddressOf AddDirectoryEntriesToCache), New List(Of Object)(oRows))
             oRows.Clear()
         End If
         Me.Progress.Complete("")
@@ -291,7 +292,7 @@ Public Class DirectoryListView
     ''' search object.
     ''' </summary>
     Private Function CloneDirectoryStruct(ByVal DirectoryEntry As Directory) As Directory
-        Using oDirectory As New Directory()
+        Dim oDirectory As New Directory()
 
             oDirectory.Host = DirectoryEntry.Host
             oDirectory.SetHost()
@@ -305,7 +306,6 @@ Public Class DirectoryListView
             oDirectory.Filter = DirectoryEntry.Filter
 
             Return oDirectory
-        End Using
     End Function
 
     Private Function CloneList(ByVal oRows As List(Of Object)) As List(Of Object)
@@ -364,12 +364,12 @@ Public Class DirectoryListView
     End Sub
 
     ''' <summary>
-    ''' Clears the list first, so the given rows replace everything shown. Row is Object, so its
-    ''' members are resolved at run time and must exist on each element.
+    ''' Adds the given rows to those already shown; Populate clears the list before it calls
+    ''' PopulateImplementation. Row is Object, so its members are resolved at run time and must
+    ''' exist on each element.
     ''' </summary>
     Public Sub AddDirectoryEntriesToCache(ByVal AllRowData As List(Of Object))
         BeginUpdate()
-        MyBase.Clear()
 
         Dim iconKey As String
         Dim itemText As List(Of Object)
