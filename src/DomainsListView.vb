@@ -230,7 +230,7 @@ Public Class DomainsListView
     ''' result.
     ''' </summary>
     Private Function CloneDomainStruct(ByVal oDomain As Domain) As Domain
-        Using oNewDomain As New Domain()
+        Dim oNewDomain As New Domain()
 
             oNewDomain.AccountName = oDomain.AccountName
             oNewDomain.DomainName = oDomain.DomainName
@@ -245,7 +245,6 @@ Public Class DomainsListView
             oNewDomain.AliasName = oDomain.AliasName
 
             Return oNewDomain
-        End Using
     End Function
 
     ''' <summary>
@@ -291,29 +290,27 @@ Public Class DomainsListView
             Dim lRet As Long = ValueTable.ValueTable_OpenConfigFile("DKIM-" & oDomain.DomainName & ".SYS", hValueTable)
 
             If lRet <> 1 Then
-                MsgBox("Error opening option value table.")
-                ' Leaves before AddItem, so a domain whose file cannot be opened is missing from
-                ' the list.
-                Exit Sub
-            End If
-
-            ' Only a SIGN value of exactly "1" in the TYPE=Options row shows "Signing". A missing
-            ' row or any other value shows "Disabled".
-            lRet = ValueTable.ValueTable_SetRowByPropValue("TYPE", "Options", hValueTable)
-            If (lRet = 1) Then
-                lRet = ValueTable.ValueTable_GetStringProperty("SIGN", dkimValue, False, hValueTable)
-                If dkimValue = "1" Then
-                    itemText.Add("Signing")
+                ' A domain whose file cannot be opened is listed with DKIM shown as "Disabled".
+                itemText.Add("Disabled")
+            Else
+                ' Only a SIGN value of exactly "1" in the TYPE=Options row shows "Signing". A missing
+                ' row or any other value shows "Disabled".
+                lRet = ValueTable.ValueTable_SetRowByPropValue("TYPE", "Options", hValueTable)
+                If (lRet = 1) Then
+                    lRet = ValueTable.ValueTable_GetStringProperty("SIGN", dkimValue, False, hValueTable)
+                    If dkimValue = "1" Then
+                        itemText.Add("Signing")
+                    Else
+                        itemText.Add("Disabled")
+                    End If
                 Else
                     itemText.Add("Disabled")
                 End If
-            Else
-                itemText.Add("Disabled")
-            End If
 
-            ' Close comes before Free on every path after a successful open.
-            lRet = ValueTable.ValueTable_Close(hValueTable)
-            lRet = ValueTable.ValueTable_Free(hValueTable)
+                ' Close comes before Free on every path after a successful open.
+                lRet = ValueTable.ValueTable_Close(hValueTable)
+                lRet = ValueTable.ValueTable_Free(hValueTable)
+            End If
 
         End If
 
