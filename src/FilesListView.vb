@@ -270,7 +270,7 @@ Public Class FilesListView
             RowData.Add(CommandStatus)
         End If
 
-        If (Me.FilesQueryNode.ShowDestinationColumn) Then
+        If (Me.FilesQueryNode.FileType = FilesListType.Queue And Me.FilesQueryNode.ShowDestinationColumn) Then
             RowData.Add(Destination)
         End If
 
