@@ -253,7 +253,7 @@ Public Class FiltersListView
     ''' same platform setting the query uses.
     ''' </summary>
     Private Function CloneFilterStruct(Filter As Administration.Filter) As Administration.Filter
-        Using NewFilter As New Administration.Filter
+        Dim NewFilter As New Administration.Filter
             If ProviderPlatform.GetValue() <> 0 Then
                 NewFilter.Host = Filter.Host
             End If
@@ -268,7 +268,6 @@ Public Class FiltersListView
             NewFilter.Postoffice = Filter.Postoffice
 
             Return NewFilter
-        End Using
     End Function
 
     ''' <summary>
