@@ -77,9 +77,10 @@ Public Class FiltersNode
     Private Sub OrderFilters()
         Try
 
-            Dim frm As New frmFilters
+            Using frm As New frmFilters
 
-            frm.ShowDialog()
+                frm.ShowDialog()
+            End Using
 
             ' Refresh
             ListView.Populate()
