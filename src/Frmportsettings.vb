@@ -74,7 +74,7 @@ Friend Class frmPortSettings
             Exit Sub
         End If
 
-        If CInt(txtSMTPPort.Text) = 0 Then
+        If CDbl(txtSMTPPort.Text) < 1 OrElse CDbl(txtSMTPPort.Text) > 65535 Then
             MsgBox("You need to enter a valid port number.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Warning!")
             txtSMTPPort.Focus()
             Exit Sub
@@ -87,7 +87,7 @@ Friend Class frmPortSettings
                 Exit Sub
             End If
 
-            If CInt(txtAlternatePort.Text) = 0 Then
+            If CDbl(txtAlternatePort.Text) < 1 OrElse CDbl(txtAlternatePort.Text) > 65535 Then
                 MsgBox("You need to enter a valid alternate port number.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Warning!")
                 txtAlternatePort.Focus()
                 Exit Sub
@@ -224,6 +224,7 @@ Friend Class frmPortSettings
         ' The ByRef outputs above are overwritten whatever the result, with zeros and False after
         ' Cancel or the close box, so callers should only use them when this returns True.
         GetSettings = frmPorts.bReturn
+        frmPorts.Dispose()
 
 
     End Function
