@@ -60,7 +60,7 @@ Public Class GroupMembersListView
     End Sub
 
     Private Function CloneGroupMemberStruct(GroupMember As Administration.GroupMember) As Administration.GroupMember
-        Using NewGroupMember As New Administration.GroupMember()
+        Dim NewGroupMember As New Administration.GroupMember()
             NewGroupMember.Host = GroupMember.Host
             NewGroupMember.SetHost()
 
@@ -69,7 +69,6 @@ Public Class GroupMembersListView
             NewGroupMember.Postoffice = GroupMember.Postoffice
 
             Return NewGroupMember
-        End Using
     End Function
 
     Protected Overrides Sub OnDelete(status As SyncStatus)

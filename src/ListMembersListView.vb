@@ -137,7 +137,7 @@ Public Class ListMembersListView
     ''' </summary>
     Private Function CloneListMemberStruct(ByVal ListMember As ListMember) As ListMember
 
-        Using newListMember As ListMember = New ListMember
+        Dim newListMember As ListMember = New ListMember
             newListMember.Host = ListMember.Host
             newListMember.SetHost()
             newListMember.Address = ListMember.Address
@@ -147,7 +147,6 @@ Public Class ListMembersListView
             newListMember.Status = ListMember.Status
 
             Return newListMember
-        End Using
 
     End Function
 
