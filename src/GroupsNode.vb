@@ -95,7 +95,7 @@ Public Class GroupsNode
         Progress.Complete("")
     End Sub
     Private Function CloneGroupStruct(ByVal Group As CylaTia.Administration.Group) As CylaTia.Administration.Group
-        Using clone As New CylaTia.Administration.Group
+        Dim clone As New CylaTia.Administration.Group
             ' On error the clone is still returned, with only the fields copied so far.
             Try
                 clone.Host = Group.Host
@@ -112,7 +112,6 @@ Public Class GroupsNode
             End Try
 
             Return clone
-        End Using
     End Function
 
     Public Sub AddGroup(ByVal Group As Administration.Group)
