@@ -43,8 +43,9 @@ Public Class ImportPostoffices
     End Function
 
     Private Sub Import()
-        ' 1 means every postoffice returned 1, 0 means at least one returned 0, and 2 means some
-        ' other result was seen.
+        ' 1 means every postoffice returned 1, 0 means at least one returned 0 (a mandatory
+        ' provisioner failed), and 2 means some other result (an optional provisioner failed) was
+        ' seen.
         Dim AnyWarnings As Integer
         Try
             AnyWarnings = 1
@@ -68,10 +69,10 @@ Public Class ImportPostoffices
                     Dim res As Long = NewPostoffice.CreateDomain(pm, AddressOf ServiceIsChecked)
                     If res <> 1 Then
                         If res = 0 Then
-                            ' A 0 only replaces a 1, so a 2 from an earlier postoffice is never
+                            AnyWarnings = 0
+                        ElseIf AnyWarnings = 1 Then
+                            ' A 2 only replaces a 1, so a 0 from an earlier postoffice is never
                             ' replaced.
-                            If AnyWarnings = 1 Then AnyWarnings = 0
-                        Else
                             AnyWarnings = 2
                         End If
                     End If
@@ -86,9 +87,9 @@ Public Class ImportPostoffices
             If modProvision.UseProvisioning(False) AndAlso AnyWarnings <> 1 Then
                 Dim details As New frmMsgBoxDetails(ParentForm)
                 If AnyWarnings = 0 Then
-                    details.SetDetails("The operation completed with warnings.", MsgBoxStyle.Information, "Completed", modProvision.Writer.GetText(), False, True)
+                    details.SetDetails("The operation completed with errors.", MsgBoxStyle.Critical, "Error", modProvision.Writer.GetText(), False, True)
                 Else
-                    details.SetDetails("The operation completed successfully.", MsgBoxStyle.Information, "Completed", modProvision.Writer.GetText(), False, True)
+                    details.SetDetails("The operation completed with warnings.", MsgBoxStyle.Information, "Completed", modProvision.Writer.GetText(), False, True)
                 End If
                 details.ShowDialog()
             End If
