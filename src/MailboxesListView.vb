@@ -94,7 +94,7 @@ Public Class MailboxesListView
                 Dim oMailbox As Mailbox = CType(Mailboxes(0), Mailbox)
                 ' E.g. mail root "D:\Mail", post office "main" and mailbox "info" give
                 ' "D:\Mail\main\mailroot\info".
-                Dim MailboxFolder As String = modConfig.GetMailRoot("") + "\" + PostOfficeName + "\mailroot\" + oMailbox.MailboxName
+                Dim MailboxFolder As String = modConfig.GetMailRoot(HostAddress) + "\" + PostOfficeName + "\mailroot\" + oMailbox.MailboxName
                 Process.Start("explorer.exe", MailboxFolder)
             End If
         Catch ex As Exception
@@ -186,9 +186,11 @@ Public Class MailboxesListView
 
         Dim rc As ItemStatus = Status
         Dim bSuccess As Boolean = False
+        Dim bMailboxEdited As Boolean = False
         ' All current fields are passed back unchanged so that only the status differs from
         ' the stored record.
         If oMailbox.EditMailbox(oMailbox.Postoffice, oMailbox.MailboxName, oMailbox.RedirectAddress, oMailbox.RedirectStatus, oMailbox.Status, oMailbox.Limit, oMailbox.Size) = 1 Then
+            bMailboxEdited = True
             Using ip As New Login
                 ip.Host = Me.HostAddress
                 ip.SetHost()
@@ -217,6 +219,7 @@ Public Class MailboxesListView
 
         If bSuccess = False Then
             oMailbox.Status = mbOldStatus
+            If bMailboxEdited Then oMailbox.EditMailbox(oMailbox.Postoffice, oMailbox.MailboxName, oMailbox.RedirectAddress, oMailbox.RedirectStatus, oMailbox.Status, oMailbox.Limit, oMailbox.Size)
             rc = InvertItemStatus(Status)
         End If
 
@@ -249,6 +252,7 @@ Public Class MailboxesListView
 
         If ShowMessageboxForConsole(Me.SnapIn.Console, msg, "Confirm Mailbox Deletion", MessageBoxButtons.YesNo, MessageBoxIcon.Error) = Windows.Forms.DialogResult.Yes Then
             Progress.Initialise("Deleting Selected Mailboxes", -1, "")
+            Dim FailedMailboxes As New List(Of Mailbox)
 
             For Each oMailbox As Mailbox In Mailboxes
                 Try
@@ -264,11 +268,15 @@ Public Class MailboxesListView
                     End If
                 Catch ex As System.Exception
                     MessageBox.Show("Error deleting mailbox. Error:" & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    FailedMailboxes.Add(oMailbox)
                 End Try
                 Progress.Increment(oMailbox.MailboxName)
             Next
 
             Me.RemoveSelectedItems()
+            For Each oFailed As Mailbox In FailedMailboxes
+                Me.AddMailbox(oFailed)
+            Next
         End If
 
         Progress.Complete("")
@@ -400,7 +408,7 @@ Public Class MailboxesListView
     ''' object.
     ''' </summary>
     Private Function CloneMailboxStruct(ByVal oMailbox As Mailbox) As Mailbox
-        Using Mailbox As New Mailbox
+        Dim Mailbox As New Mailbox
             Mailbox.Host = oMailbox.Host
             Mailbox.Limit = oMailbox.Limit
             Mailbox.MailboxName = oMailbox.MailboxName
@@ -410,7 +418,6 @@ Public Class MailboxesListView
             Mailbox.Size = oMailbox.Size
             Mailbox.Status = oMailbox.Status
             Return Mailbox
-        End Using
     End Function
 
     Public Sub AddMailbox(ByVal oMailbox As Mailbox)
