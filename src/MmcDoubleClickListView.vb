@@ -205,10 +205,12 @@ Public Class MmcDoubleClickListView
 
                 'Launch a thread to change the status of the items.
                 Dim Progress As New Progress(status)
-                ' The selection is read when the new thread runs, not when the action fires.
+                ' The selection is copied when the action fires, before the new thread starts.
                 ' SetItemsStatus pairs the two lists by position, so they must describe the same
                 ' selection in the same order.
-                Dim Thread As New System.Threading.Thread(Sub() Me.SetItemsStatus(Me.SelectedItems, Me.SelectedKeys, NewStatus, Progress))
+                Dim ActionItems As New ArrayList(Me.SelectedItems)
+                Dim ActionKeys As New List(Of String)(Me.SelectedKeys)
+                Dim Thread As New System.Threading.Thread(Sub() Me.SetItemsStatus(ActionItems, ActionKeys, NewStatus, Progress))
                 Thread.Start()
             End If
         End If
