@@ -97,11 +97,13 @@ Partial Public Class MmcDoubleClickListViewControl
 
         ' Make sure the virtual list size is correct (this may change depending on the sort).
         If (Filter.Length = 0) Then
-            ' Only the unfiltered size is resynced here. ApplyFilterToVirtualList sets the size
-            ' while a filter is active, and AddItemToCache may have left it at a placeholder of 1.
+            ' The size follows RowsData without a filter and FilteredRowsData with one, since
+            ' AddItemToCache may have left it at a placeholder of 1.
             If List.VirtualListSize <> RowsData.Count Then
                 List.VirtualListSize = RowsData.Count
             End If
+        ElseIf List.VirtualListSize <> FilteredRowsData.Count Then
+            List.VirtualListSize = FilteredRowsData.Count
         End If
 
         ' If we already have this range, no need to do anything.
@@ -254,10 +256,12 @@ Partial Public Class MmcDoubleClickListViewControl
             Dim TheItemData As ItemData = Nothing
             If RowsData.TryGetValue(ItemKey, TheItemData) Then
                 Dim ListItem As ListViewItem = TheItemData.ListItem
-                If ColumnIndex = 0 Then
+                If ListItem Is Nothing Then
+                    Text = TheItemData.RowData(ColumnIndex).ToString()
+                ElseIf ColumnIndex = 0 Then
                     Text = ListItem.Text
                 Else
-                    Text = ListItem.SubItems(ColumnIndex - 1).Text
+                    Text = ListItem.SubItems(ColumnIndex).Text
                 End If
             End If
         End If
@@ -332,6 +336,9 @@ Partial Public Class MmcDoubleClickListViewControl
 
             ' Just add to the cache, dont display
             RowsData.Add(Item.Key, Item)
+            If (Filter.Length > 0) AndAlso ItemPassesFilter(Item) Then
+                FilteredRowsData.Add(Item.Key, Item)
+            End If
 
             ' Setting virtual mode to true really slows down the performance of adding items to the list
             ' in certain situations (Changed from XP to Win7 on 7.1 SP1, who knows why).
@@ -545,10 +552,21 @@ Partial Public Class MmcDoubleClickListViewControl
 
         Dim ItemData As ItemData = Nothing
         If RowsData.TryGetValue(ItemKey, ItemData) Then
-            ' The row leaves the view first, while its ItemData is still at hand, and only then
-            ' leaves the dictionary. An unknown key does nothing.
-            RemoveItemFromList(ItemData)
-            RowsData.Remove(ItemKey)
+            ' Outside virtual mode the row leaves the view first, while its ItemData is still at
+            ' hand, and only then leaves the dictionary. An unknown key does nothing.
+            If List.VirtualMode Then
+                RowsData.Remove(ItemKey)
+                FilteredRowsData.Remove(ItemKey)
+                ListCache = Nothing
+                If Filter.Length > 0 Then
+                    List.VirtualListSize = FilteredRowsData.Count
+                Else
+                    List.VirtualListSize = RowsData.Count
+                End If
+            Else
+                RemoveItemFromList(ItemData)
+                RowsData.Remove(ItemKey)
+            End If
         End If
 
     End Sub
@@ -1048,6 +1066,13 @@ Partial Public Class MmcDoubleClickListViewControl
         FilterDesignRowHeight = CInt(RootLayout.RowStyles.Item(0).Height)
     End Sub
 
+    Private Function GetVirtualRowKey(ByVal Index As Integer) As String
+        If Filter.Length > 0 Then
+            Return FilteredRowsData(FilteredRowsData.Keys(Index)).Key
+        End If
+        Return RowsData(RowsData.Keys(Index)).Key
+    End Function
+
     ''' <summary>
     ''' Passes the selection to the console. One selected row is named after itself. For several
     ''' rows the name is the count, for example "3 Selected Objects".
@@ -1061,8 +1086,8 @@ Partial Public Class MmcDoubleClickListViewControl
                 FormView.SelectionData.Update(SelectedItems, SelectedIndices.Count > 1, Nothing, Nothing)
                 If SelectedIndices.Count = 1 Then
                     ' In virtual mode the display name is the key found at that position in
-                    ' RowsData.
-                    FormView.SelectionData.DisplayName = RowsData(RowsData.Keys(SelectedIndices(0))).Key
+                    ' the shown rows.
+                    FormView.SelectionData.DisplayName = GetVirtualRowKey(SelectedIndices(0))
                 ElseIf SelectedIndices.Count > 1 Then
                     FormView.SelectionData.DisplayName = [String].Format("{0} Selected Objects", SelectedIndices.Count)
                 End If
@@ -1097,7 +1122,7 @@ Partial Public Class MmcDoubleClickListViewControl
                     RightClicked = True
                 End If
             End If
-            FormView.ShowContextMenu(Me.PointToScreen(e.Location), RightClicked)
+            FormView.ShowContextMenu(List.PointToScreen(e.Location), RightClicked)
         End If
     End Sub
 
@@ -1152,7 +1177,7 @@ Partial Public Class MmcDoubleClickListViewControl
             Else
                 FormView.SelectionData.Update(SelectedItems, SelectedIndices.Count > 1, Nothing, Nothing)
                 If SelectedIndices.Count = 1 Then
-                    FormView.SelectionData.DisplayName = RowsData(RowsData.Keys(SelectedIndices(0))).Key
+                    FormView.SelectionData.DisplayName = GetVirtualRowKey(SelectedIndices(0))
                 ElseIf SelectedIndices.Count > 1 Then
                     FormView.SelectionData.DisplayName = [String].Format("{0} Selected Objects", SelectedIndices.Count)
                 End If
