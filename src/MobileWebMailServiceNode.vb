@@ -62,17 +62,21 @@ Public Class MobileWebMailServiceNode
             Dim NewItemPropertyPageControl1 As NewItemPropertyPageControl = New NewItemPropertyPageControl(ppgWebSite, ppgHost)
 
             frmNewItem = New NewItem("Create New Host Header", NewItemPropertyPageControl1)
-            frmNewItem.SplashImage = BrateTecSnapIn.LoadResourceImage("Images_NewHostHeaderSplashImage.jpg")
+            Try
+                frmNewItem.SplashImage = BrateTecSnapIn.LoadResourceImage("Images_NewHostHeaderSplashImage.jpg")
 
-            ' The list is refreshed only when the dialog ends with OK; cancelling leaves it
-            ' unchanged.
-            If (frmNewItem.ShowDialog() = DialogResult.OK) Then
-                Me.OnRefresh(status)
+                ' The list is refreshed only when the dialog ends with OK; cancelling leaves it
+                ' unchanged.
+                If (frmNewItem.ShowDialog() = DialogResult.OK) Then
+                    Me.OnRefresh(status)
 
-            Else
-                Return
+                Else
+                    Return
 
-            End If
+                End If
+            Finally
+                frmNewItem.Dispose()
+            End Try
 
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
