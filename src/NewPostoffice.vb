@@ -111,7 +111,7 @@ Public Class NewPostoffice
         Dim Parameters As ProvisionParameterManager = New Provision.ProvisionParameterManager()
         Me.SetParamsFromForm(Parameters)
 
-        NewPostoffice.CreateDomain(Parameters, New ServiceIsCheckedFunc(AddressOf ServiceIsChecked))
+        Return NewPostoffice.CreateDomain(Parameters, New ServiceIsCheckedFunc(AddressOf ServiceIsChecked))
     End Function
 
     Protected Overrides Sub OnLoad(e As System.EventArgs)
@@ -242,7 +242,7 @@ Public Class NewPostoffice
                     Dim MessageBoxWithDetails As New frmMsgBoxDetails(ParentForm)
 
                     If (Result = 0) Then
-                        MessageBoxWithDetails.SetDetails("The operation completed successfully.", MsgBoxStyle.Information, "Completed", Writer.GetText, False, True)
+                        MessageBoxWithDetails.SetDetails("The operation failed.", MsgBoxStyle.Critical, "Failed", Writer.GetText, False, True)
                     Else
                         MessageBoxWithDetails.SetDetails("The operation completed with warnings.", MsgBoxStyle.Information, "Completed", Writer.GetText, False, True)
                     End If
