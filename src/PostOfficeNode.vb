@@ -91,7 +91,7 @@ Public Class PostOfficeNode
                Try
                    PostofficesNode.DeletePostoffice(PostOfficeName)
                Catch ex As Exception
-
+                   ReportSnapInException(ex, Nothing)
                End Try
            End If
 
@@ -112,7 +112,7 @@ Public Class PostOfficeNode
                End If
 
            Catch ex As Exception
-
+               ReportSnapInException(ex, Nothing)
            End Try
 
        End Sub
@@ -141,7 +141,7 @@ Public Class PostOfficeNode
                        EmailUsers(PostOfficeName)
 
                    Case "SetQuotas"
-                       SetQuotas(PostOfficeName, "")
+                       SetQuotas(PostOfficeName, Host)
 
                    Case "ImportUsers"
                        ImportUsers(PostOfficeName, Host)
