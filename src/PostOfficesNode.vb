@@ -75,7 +75,7 @@ Public Class PostOfficesNode
     ''' values PopulateImplementation uses.
     ''' </summary>
     Private Shared Sub AddCreatedPostofficeToInterface(ByVal PostofficeName As String, ByVal nodePostoffices As PostOfficesNode, ByVal HostAddress As String)
-        Using po As New Postoffice
+        Dim po As New Postoffice
             po.Host = HostAddress
             po.SetHost()
 
@@ -87,8 +87,9 @@ Public Class PostOfficesNode
             If Not nodePostoffices Is Nothing And po.FindFirstPostoffice = 1 Then
                 ' Update the interface to include the new postoffice
                 nodePostoffices.AddPostOffice(po)
+            Else
+                po.Dispose()
             End If
-        End Using
     End Sub
 
 
@@ -265,7 +266,7 @@ Public Class PostOfficesNode
     ''' values while the enumeration object moves on.
     ''' </summary>
     Private Function ClonePostofficeStruct(ByVal source As Postoffice) As Postoffice
-        Using po As New Postoffice
+        Dim po As New Postoffice
 
             po.Host = source.Host
             po.SetHost()
@@ -274,7 +275,6 @@ Public Class PostOfficesNode
             po.Account = source.Account
 
             Return po
-        End Using
     End Function
 
     Public Sub AddPostOffice(ByVal PostOffice As Postoffice)
