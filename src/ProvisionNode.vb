@@ -66,6 +66,9 @@ Public Class ProvisionNode
                 propertyPageCollection.Add(page)
             Next
         Catch ex As Exception
+
+            ReportSnapInException(ex)
+
         End Try
     End Sub
 
