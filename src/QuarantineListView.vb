@@ -31,8 +31,8 @@ Public Class QuarantineListView
     End Function
 
     Private Sub DeliverMessages(ByVal Messages As List(Of FileInfo))
-        Dim cProcessQuarantineOptions As New ProcessQuarantineOptionsControl
-        Dim frm As New CylaTia.Forms.UserControlHostForm(cProcessQuarantineOptions, "Deliver Quarantined Items", System.Windows.Forms.MessageBoxButtons.OKCancel)
+        Using cProcessQuarantineOptions As New ProcessQuarantineOptionsControl
+        Using frm As New CylaTia.Forms.UserControlHostForm(cProcessQuarantineOptions, "Deliver Quarantined Items", System.Windows.Forms.MessageBoxButtons.OKCancel)
         ' Cancelling the options dialog delivers nothing.
         If frm.ShowDialog = DialogResult.OK Then
             Dim iFailures As Integer = 0
@@ -47,6 +47,8 @@ Public Class QuarantineListView
                 MessageBox.Show(String.Format("Failed to deliver {0} of the quarantined messages.", iFailures), "Failures Encountered", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         End If
+        End Using
+        End Using
     End Sub
 
     Public Sub DeliverAllMessages()
