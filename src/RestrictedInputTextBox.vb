@@ -74,6 +74,8 @@ Public Class RestrictedInputTextBox
                     End If
                 End If
                 Me.Focus()
+            ElseIf Me.ErrorProvider IsNot Nothing Then
+                Me.ErrorProvider.SetError(Me, String.Empty)
             End If
         End If
 
