@@ -33,6 +33,7 @@ Imports System.Runtime.InteropServices
         ' on hConnection.
         hConnection = lngResult
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         Initialize = RetVal
     End Function
 
@@ -54,6 +55,7 @@ Imports System.Runtime.InteropServices
         RetVal = modSMSLib.ME_SMS_SetMessageFormat(lngResult, strCommand, intCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         SetMessageFormat = RetVal
     End Function
 
@@ -74,6 +76,7 @@ Imports System.Runtime.InteropServices
         RetVal = modSMSLib.ME_SMS_GetDeviceDetails(lngResult, strCommand, intCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         GetDeviceDetails = RetVal
     End Function
 
@@ -96,6 +99,7 @@ Imports System.Runtime.InteropServices
         ActualSMS = modSMSLib.MESMS_HLP_SendMessage(strCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         SendMessage = ActualSMS
     End Function
 
@@ -119,6 +123,8 @@ Imports System.Runtime.InteropServices
         ' The handle written back by the close call replaces hConnection. Later ME_SMS_ calls use
         ' whatever value it leaves.
         hConnection = lngResult
+        cbResult = Len(Result)
+        UnInitialize = RetVal
     End Function
 
     Public Function ListMessages(ByVal Command_Renamed As String, ByVal cbCommand As Integer, ByRef Result As String, ByRef cbResult As Integer) As Integer
@@ -139,6 +145,7 @@ Imports System.Runtime.InteropServices
         RetVal = modSMSLib.MESMS_HLP_ListMessages(strCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         ListMessages = RetVal
     End Function
 
@@ -158,6 +165,7 @@ Imports System.Runtime.InteropServices
         RetVal = modSMSLib.MESMS_HLP_ListPBDetails(strCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         ListPhonebookDetails = RetVal
     End Function
 
@@ -177,6 +185,7 @@ Imports System.Runtime.InteropServices
         RetVal = modSMSLib.MESMS_HLP_ListPBEntries(strCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         ListPhonebookEntries = RetVal
     End Function
 
@@ -194,6 +203,7 @@ Imports System.Runtime.InteropServices
         intResult = 0
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         ListCombinedPhonebookEntries = RetVal
     End Function
 
@@ -213,6 +223,7 @@ Imports System.Runtime.InteropServices
         RetVal = modSMSLib.MESMS_HLP_ListPBNumbers(strCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         ListPhonebookNumbers = RetVal
     End Function
 
@@ -232,6 +243,7 @@ Imports System.Runtime.InteropServices
         RetVal = modSMSLib.MESMS_HLP_AddPBEntry(strCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         AddPhonebookEntry = RetVal
     End Function
 
@@ -251,6 +263,7 @@ Imports System.Runtime.InteropServices
         RetVal = modSMSLib.MESMS_HLP_ModifyPBEntry(strCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         ModifyPhonebookEntry = RetVal
     End Function
 
@@ -270,6 +283,7 @@ Imports System.Runtime.InteropServices
         RetVal = modSMSLib.MESMS_HLP_DeletePBEntry(strCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         DeletePhonebookEntry = RetVal
     End Function
 
@@ -289,6 +303,7 @@ Imports System.Runtime.InteropServices
         RetVal = modSMSLib.MESMS_HLP_ListPBSources(strCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         ListPhonebookSources = RetVal
     End Function
 
@@ -309,6 +324,7 @@ Imports System.Runtime.InteropServices
         RetVal = modSMSLib.ME_SMS_DeleteMessage(lngResult, strCommand, intCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         DeleteMessage = RetVal
     End Function
 
@@ -329,6 +345,7 @@ Imports System.Runtime.InteropServices
         RetVal = modSMSLib.ME_SMS_ReadMessage(lngResult, strCommand, intCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         ReadMessage = RetVal
     End Function
 
@@ -349,6 +366,7 @@ Imports System.Runtime.InteropServices
         RetVal = modSMSLib.ME_SMS_SetMemory(lngResult, strCommand, intCommand, strResult, intResult)
 
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         SetDeviceMemory = RetVal
     End Function
 
@@ -375,6 +393,7 @@ Imports System.Runtime.InteropServices
         ' reaches the caller.
         On Error GoTo 0
         Result = NonCString(strResult)
+        cbResult = Len(Result)
         ListDevices = RetVal
         Exit Function
 ListDeviceError:
