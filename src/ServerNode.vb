@@ -111,7 +111,7 @@ Public Class ServerNode
                             .Port = -1
                             .Status = -1
 
-                            If .RemoveServer() <> 1 Then MsgBox("Unable to remove")
+                            If .RemoveServer() <> 1 Then MsgBox("Unable to remove") : Exit Sub
                         End With
 
                         CType(Me.Parent, ServersNode).ServerNames.Remove(DisplayName)
