@@ -66,11 +66,16 @@ Public Class ServersNode
         oThread.Start()
     End Sub
     Private Delegate Sub AddServerDelegate(ByVal PostOfficeName As String, ByVal Address As String, ByVal bPrompt As Boolean)
+    Private Delegate Sub ClearServersDelegate()
+
+    Private Sub ClearServers()
+        ServerNames.Clear()
+        Me.Children.Clear()
+    End Sub
 
     Private Sub PopulateServers(Optional ByVal bClear As Boolean = True)
         Try
-            ServerNames.Clear()
-            Me.Children.Clear()
+            Me.SnapIn.Invoke(New ClearServersDelegate(AddressOf ClearServers), Nothing)
             Dim STD_PROGRESS_TICKS As Long = 5
             Me.PopulationStatus.Title = "Loading Servers..."
             Me.PopulationStatus.ReportProgress(0, STD_PROGRESS_TICKS, "Loading Servers...")
@@ -133,6 +138,7 @@ Public Class ServersNode
             Me.PopulationStatus.Complete("Servers Loaded.", True)
         Catch oException As Exception
             BrateTecSnapIn.ReportSnapInException(oException, Nothing)
+            Me.PopulationStatus.Complete("Unable to load servers.", False)
         End Try
     End Sub
     Public Sub AddServer(ByVal ServerName As String, ByVal Address As String, ByVal Prompt As Boolean)
@@ -173,6 +179,7 @@ Public Class ServersNode
                 Children.Insert(ServerNames.IndexOfKey(ServerName), New ServerNode(ServerName, Address))
             End If
         Catch oException As Exception
+            BrateTecSnapIn.ReportSnapInException(oException, Nothing)
         End Try
     End Sub
     Protected Overrides Sub OnAction(ByVal action As Action, ByVal status As AsyncStatus)
