@@ -65,7 +65,9 @@ Public Class ServicesStatusListView
 
             ' Restarting runs on its own thread so the console stays responsive. Items and
             ' keys are captured together and paired by position.
-            Dim Thread As New Threading.Thread(Sub() RestartServices(SelectedItems, SelectedKeys, Progress))
+            Dim Items As New ArrayList(SelectedItems)
+            Dim Keys As New List(Of String)(SelectedKeys)
+            Dim Thread As New Threading.Thread(Sub() RestartServices(Items, Keys, Progress))
             Thread.Start()
         End If
     End Sub
