@@ -126,7 +126,10 @@ Public Class SkinCatalogueListView
                 Try
                     Dim ThumbnailRequest As WebRequest = HttpWebRequest.Create(String.Format("{0}/{1}", "https://www.webmailskins.example/skins", Skin.ThumbnailFilename))
                     Using ThumbnailStream As Stream = ThumbnailRequest.GetResponse.GetResponseStream
-                        Dim Thumbnail = Drawing.Image.FromStream(ThumbnailStream)
+                        Dim Thumbnail As Image
+                        Using DecodedThumbnail As Image = Drawing.Image.FromStream(ThumbnailStream)
+                            Thumbnail = New Drawing.Bitmap(DecodedThumbnail)
+                        End Using
                         ' A thumbnail that fails to download or decode is skipped. The remaining
                         ' skins still get theirs.
                         SnapIn.BeginInvoke(New LoadSkinThumbnailSignature(AddressOf LoadSkinThumbnail), Skin.Id, Thumbnail)
@@ -134,7 +137,7 @@ Public Class SkinCatalogueListView
                     End Using
                 Catch ex As Exception
                 End Try
-                Progress.Initialise(Skin.DisplayName)
+                Progress.Increment(Skin.DisplayName)
             Next
         End If
         Progress.Complete()
@@ -146,7 +149,7 @@ Public Class SkinCatalogueListView
     End Enum
 
     Private Sub InstallSkin(ByVal Skin As SkinCatalogueEntry)
-        ' Returns normally for a restricted skin, so batch callers count it as completed.
+        ' Returns normally for a restricted skin, so batch callers check Restricted to count it.
         If Skin.Restricted Then
             MessageBox.Show(Skin.RestrictionReason, "Restricted Skin", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
@@ -248,13 +251,15 @@ Public Class SkinCatalogueListView
         ' Kept in a field so the deployment button handler can read which skin is shown.
         SkinDetailsView = New ViewSkinControl
         SkinDetailsView.Skin = Skin
-        Dim DeploymentForm As New UserControlHostForm(SkinDetailsView, String.Format("Viewing {0} WebMail Skin", Skin.DisplayName))
-        DeploymentForm.AddButton("Close", DialogResult.Cancel)
-        Dim Operation As DeploymentOperation = IIf(Skin.IsInstalled, DeploymentOperation.Uninstall, DeploymentOperation.Install)
-        Dim DeploymentButton As Button = DeploymentForm.AddButton(Operation.ToString, AddressOf AlterSkinDeploymentButtonClickHandler, DialogResult.OK)
-        ' Required skins cannot be uninstalled, matching the rule in OnSelectionChanged.
-        If Operation = DeploymentOperation.Uninstall And Skin.Required Then DeploymentButton.Enabled = False
-        DeploymentForm.ShowDialog()
+        Using DeploymentForm As New UserControlHostForm(SkinDetailsView, String.Format("Viewing {0} WebMail Skin", Skin.DisplayName))
+            DeploymentForm.AddButton("Close", DialogResult.Cancel)
+            Dim Operation As DeploymentOperation = IIf(Skin.IsInstalled, DeploymentOperation.Uninstall, DeploymentOperation.Install)
+            Dim DeploymentButton As Button = DeploymentForm.AddButton(Operation.ToString, AddressOf AlterSkinDeploymentButtonClickHandler, DialogResult.OK)
+            ' Required skins cannot be uninstalled, matching the rule in OnSelectionChanged.
+            If Operation = DeploymentOperation.Uninstall And Skin.Required Then DeploymentButton.Enabled = False
+            DeploymentForm.ShowDialog()
+        End Using
+        SkinDetailsView.Dispose()
     End Sub
 
     Private Sub ViewSelectedSkin()
@@ -275,7 +280,11 @@ Public Class SkinCatalogueListView
             If SelectedItem.IsInstalled <> (Operation = DeploymentOperation.Install) Then
                 Try
                     AlterSkinDeployment(SelectedItem, Operation)
-                    SuccessfulOperationsCount += 1
+                    If Operation = DeploymentOperation.Install AndAlso SelectedItem.Restricted Then
+                        FailedOperationsCount += 1
+                    Else
+                        SuccessfulOperationsCount += 1
+                    End If
                 Catch ex As Exception
                     MessageBox.Show(String.Format("{0}ation of the {1} skin failed: {2}", Operation.ToString, SelectedItem.DisplayName, ex.Message), String.Format("{0}ation Failed", Operation.ToString), MessageBoxButtons.OK, MessageBoxIcon.Error)
                     FailedOperationsCount += 1
