@@ -55,6 +55,7 @@ Public Class SystemMessagesList
     Private Sub ClearDismissedMessages()
         Messages.DismissedMessageIds.Clear()
         Messages.Save()
+        LoadMessagesList()
         UpdateControlsState()
     End Sub
 
@@ -76,6 +77,8 @@ Public Class SystemMessagesList
         Dim InnerForm As New UserControlHostForm(Display, "System Message Details", MessageBoxButtons.OK)
         InnerForm.ShowIcon = False
         InnerForm.ShowDialog()
+        InnerForm.Dispose()
+        Display.Dispose()
     End Sub
 
     Private Sub LoadSeverityIcon(ByVal Severity As CylaTia.SystemMessages.SystemMessage.SeverityLevel)
