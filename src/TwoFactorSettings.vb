@@ -114,13 +114,14 @@ Public Class TwoFactorSettings
             UpdateFormStatus()
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
     Public Sub UpdateFormStatus()
         Try
             ' Address controls are enabled only when the challenge selection compares equal to 0.
-            Dim enabled As Boolean = (lstChallenge.SelectedValue = 0)
+            Dim enabled As Boolean = (lstChallenge.SelectedItem Is Nothing OrElse CType(lstChallenge.SelectedItem, ListItem).Key = "0")
             lstAddressType.Enabled = enabled
             lblAddressType.Enabled = enabled
             txtAddress.Enabled = enabled
@@ -138,7 +139,7 @@ Public Class TwoFactorSettings
     End Sub
 
     ''' <summary>
-    ''' SaveSettings reports no failure, so Dirty is cleared either way.
+    ''' Dirty is cleared only when SaveSettings completes without an error.
     ''' </summary>
     Public Sub Apply() Implements IAppliable.Apply
         SaveSettings()
@@ -168,6 +169,7 @@ Public Class TwoFactorSettings
             Login.SetTwoFactorOptions(iChallenge, sAddressType, txtAddress.Text, MailboxName, Postoffice)
 
         Catch ex As Exception
+            Throw
         End Try
 
     End Sub
