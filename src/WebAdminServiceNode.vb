@@ -51,6 +51,7 @@ Public Class WebAdminServiceNode
             Dim o As New NewItem("Create New Host Header", ppgNewItemPropertyPageControl)
             o.SplashImage = BrateTecSnapIn.LoadResourceImage("Images_NewHostHeaderSplashImage.jpg")
             Dim Result = o.ShowDialog()
+            o.Dispose()
             ' Only a confirmed dialog triggers a refresh; cancelling leaves the bindings list
             ' as it was.
             If Result = DialogResult.OK Then
@@ -71,6 +72,7 @@ Public Class WebAdminServiceNode
                 ' closes.
                 Dim frmConfigWebAdminSites As New frmSiteSelection
                 frmConfigWebAdminSites.ShowDialog()
+                frmConfigWebAdminSites.Dispose()
         End Select
     End Sub
 
