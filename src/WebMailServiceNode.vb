@@ -74,8 +74,9 @@ Public Class WebMailServiceNode
                 NewHostHeader(status)
             Case "ConfigureSites"
                 ' Unlike WebAdmin, webmail sites are configured through frmAdvSiteConfig.
-                Dim frmConfigWebmailSites As New frmAdvSiteConfig
-                frmConfigWebmailSites.ShowDialog()
+                Using frmConfigWebmailSites As New frmAdvSiteConfig
+                    frmConfigWebmailSites.ShowDialog()
+                End Using
         End Select
     End Sub
 
