@@ -206,6 +206,7 @@ Friend Class frmAccessControl
         frmAccessControl.LoadAccessInformation()
 
         frmAccessControl.ShowDialog()
+        frmAccessControl.Dispose()
     End Sub
 
     Public Shared Sub SetIPs(ByVal sHost As String)
