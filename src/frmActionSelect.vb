@@ -134,6 +134,7 @@ Friend Class frmActionSelect
 				sReturn = 0
 		End Select
 		
+		oSelect.Dispose()
 		SelectAction = sReturn
 
 	End Function
