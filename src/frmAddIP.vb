@@ -105,6 +105,7 @@ Friend Class frmAddIP
         oForm.ShowDialog()
 
         GetIP = oForm.msIP
+        oForm.Dispose()
     End Function
 
     Public Shared Function GetDomainName(Optional ByRef sCaption As String = "", Optional ByRef sTitle As String = "") As String
@@ -128,7 +129,8 @@ Friend Class frmAddIP
         oForm.ShowDialog()
         oForm.mbIsDomainEntry = False
 
-        Return oForm.msIP
+        GetDomainName = oForm.msIP
+        oForm.Dispose()
     End Function
 
     Public Shared Function GetEmailAddress(Optional ByRef sCaption As String = "", Optional ByRef sTitle As String = "") As String
@@ -153,12 +155,13 @@ Friend Class frmAddIP
         oForm.mbIsEmailEntry = False
 
         GetEmailAddress = oForm.msIP
+        oForm.Dispose()
 
     End Function
 
     Private Sub txtIP_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIP.TextChanged
         If msAllowMultiple Then
-            MsgBox(Me.txtIP.Text)
+            System.Diagnostics.Debug.WriteLine(Me.txtIP.Text)
         End If
     End Sub
 End Class
