@@ -48,5 +48,6 @@ Friend Class frmAddressSpoofing
 			SetAddressSpoofing = True
 			nAddressSpoofing = obj.mnSetting
 		End If 
+		obj.Dispose()
 	End Function
 End Class
