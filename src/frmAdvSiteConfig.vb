@@ -147,6 +147,7 @@ Friend Class frmAdvSiteConfig
             LoadSites()
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         End If
+        frmSiteSkins.Dispose()
 
     End Sub
 
