@@ -63,11 +63,12 @@ Friend Class frmAvailableSkins
             End If
         Next
 
-        ' If no folder passes the check the list is empty, and setting index 0 throws
-        ' ArgumentOutOfRangeException.
-        cboBase.SelectedIndex = 0
+        ' If no folder passes the check the list is empty, so nothing is selected or loaded.
+        If cboBase.Items.Count > 0 Then
+            cboBase.SelectedIndex = 0
 
-        modSkins.LoadSkinTypeList(cboBase.Text, lvwSkins)
+            modSkins.LoadSkinTypeList(cboBase.Text, lvwSkins)
+        End If
     End Sub
 
     Private Sub lvwSkins_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvwSkins.MouseDoubleClick
