@@ -59,6 +59,7 @@ Friend Class frmBlacklistSelection
 		oScn.ShowDialog()
 
 		SelectBlacklist = oScn.msBlacklist
+		oScn.Dispose()
 	End Function
 
 	Private Sub frmBlacklistSelection_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
