@@ -98,6 +98,7 @@ Friend Class frmCreateAnnotation
             BrateTecSnapIn.ReportSnapInException(e, Nothing)
         End Try
         CreateAnnotation = frmDisplay.msNew
+        frmDisplay.Dispose()
     End Function
 
 End Class
