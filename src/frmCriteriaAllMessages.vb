@@ -118,8 +118,10 @@ Friend Class frmCriteriaAllMessages
         If LoadFromProvider() Then
             ' Set the form controls
             SetFormControls()
+            cmdOK.Enabled = True
         Else
             ' Unable to load the criteria
+            cmdOK.Enabled = False
 
             MsgBox("Could not load", MsgBoxStyle.Critical, "Error")
 
@@ -173,19 +175,19 @@ Friend Class frmCriteriaAllMessages
         If oCriteria.EditCriteria(RuleID, Status, "", CriteriaType, Description, Values, Frequency) <> 1 Then
 
             MsgBox("Unable to update Criteria", MsgBoxStyle.Critical, "Error")
+            mnAction = 0
 
         Else
 
             ' The reload flag is set only after a successful save.
             modConfig.SetReload()
 
+            ' The caller gets 1 for enabled and 2 for disabled after a successful save. A failed
+            ' save or Cancel gives 0, and so does closing with the title-bar button, since
+            ' mnAction stays at its default.
+            mnAction = IIf(chkStatus.Checked, 1, 2)
+
         End If
-
-
-        ' The caller gets 1 for enabled and 2 for disabled, even when the save failed. Cancel
-        ' gives 0, and so does closing with the title-bar button, since mnAction stays at its
-        ' default.
-        mnAction = IIf(chkStatus.Checked, 1, 2)
 
         ' Unload the dialog
         Me.Close()

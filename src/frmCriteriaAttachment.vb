@@ -162,10 +162,10 @@ Partial Friend Class frmCriteriaAttachment
             MsgBox("Unable to update Criteria", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Error")
         Else
             Call SetReload()
+            ' The caller gets 1 when the criterion is checked, 2 when unchecked and 0 on Cancel or
+            ' a failed save.
+            mnAction = IIf(chkStatus.Checked, 1, 2)
         End If
-        ' The caller gets 1 when the criterion is checked, 2 when unchecked and 0 on Cancel. This
-        ' is set and the dialog closes even when the save failed.
-        mnAction = IIf(chkStatus.Checked, 1, 2)
         Me.Close()
     End Sub
 
@@ -260,6 +260,7 @@ Partial Friend Class frmCriteriaAttachment
             SetFormControls()
         Else
             MsgBox("Could not load", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "Error")
+            cmdOK.Enabled = False
         End If
     End Sub
 

@@ -90,6 +90,7 @@ Friend Class frmCriteriaContainsVirus
 			SetFormControls()
 		Else
 			MsgBox("Could not load", MsgBoxStyle.Critical, "Error")
+			cmdOK.Enabled = False
 		End If
 		
 	End Sub

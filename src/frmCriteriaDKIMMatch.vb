@@ -88,6 +88,7 @@ Friend Class frmCriteriaDKIMMatch
 			SetFormControls()
 		Else
 			MsgBox("Could not load", MsgBoxStyle.Critical, "Error")
+			cmdOK.Enabled = False
 		End If
 		
 	End Sub
@@ -154,10 +155,10 @@ Friend Class frmCriteriaDKIMMatch
 		Else
 			' Reload is flagged only after a successful save.
 			SetReload()
+			' Set only when the save succeeded.
+			mnAction = IIf(chkStatus.Checked, 1, 2)
 		End If
 		
-		' Set after the save attempt whatever its outcome.
-		mnAction = IIf(chkStatus.Checked, 1, 2)
 		Me.Close()
 	End Sub
 End Class

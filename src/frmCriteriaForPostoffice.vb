@@ -147,6 +147,7 @@ Friend Class frmCriteriaForPostoffice
             SetFormControls()
         Else
             MsgBox("Could not load", MsgBoxStyle.Critical, "Error")
+            cmdOK.Enabled = False
         End If
     End Sub
 
@@ -193,9 +194,9 @@ Friend Class frmCriteriaForPostoffice
             MsgBox("Unable to update Criteria", MsgBoxStyle.Critical, "Error")
         Else
             SetReload()
+            ' Set only when the update succeeded: 1 saved and enabled, 2 saved and disabled.
+            mnAction = IIf(chkStatus.Checked, 1, 2)
         End If
-        ' Set even when the update failed: 1 saved and enabled, 2 saved and disabled.
-        mnAction = IIf(chkStatus.Checked, 1, 2)
         Me.Close()
     End Sub
 End Class

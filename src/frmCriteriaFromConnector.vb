@@ -134,6 +134,7 @@ Friend Class frmCriteriaFromConnector
             SetFormControls()
         Else
             MsgBox("Could not load", MsgBoxStyle.Critical, "Error")
+            cmdOK.Enabled = False
         End If
 	End Sub
 	
@@ -185,10 +186,10 @@ Friend Class frmCriteriaFromConnector
             MsgBox("Unable to update Criteria", MsgBoxStyle.Critical, "Error")
         Else
             modConfig.SetReload()
+            ' SetCriteria returns 0 for cancel or a failed update, 1 for saved and enabled, 2 for
+            ' saved and disabled.
+            mnAction = IIf(chkStatus.Checked, 1, 2)
         End If
-       ' SetCriteria returns 0 for cancel, 1 for saved and enabled, 2 for saved and disabled. This
-       ' is set even when the update failed.
-       mnAction = IIf(chkStatus.Checked, 1, 2)
        Me.Close()
     End Sub
 End Class

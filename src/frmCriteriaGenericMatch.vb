@@ -111,6 +111,7 @@ Public Class frmCriteriaGenericMatch
             SetFormControls()
         Else
             MsgBox("Could not load", MsgBoxStyle.Critical, "Error")
+            cmdOK.Enabled = False
         End If
     End Sub
     Public Sub GetFormControls()

@@ -171,6 +171,7 @@ Friend Class frmCriteriaItem
             SetFormControls()
         Else
             MsgBox("Could not load", MsgBoxStyle.Critical, "Error")
+            cmdOK.Enabled = False
         End If
     End Sub
 End Class

@@ -79,6 +79,7 @@ Friend Class frmCriteriaSenderAuthenticated
 
         If LoadFromProvider() = 0 Then
             MsgBox("Could not load", MsgBoxStyle.Critical, "Error")
+            cmdOK.Enabled = False
             Exit Sub
         End If
 
@@ -136,9 +137,8 @@ Friend Class frmCriteriaSenderAuthenticated
             MsgBox("Unable to update Criteria", MsgBoxStyle.Critical, "Error")
         Else
             SetReload()
-
+            mnAction = IIf(chkStatus.Checked, 1, 2)
         End If
-        mnAction = IIf(chkStatus.Checked, 1, 2)
 
         Me.Close()
 

@@ -75,9 +75,9 @@ Friend Class frmCriteriaSizeLimit
         Else
             ' Reload is requested only when EditCriteria reports 1.
             SetReload()
+            ' 1 means saved enabled and 2 means saved disabled; a failed save leaves 0.
+            mnAction = IIf(chkStatus.Checked, 1, 2)
         End If
-        ' 1 means saved enabled and 2 means saved disabled, set even when EditCriteria failed.
-        mnAction = IIf(chkStatus.Checked, 1, 2)
         Me.Close()
     End Sub
 
@@ -161,6 +161,7 @@ Friend Class frmCriteriaSizeLimit
             SetFormControls()
         Else
             MsgBox("Could not load criteria", MsgBoxStyle.Critical, "Error")
+            cmdOK.Enabled = False
         End If
     End Sub
 

@@ -193,6 +193,7 @@ Friend Class frmCriteriaSpamProbability
             SetFormControls()
         Else
             MsgBox("Could not load criteria", MsgBoxStyle.Critical, "Error")
+            cmdOK.Enabled = False
         End If
     End Sub
 

@@ -393,6 +393,7 @@ Friend Class frmCriteriaWordList
             SetFormControls()
         Else
             MsgBox("Could not load", MsgBoxStyle.Critical, "Error")
+            cmdOK.Enabled = False
         End If
 		
 	End Sub
