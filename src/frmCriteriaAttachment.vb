@@ -126,6 +126,7 @@ Partial Friend Class frmCriteriaAttachment
 
         If Not String.IsNullOrEmpty(txtWords.Text) Then
             lsNewArray = txtWords.Text.Split(",".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+            If lsNewArray.Length = 0 Then Exit Sub
 
             ' The first piece replaces the selected item. Any further pieces are appended at the
             ' end of the list, not after the selected item.
@@ -226,6 +227,7 @@ Partial Friend Class frmCriteriaAttachment
             Dim lsWords() As String
             Dim lsValue As String
             lsWords = Split(Values, ",")
+            lstWords.Items.Clear()
             For Each lsValue In lsWords
                 lstWords.Items.Add(lsValue)
             Next
