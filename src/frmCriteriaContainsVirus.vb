@@ -123,13 +123,14 @@ Friend Class frmCriteriaContainsVirus
         End With
 		If oDB.EditCriteria(RuleID, Status, "", CriteriaType, Description, Values, Frequency) <> ProvisionError.ResultOK Then
 			MsgBox("Unable to update Criteria", MsgBoxStyle.Critical, "Error")
+			mnAction = 0
 		Else
 			' Reload is flagged only after a successful save.
 			SetReload()
+			' Set only when the save succeeded.
+			mnAction = IIf(chkStatus.Checked, 1, 2)
 		End If
 		
-		' Set after the save attempt whatever its outcome.
-		mnAction = IIf(chkStatus.Checked, 1, 2)
 		Me.Close()
 	End Sub
 End Class
