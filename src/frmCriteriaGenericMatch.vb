@@ -35,11 +35,12 @@ Public Class frmCriteriaGenericMatch
         lResult = oCriteria.EditCriteria(RuleID, (Status), "", CriteriaType, Description, Values, Frequency)
         If lResult <> 1 Then
             MsgBox("Unable to update Criteria", MsgBoxStyle.Critical, "Error")
+            mnAction = 0
         Else
             SetReload()
+            ' The return code follows the checkbox when the save succeeded.
+            mnAction = IIf(chkStatus.Checked, 1, 2)
         End If
-        ' The return code follows the checkbox whether or not the save succeeded.
-        mnAction = IIf(chkStatus.Checked, 1, 2)
         Close()
     End Sub
     Public Function SetCriteria() As Short
@@ -119,7 +120,9 @@ Public Class frmCriteriaGenericMatch
         Status = chkStatus.CheckState
 
         'Needs Item w/ DisplayMember and Value Menmbers to be set.
-        Values = cboItemToMatch.SelectedItem.countrycode
+        If cboItemToMatch.SelectedItem IsNot Nothing Then
+            Values = cboItemToMatch.SelectedItem.countrycode
+        End If
     End Sub
     Public Sub SetFormControls()
         Me.Text = "Criteria Properties - " & Description
