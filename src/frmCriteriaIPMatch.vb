@@ -86,6 +86,7 @@ Friend Class frmCriteriaIPMatch
 
         If LoadFromProvider() = 0 Then
             MsgBox("Could not load", MsgBoxStyle.Critical, "Error")
+            Me.cmdOK.Enabled = False
             Exit Sub
         End If
 
@@ -110,7 +111,7 @@ Friend Class frmCriteriaIPMatch
 
     Public Sub GetFormControls()
         Status = Me.chkStatus.CheckState
-        Values = Me.txtIP.Text
+        Values = Me.txtIP.Text.Trim
     End Sub
 
 
@@ -130,7 +131,7 @@ Friend Class frmCriteriaIPMatch
         ' Validate the IP address if enabled
         If Me.chkStatus.Checked Then
             ' Only an enabled criterion has its trimmed IP text checked; a disabled one is saved
-            ' with whatever text is in the box.
+            ' without an IP check.
             If Not ValidWildcardIP(txtIP.Text.Trim, False, True) Then
                 MsgBox("You must enter a valid IP address.", MsgBoxStyle.Exclamation, "Error")
                 txtIP.Focus()
@@ -160,9 +161,8 @@ Friend Class frmCriteriaIPMatch
             MsgBox("Unable to update Criteria", MsgBoxStyle.Critical, "Error")
         Else
             SetReload()
-
+            mnAction = IIf(chkStatus.Checked, 1, 2)
         End If
-        mnAction = IIf(chkStatus.Checked, 1, 2)
 
         Me.Close()
 
