@@ -46,8 +46,10 @@ Friend Class frmCriteriaImportance
         Else
             SetReload()
         End If
-        ' The return code follows the checkbox whether or not the save succeeded.
-        If chkStatus.CheckState = System.Windows.Forms.CheckState.Checked Then
+        ' The return code follows the checkbox only when the save succeeded.
+        If lResult <> 1 Then
+            mnAction = 0
+        ElseIf chkStatus.CheckState = System.Windows.Forms.CheckState.Checked Then
             mnAction = 1
         Else
             mnAction = 2
