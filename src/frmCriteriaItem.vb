@@ -77,10 +77,11 @@ Friend Class frmCriteriaItem
             .Postoffice = Postoffice
             .Mailbox = Mailbox
 
-            ' Only a return of 1 counts as saved. On any other result the dialog still closes and
-            ' still reports 1 or 2.
+            ' Only a return of 1 counts as saved. On any other result the dialog stays open and
+            ' reports nothing.
             If .EditCriteria(RuleID, Status, "", CriteriaType, Description, Values, Frequency) <> 1 Then
                 MsgBox("Unable to update Criteria", MsgBoxStyle.Critical, "Error")
+                Exit Sub
             Else
                 SetReload()
             End If
