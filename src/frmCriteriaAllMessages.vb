@@ -74,6 +74,7 @@ Friend Class frmCriteriaAllMessages
             Status = .Status
             CriteriaType = .CriteriaType
             Description = .Description
+            Frequency = .Frequency
 
         End With
 

@@ -217,6 +217,7 @@ Partial Friend Class frmCriteriaAttachment
             Status = .Status
             CriteriaType = .CriteriaType
             Description = .Description
+            Frequency = .Frequency
         End With
     End Function
 

@@ -62,6 +62,7 @@ Friend Class frmCriteriaContainsVirus
 			Status = .Status
 			CriteriaType = .CriteriaType
 			Description = .Description
+			Frequency = .Frequency
 		End With
 		
 	End Function

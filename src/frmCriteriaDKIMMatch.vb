@@ -68,6 +68,7 @@ Friend Class frmCriteriaDKIMMatch
 			Status = .Status
 			CriteriaType = .CriteriaType
 			Description = .Description
+			Frequency = .Frequency
 		End With
 		
 	End Function

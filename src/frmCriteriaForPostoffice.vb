@@ -50,6 +50,7 @@ Friend Class frmCriteriaForPostoffice
             Me.Status = .Status
             Me.CriteriaType = .CriteriaType
             Me.Description = .Description
+            Me.Frequency = .Frequency
         End With
     End Function
 

@@ -43,6 +43,7 @@ Friend Class frmCriteriaFromConnector
             Me.Status = .Status
             Me.CriteriaType = .CriteriaType
             Me.Description = .Description
+            Me.Frequency = .Frequency
         End With
 	End Function
 	

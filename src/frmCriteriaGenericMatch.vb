@@ -73,6 +73,7 @@ Public Class frmCriteriaGenericMatch
             Status = .Status
             CriteriaType = .CriteriaType
             Description = .Description
+            Frequency = .Frequency
         End With
         LoadFromProvider = lResult
     End Function

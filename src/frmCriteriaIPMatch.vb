@@ -66,6 +66,7 @@ Friend Class frmCriteriaIPMatch
             Me.Status = .Status
             Me.CriteriaType = .CriteriaType
             Me.Description = .Description
+            Me.Frequency = .Frequency
 
         End With
         mobjCriteria = Nothing

@@ -150,6 +150,7 @@ Friend Class frmCriteriaImportance
             Status = .Status
             CriteriaType = .CriteriaType
             Description = .Description
+            Frequency = .Frequency
         End With
         LoadFromProvider = lResult
     End Function

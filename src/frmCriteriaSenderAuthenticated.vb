@@ -60,6 +60,7 @@ Friend Class frmCriteriaSenderAuthenticated
             Me.Status = .Status
             Me.CriteriaType = .CriteriaType
             Me.Description = .Description
+            Me.Frequency = .Frequency
         End With
         mobjCriteria = Nothing
 

@@ -107,9 +107,9 @@ Friend Class frmCriteriaSpamProbability
             ' Reload is requested only when EditCriteria reports 1.
             CylaTia.Administration.Console.modConfig.SetReload()
         End If
-        ' 1 means saved enabled and 2 means saved disabled. This is set even when EditCriteria did
-        ' not return 1.
-        mnAction = IIf(chkStatus.Checked, 1, 2)
+        ' 1 means saved enabled and 2 means saved disabled. When EditCriteria did not return 1
+        ' this is 0.
+        mnAction = IIf(nStatus <> 1, 0, IIf(chkStatus.Checked, 1, 2))
         Me.Close()
     End Sub
 
@@ -157,6 +157,7 @@ Friend Class frmCriteriaSpamProbability
             Status = .Status
             CriteriaType = .CriteriaType
             Description = .Description
+            Frequency = .Frequency
         End With
     End Function
 

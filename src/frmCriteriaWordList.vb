@@ -282,6 +282,7 @@ Friend Class frmCriteriaWordList
         Status = oCriteria.Status
         CriteriaType = oCriteria.CriteriaType
         Description = oCriteria.Description
+        Frequency = oCriteria.Frequency
         oCriteria = Nothing
 		
 	End Function
