@@ -188,6 +188,7 @@ Friend Class frmCriteriaWordList
 		' Quoted so a path containing spaces reaches the editor as one argument.
 		engProcess.StartInfo.Arguments = """" & pathName & """"
 		engProcess.Start()
+		engProcess.Dispose()
 	End Sub
 	
 	Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
@@ -221,11 +222,12 @@ Friend Class frmCriteriaWordList
 
 		If oCriteria.EditCriteria(RuleID, Status, "", CriteriaType, Description, Values, Frequency) <> 1 Then
 			MsgBox("Unable to update Criteria", MsgBoxStyle.Critical, "Error")
+			Exit Sub
 		Else
 			SetReload()
 		End If
 
-        ' The dialog closes and reports 1 or 2 whether or not the save above succeeded.
+        ' The dialog closes and reports 1 or 2 only after the save above succeeded.
         If chkStatus.CheckState = System.Windows.Forms.CheckState.Checked Then
             mnAction = 1
         Else
