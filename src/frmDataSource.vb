@@ -19,6 +19,7 @@ Friend Class frmDataSource
 		theFrmInstance.LoadFormValues()
 		
 		theFrmInstance.ShowDialog()
+		theFrmInstance.Dispose()
 	End Sub
 	
 	Private Sub LoadFormValues()
@@ -87,9 +88,9 @@ Friend Class frmDataSource
 		
 		Try
 
-            ' Only text containing "DSN=" (case-sensitive) opens the connection. Otherwise it
+            ' Any non-empty text is used as the connection string. If it is empty the connection
             ' stays closed, and the execute below fails and is reported as a query error.
-            If txtDataSource.Text.Contains("DSN=") Then
+            If txtDataSource.Text.Length > 0 Then
 				oCN.ConnectionString = txtDataSource.Text
 				oCN.Open()
 			End If
