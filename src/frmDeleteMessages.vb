@@ -48,7 +48,7 @@ Friend Class frmDeleteMessages
         Catch ex As Exception
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Return True
+            Return False
         End Try
 
 
