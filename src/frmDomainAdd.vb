@@ -28,10 +28,11 @@ Friend Class frmDomainAdd
     ''' any other way, because msIP is never set then.
     ''' </summary>
     Public Shared Function GetDomain(Optional ByVal AllowIPv6Addresses As Boolean = True) As String
-        Dim frm As New frmDomainAdd
-        frm.AllowIPv6Addresses = AllowIPv6Addresses
-        frm.ShowDialog()
-        Return frm.msIP
+        Using frm As New frmDomainAdd
+            frm.AllowIPv6Addresses = AllowIPv6Addresses
+            frm.ShowDialog()
+            Return frm.msIP
+        End Using
     End Function
 
     Private Sub frmDomainAdd_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
