@@ -27,9 +27,10 @@ Friend Class frmDomainLiterals
 	End Sub
 	
 	Public Shared Sub SetLiterals(ByRef sHost As String)
-		Dim frm As New frmDomainLiterals
-		frm.msHost = sHost
-		frm.ShowDialog()
+		Using frm As New frmDomainLiterals
+			frm.msHost = sHost
+			frm.ShowDialog()
+		End Using
 	End Sub
 	
 	Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
