@@ -60,6 +60,12 @@ Friend Class frmEditPOPC
             txtPort.Focus()
             Exit Sub
         End If
+        Dim lPortValue As Integer
+        If Not Integer.TryParse(txtPort.Text, lPortValue) OrElse lPortValue < 1 OrElse lPortValue > 65535 Then
+            MsgBox("The port must be a number between 1 and 65535.", MsgBoxStyle.Exclamation, "Error")
+            txtPort.Focus()
+            Exit Sub
+        End If
 
 
         ' Check Username
@@ -147,6 +153,7 @@ Friend Class frmEditPOPC
         If tSetting.GetPOPRetreiver() = 0 Then
             MsgBox("Error: Could not load POP Retrieval settings", MsgBoxStyle.Exclamation, "Error")
             f.Close()
+            f.Dispose()
             Exit Sub
         End If
 
@@ -194,7 +201,11 @@ Friend Class frmEditPOPC
                 .LocalPostoffice = sAccount
                 .MailServer = sMailserver
                 .Password = ""
-                .Port = CInt(sPort)
+                If IsNumeric(sPort) Then
+                    .Port = CInt(sPort)
+                Else
+                    .Port = -1
+                End If
                 .Status = -1
                 .UserName = sUsername
             End With
@@ -209,6 +220,7 @@ Friend Class frmEditPOPC
 
         End If
 
+        f.Dispose()
     End Sub
 
     Public Shared Sub AddPOPRetrieval(ByRef sAccount As String, ByRef sMailbox As String, ByRef sHost As String)
@@ -251,6 +263,7 @@ Friend Class frmEditPOPC
             End With
         End If
 
+        f.Dispose()
     End Sub
 
     Private Sub txtPort_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtPort.KeyPress
