@@ -38,7 +38,7 @@ Friend Class frmEmailUsers
             txtFrom.Focus()
             Exit Sub
         Else
-            msFrom = txtFrom.Text
+            msFrom = txtFrom.Text.Trim
         End If
 
         If String.IsNullOrEmpty(txtSubject.Text.Trim) Then
@@ -103,6 +103,7 @@ Friend Class frmEmailUsers
         frm.chkOnlyEnabled.Checked = True
 
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
@@ -342,7 +343,7 @@ Friend Class frmEmailUsers
                 sbSource.AppendLine()
                 ' ReadAllBytes loads the whole file. A missing or unreadable path throws here,
                 ' before any message file is written for the run.
-                sbSource.AppendLine(Convert.ToBase64String(System.IO.File.ReadAllBytes(sAttachment)))
+                sbSource.AppendLine(Convert.ToBase64String(System.IO.File.ReadAllBytes(sAttachment), Base64FormattingOptions.InsertLineBreaks))
             Next
 
             sbSource.AppendLine()
