@@ -275,10 +275,11 @@ Friend Class frmEncryptWizard
                 If Not Directory.Exists(sDir + "\backup") Then
                     Dim di As DirectoryInfo = Directory.CreateDirectory(sDir + "\backup")
                     If di Is Nothing Then
-                        Login.SetEncryptionKey("")
+                        Login.SetEncryptionKey(oldKey)
                         Cursor.Current = Cursors.Default
                         MsgBox("Could not create backup directory in your CylaTia path. Conversion cannot continue.", MsgBoxStyle.Exclamation, "Error")
                         lblStatus2.Font = New System.Drawing.Font(lblStatus2.Font, lblStatus2.Font.Style And Not FontStyle.Bold)
+                        RestartServices(runningServices)
                         Exit Sub
                     End If
                 End If
@@ -287,18 +288,20 @@ Friend Class frmEncryptWizard
                 fiDestination = fiSource.CopyTo(sDir + "\backup\AUTH_BACKUP.TAB", True)
 
                 If fiDestination Is Nothing Then
-                    Login.SetEncryptionKey("")
+                    Login.SetEncryptionKey(oldKey)
                     Cursor.Current = Cursors.Default
                     MsgBox("Error:" + Err.Description & vbCrLf & "Conversion aborted, can't back up AUTH.TAB file.", MsgBoxStyle.Exclamation, "Error")
                     lblStatus2.Font = New System.Drawing.Font(lblStatus2.Font, lblStatus2.Font.Style And Not FontStyle.Bold)
 
+                    RestartServices(runningServices)
                     Exit Sub
                 End If
             Else
-                Login.SetEncryptionKey("")
+                Login.SetEncryptionKey(oldKey)
                 Cursor.Current = Cursors.Default
                 MsgBox("Your CylaTia directory could not be found. There is a problem with your installation. Conversion of passwords has failed.", MsgBoxStyle.Exclamation, "Error")
                 lblStatus2.Font = New System.Drawing.Font(lblStatus2.Font, lblStatus2.Font.Style And Not FontStyle.Bold)
+                RestartServices(runningServices)
                 Exit Sub
             End If
 
@@ -426,12 +429,35 @@ Friend Class frmEncryptWizard
         ShowPage()
         Cursor.Current = Cursors.Default
         Exit Sub
-' Errors trapped here return without restarting services or moving to the final page.
+' Errors trapped here restart the stopped services and return without moving to the final page.
 errHandle:
         Cursor.Current = Cursors.Default
         MsgBox(Err.Description)
+        RestartServices(runningServices)
+        cmdNext.Enabled = True
 
 
+    End Sub
+
+    Private Sub RestartServices(ByVal runningServices As List(Of String))
+        If runningServices Is Nothing OrElse runningServices.Count = 0 Then Exit Sub
+        Dim objService As Service = New Service()
+        objService.Host = gHost
+        objService.ShortName = ""
+        objService.DisplayName = ""
+        objService.Status = -1
+        Dim res As Long = objService.FindFirstService()
+        If (res = 1) Then
+            Do
+                If (runningServices.Contains(objService.ShortName)) Then
+                    objService.StartService()
+                End If
+                objService.ShortName = ""
+                objService.DisplayName = ""
+                objService.Status = -1
+                res = objService.FindNextService()
+            Loop Until res <> 1
+        End If
     End Sub
 
     Private Sub txtKey_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtKey.KeyPress
