@@ -35,6 +35,7 @@ Friend Class frmFilterItem
         admForm.ShowDialog()
         AddFilter = admForm.Filter
         sFiltername = admForm.Description
+        admForm.Dispose()
     End Function
 
     ''' <summary>
@@ -49,6 +50,7 @@ Friend Class frmFilterItem
         admForm.msHost = sHost
         admForm.ShowDialog()
         RenameFilter = admForm.Filter
+        admForm.Dispose()
     End Function
 	
 	Public Sub LoadFilters(ByRef CurrentList As ComboBox)
@@ -177,6 +179,7 @@ Friend Class frmFilterItem
                         ' straight from the text box.
                         If .EditFilter(FilterEntryID, IIf(chkStatus.Checked, 1, 0), txtName.Text, ActionID, Note, CriteriaID, 0, -1) <> 1 Then
                             MessageBox.Show("The update to the filter failed.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                            Return Nothing
                         Else
                             .Description = Description
                             .Status = Status
@@ -261,7 +264,7 @@ Friend Class frmFilterItem
 		Try
 			oFilter = New Filter
 			With oFilter
-	            .Host = gHost
+	            .Host = msHost
 	            .SetHost()
 	            .ActionID = ""
 	            .CriteriaID = ""
