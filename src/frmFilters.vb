@@ -55,9 +55,10 @@ Friend Class frmFilters
 
         If Filter.ChangeFilterOrder(ListIt.Tag, lSelectedIndex + 1, "", "", "") = False Then
             MessageBox.Show("Failed to find selected filter", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End If
 
-        ' The row moves in the list even when ChangeFilterOrder reports failure.
+        ' The row moves in the list only when ChangeFilterOrder reports success.
         MoveSelectedItemInListView(lvwFilters, 1)
         SetButtons()
 
@@ -75,6 +76,7 @@ Friend Class frmFilters
         ' Up sends the new one-based position, so the third row (index 2) sends 2.
         If Filter.ChangeFilterOrder(ListIt.Tag, lSelectedIndex - 1, "", "", "") = False Then
             MessageBox.Show("Failed to find selected filter", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End If
 
 
@@ -148,10 +150,14 @@ Friend Class frmFilters
 
     End Sub
     ''' <summary>
-    ''' Only mouse clicks refresh the buttons; selection changed from the keyboard does not call
-    ''' SetButtons.
+    ''' Mouse clicks and any selection change, including from the keyboard, refresh the buttons
+    ''' through SetButtons.
     ''' </summary>
     Private Sub lvwFilters_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvwFilters.MouseClick
+        SetButtons()
+    End Sub
+
+    Private Sub lvwFilters_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwFilters.SelectedIndexChanged
         SetButtons()
     End Sub
 End Class
