@@ -14,6 +14,7 @@ Friend Class frmFolderClean
 		fProps.Folder = Folder
 		fProps.host = host
 		fProps.ShowDialog()
+		fProps.Dispose()
 	End Sub
 	
 	Private Sub chkEnabled_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkEnabled.CheckStateChanged
@@ -54,6 +55,7 @@ Friend Class frmFolderClean
 		End If
 
 		Option_Renamed.ValueName = "Agent-Purge-" & Folder & "-Value"
+		count = 0
 		count = Option_Renamed.GetOption
 		If (count = 0) Then
 			txtDays.Text = "0"
@@ -62,6 +64,7 @@ Friend Class frmFolderClean
 		End If
 
 		Option_Renamed.ValueName = "Agent-Purge-" & Folder & "-DeleteUnread"
+		count = 0
 		count = Option_Renamed.GetOption
 		If (count = 0) Then
 			chkDeleteUnread.Checked = False
