@@ -58,8 +58,8 @@ Friend Class frmHam
             If Not String.IsNullOrEmpty(Address) Then
 
                 ' EHLO strings are saved without a wrapper, so only the string length is added to
-                ' the loaded list.
-                If Address.Length + msList.Length >= 2047 Then
+                ' the current list.
+                If Address.Length + CurrentListLength() >= 2047 Then
                     MessageBox.Show("You have reach the maximum number of strings you can enter.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
                     lstAddresses.Items.Add(Address)
@@ -86,9 +86,9 @@ Friend Class frmHam
                 Dim Link As String = "[SMTP:],"
 
                 ' "[SMTP:]," is the 8 characters of wrapper and separator each address adds when
-                ' saved. A 20-character address is refused once the list read when the dialog
-                ' opened reaches 2019 characters (20 + 8 + 2019 = 2047).
-                If Address.Length + Link.Length + msList.Length >= 2047 Then
+                ' saved. A 20-character address is refused once the list as it currently stands
+                ' reaches 2019 characters (20 + 8 + 2019 = 2047).
+                If Address.Length + Link.Length + CurrentListLength() >= 2047 Then
                     MessageBox.Show("You have reach the maximum number of addresses you can enter.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
                     lstAddresses.Items.Add(Address)
@@ -97,6 +97,18 @@ Friend Class frmHam
         End If
 
     End Sub
+
+    Private Function CurrentListLength() As Integer
+        Dim Total As Integer = 0
+        Dim Count As Integer = 0
+        For Each Item As Object In lstAddresses.Items
+            If Count > 0 Then Total += 1
+            Total += Item.ToString.Length
+            If Mode <> "EHLO" Then Total += 7
+            Count += 1
+        Next
+        Return Total
+    End Function
 
     Private Sub cmdRemove_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRemove.Click
         Dim sMessage As String = "Are you sure you wish to remove the selected address?"
@@ -157,6 +169,7 @@ Friend Class frmHam
         Next
 
         frm.ShowDialog()
+        frm.Dispose()
 
     End Function
 End Class
