@@ -113,6 +113,7 @@ Friend Class frmIPBindingDetail
         ' False unless OK passed validation and the settings were saved; Cancel or closing the
         ' window leaves it False.
         SetIPbinding = frmNew.mbOK
+        frmNew.Dispose()
     End Function
 
     Private Sub cboPostoffice_DropDown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboPostoffice.DropDown
