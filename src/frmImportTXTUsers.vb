@@ -80,6 +80,7 @@ Friend Class frmImportTXTUsers
 
         bInvalidNames = False
         oReader = New StreamReader(oFile.OpenRead)
+        Try
         Do While oReader.EndOfStream = False
             Dim sPassword As String
             Dim sMailbox As String
@@ -229,6 +230,8 @@ Friend Class frmImportTXTUsers
                             bInvalidNames = True
                         End If
                     End If
+                Else
+                    bInvalidNames = True
                 End If
             Else
                 'Not valid, do not check 
@@ -237,7 +240,9 @@ Friend Class frmImportTXTUsers
         Loop
 
 
-        oReader.Close()
+        Finally
+            oReader.Close()
+        End Try
 
 
         Cursor.Current = Cursors.Default
