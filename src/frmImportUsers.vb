@@ -57,6 +57,7 @@ Friend Class frmImportUsers
             System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
 
             frm.ShowDialog()
+            frm.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "CylaTia", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -233,7 +234,7 @@ Friend Class frmImportUsers
 		
 		Try
 			objContainer = GetObject("WinNT:")
-			' Errors are swallowed, so a failing WinNT: or LDAP: lookup can leave cboDomains
+			' Errors are reported, and a failing WinNT: or LDAP: lookup can leave cboDomains
 			' partly filled or empty.
 			For	Each objDomain In CType(objContainer, System.Collections.IEnumerable)
 				cboDomains.Items.Add(objDomain.Name)
@@ -244,6 +245,7 @@ Friend Class frmImportUsers
 				cboDomains.Items.Add(objDomain.DistinguishedName)
 			Next objDomain
 		Catch ex As Exception
+			MessageBox.Show("Error loading domains: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 	End Sub
 	
