@@ -84,7 +84,10 @@ Partial Friend Class frmLogPurgeSettings
 	
 	Private Sub SetDirectoryEntry(ByRef lv As System.Windows.Forms.ListView, ByRef dir_Renamed As String)
 		
-		Dim oItem As System.Windows.Forms.ListViewItem = lv.FindItemWithText(dir_Renamed)
+		Dim oItem As System.Windows.Forms.ListViewItem = Nothing
+		If lv.Items.Count > 0 Then
+			oItem = lv.FindItemWithText(dir_Renamed, False, 0, False)
+		End If
 		
 		If oItem Is Nothing Then
 			oItem = lv.Items.Add(dir_Renamed)
@@ -123,7 +126,9 @@ Partial Friend Class frmLogPurgeSettings
 	
 	Private Sub lvLogDirs_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lvLogDirs.Click
         ' A missing Type value reads as 0, which leaves Delete disabled for that entry.
-        cmdDelete.Enabled = RegistryAccess.GetRegistryLong(gPurgeRegPath & "\" & "\" & lvLogDirs.SelectedItems(0).Text, "Type", 0L, "") <> 0
+        If lvLogDirs.SelectedItems.Count > 0 Then
+            cmdDelete.Enabled = RegistryAccess.GetRegistryLong(gPurgeRegPath & "\" & "\" & lvLogDirs.SelectedItems(0).Text, "Type", 0L, "") <> 0
+        End If
 	End Sub
 	
 	Private Sub lvLogDirs_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lvLogDirs.DoubleClick
