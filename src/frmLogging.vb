@@ -10,12 +10,13 @@ Public Class frmLogging
     Private LogOptions As New Dictionary(Of String, String)
 
     Public Shared Sub SetLogging(ByVal Service As String, ByVal RelativeServiceRegistryPath As String, ByVal sHost As String)
-        Dim oForm As New frmLogging
-        oForm.Text = Service & " Logging"
-        oForm.msHost = sHost
-        oForm.Service = Service
-        oForm.RelativeServiceRegistryPath = RelativeServiceRegistryPath
-        oForm.ShowDialog()
+        Using oForm As New frmLogging
+            oForm.Text = Service & " Logging"
+            oForm.msHost = sHost
+            oForm.Service = Service
+            oForm.RelativeServiceRegistryPath = RelativeServiceRegistryPath
+            oForm.ShowDialog()
+        End Using
     End Sub
 
     Protected Overrides Sub OnShown(ByVal e As System.EventArgs)
