@@ -69,8 +69,13 @@ Friend Class frmLogin
             oHost.UserName = txtUsername.Text
             oHost.Password = txtPassword.Text
             ' The port box must hold a number: CInt throws on empty or non-numeric text, and
-            ' this runs before the Try below, so its handler does not catch that.
-            oHost.Port = CInt(txtPort.Text)
+            ' this runs before the Try below, so the error is shown here instead.
+            Try
+                oHost.Port = CInt(txtPort.Text)
+            Catch ex As Exception
+                MessageBox.Show("The port must be a number.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End Try
             oHost.AddHost()
 
 
@@ -92,10 +97,10 @@ Friend Class frmLogin
                     Try
                         With Process.GetCurrentProcess
                             ' The log is named after the process, e.g. "mmc-4120.log" in the
-                            ' MMC folder. OpenOrCreate does not truncate, so a file left by an
-                            ' earlier process with the same id is written over from its start.
+                            ' MMC folder. Create truncates, so a file left by an earlier
+                            ' process with the same id is replaced.
                             sJournalDir = sJournalDir & "\" & .ProcessName & "-" & .Id & ".log"
-                            oSWMMC = New FileStream(sJournalDir, FileMode.OpenOrCreate)
+                            oSWMMC = New FileStream(sJournalDir, FileMode.Create)
                             oSession.Journal = New AdapterBase.ActivityWriter(oSWMMC)
                         End With
 
@@ -228,6 +233,7 @@ Friend Class frmLogin
             Dim handle = System.Diagnostics.Process.GetCurrentProcess().MainWindowHandle
             frmLogin.ShowDialog(New WindowWrapper(handle))
         End If
+        frmLogin.Dispose()
         LoginToCluster = gAuthenticated
     End Function
 
