@@ -26,6 +26,7 @@ Friend Class frmManage
 	''' </summary>
 	Private ActionID As String
 	Private msFilterID As String
+	Private msAttributesID As String
 	Private msPostoffice As String
 	Private msMailbox As String
 	''' <summary>
@@ -346,7 +347,7 @@ Err_cmdAdd_Click:
         Using objAttributes As Filters = New Filters(msPostoffice, msMailbox, Nothing)
             ' If the filter record is not found, the match-all choice is dropped without any
             ' message.
-            If objAttributes.GetFirst(msFilterID) Then
+            If objAttributes.GetFirst(msAttributesID) Then
 
                 objAttributes.SetProperty(6, IIf(Me.chkMatchAll.Checked, "1", "0"))
                 objAttributes.Commit()
@@ -468,6 +469,7 @@ Err_cmdAdd_Click:
             frmTask.msPostoffice = sPostoffice
             frmTask.msMailbox = sMailbox
             frmTask.msHost = sHost
+            frmTask.msAttributesID = FilterID
 
             ' This match-all lookup runs before the prefix rewrite below, so it uses the filter ID
             ' exactly as passed in.
@@ -558,12 +560,13 @@ Err_cmdAdd_Click:
             frmTask.LoadTasks(FilterID, frmTask.lvwActions, 0)
             frmTask.msCriteriaID = FilterID
 
-            ' The form is modal. Any exception during the setup above is swallowed by the Catch,
+            ' The form is modal. Any exception during the setup above is reported by the Catch,
             ' and then the dialog is not shown at all.
             frmTask.ShowDialog()
 
         Catch ex As Exception
             ' Operation aborted
+            MessageBox.Show("Failed to open filter: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 	
