@@ -153,13 +153,16 @@ Friend Class frmMapping
             oFrm.ShowDialog()
 
             AddMapping = oFrm.msMapping
-            oFrm.Dispose()
 
         Catch exc As Exception
 
             MsgBox("Error adding address map for mailbox: " + Err.Description, MsgBoxStyle.Critical, "Error")
             AddMapping = ""
             Exit Function
+
+        Finally
+
+            oFrm.Dispose()
 
         End Try
 
