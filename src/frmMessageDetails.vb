@@ -205,9 +205,9 @@ Public Class frmMessageDetails
                     End With
 
                     ' EditLogin writes back l's fields as they stand after GetLogin. Only the
-                    ' status comes from mb.
+                    ' status changes: 0 disables the login, as EditMailbox above did the mailbox.
                     If l.GetLogin() = 1 Then
-                            If l.EditLogin(l.UserName, mb.Status, l.Password, l.Account, l.Description, l.LoginAttempts, l.LastAttempt, l.LastSuccessfulLogin, l.Rights) = 1 Then
+                            If l.EditLogin(l.UserName, 0, l.Password, l.Account, l.Description, l.LoginAttempts, l.LastAttempt, l.LastSuccessfulLogin, l.Rights) = 1 Then
                                 bOK = True
                             Else
                                 MessageBox.Show("Failed to change the status of the mailbox login configuration.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -234,6 +234,7 @@ Public Class frmMessageDetails
         ' The tracker is called with "SMTP" and the message file name, which is the same as the
         ' command file name.
         p = System.Diagnostics.Process.Start(GetApplicationDirectory() + "\MEMSGTRK.exe", "SMTP " + MessageFile.Name)
+        If p IsNot Nothing Then p.Dispose()
     End Sub
 
    
