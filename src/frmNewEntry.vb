@@ -33,6 +33,7 @@ Friend Class frmNewEntry
         If oBrowse.ShowDialog() = Windows.Forms.DialogResult.OK Then
             txtDirPath.Text = oBrowse.SelectedPath
         End If
+        oBrowse.Dispose()
 
 	End Sub
 
@@ -44,6 +45,7 @@ Friend Class frmNewEntry
         If oBrowse.ShowDialog() = Windows.Forms.DialogResult.OK Then
             txtTargetDir.Text = oBrowse.SelectedPath
         End If
+        oBrowse.Dispose()
 
     End Sub
 
@@ -59,18 +61,19 @@ Friend Class frmNewEntry
         If (Not mbCustom) Then
             SaveSettings(msSelection)
         Else
-            If String.IsNullOrEmpty(msSelection) Then
-                If Not _frmLogPurgeSettings.lvLogDirs.FindItemWithText(txtEntryName.Text) Is Nothing Then
+            Dim sKeyName As String = msSelection
+            If String.IsNullOrEmpty(sKeyName) Then
+                If _frmLogPurgeSettings.lvLogDirs.Items.Count > 0 AndAlso Not _frmLogPurgeSettings.lvLogDirs.FindItemWithText(txtEntryName.Text, False, 0, False) Is Nothing Then
                     MessageBox.Show("An entry with this name already exists")
                     Return
                 End If
 
-                ' The name is taken as the key only after the duplicate check. An empty name
-                ' leaves the selection empty, so the next click checks again.
-                msSelection = txtEntryName.Text
+                ' The name is taken as the key only after the duplicate check. The selection
+                ' stays empty, so each click checks the name as it then stands.
+                sKeyName = txtEntryName.Text
             End If
 
-            If (Len(msSelection) = 0) Then
+            If (Len(sKeyName) = 0) Then
                 MessageBox.Show("Please enter a name for this entry", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 txtEntryName.Focus()
                 Exit Sub
@@ -84,7 +87,7 @@ Friend Class frmNewEntry
                 Exit Sub
             End If
 
-            SaveSettings(msSelection)
+            SaveSettings(sKeyName)
 
         End If
         Me.Close()
@@ -123,6 +126,7 @@ Friend Class frmNewEntry
         ' Must run after LoadSettings, which sets mbCustom from the stored Type.
         obj.SetControls()
         obj.ShowDialog()
+        obj.Dispose()
     End Sub
 
 	Private Sub LoadSettings(ByRef sKeyName As String)
@@ -160,7 +164,7 @@ Friend Class frmNewEntry
 	Private Sub SaveSettings(ByRef sKeyName As String)
         Dim sRegPath As String
 		sRegPath = gPurgeRegPath & "\\" & sKeyName
-		modRegistry.SetRegistryLong(sRegPath, "Interval Length", CInt(txtLogAge.Text), "")
+		modRegistry.SetRegistryLong(sRegPath, "Interval Length", CInt(Val(txtLogAge.Text)), "")
 
         modRegistry.SetRegistryString(gPurgeRegPath & "\\" & sKeyName, "Description", txtDescription.Text, gHost)
 
