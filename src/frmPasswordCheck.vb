@@ -175,5 +175,6 @@ CheckPasswordcFinished:
         oForm.mPasswordPolicy_MinimumLength = PasswordPolicy_MinimumLength
         oForm.CheckPostoffices()
         oForm.ShowDialog()
+        oForm.Dispose()
     End Sub
 End Class
