@@ -26,5 +26,6 @@ Friend Class frmPasswordReset
         frmInstance.txtPassword.Text = RandomPassword(sHost, sPostoffice, sMailbox)
         frmInstance.ShowDialog()
         SelectRandomPassword = frmInstance.msPassword
+        frmInstance.Dispose()
     End Function
 End Class
