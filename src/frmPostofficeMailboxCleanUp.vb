@@ -96,6 +96,7 @@ Friend Class frmPostofficeMailboxCleanUp
 			oForm.Folder = CStr(Me.ActivitiesList.SelectedItems(0).Tag)
 			
 			oForm.ShowDialog()
+			oForm.Dispose()
 			
 			' Reload so the list reflects whatever the settings dialog saved.
 			LoadActivitiesList()
