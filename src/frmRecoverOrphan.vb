@@ -74,6 +74,7 @@ Friend Class frmRecoverOrphan
 
         frmRecoverOrphan.ShowDialog()
         DoRecover = frmRecoverOrphan.nOption
+        frmRecoverOrphan.Dispose()
     End Function
 
     Private Sub MessagesList_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MessagesList.MouseDoubleClick
