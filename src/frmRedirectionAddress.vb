@@ -56,6 +56,7 @@ Friend Class frmRedirectionAddress
 		
 		' Read only after ShowDialog returns and the form has closed.
 		GetAddress = frmRedirectionAddress.msAddress
+		frmRedirectionAddress.Dispose()
 		
 	End Function
 End Class
