@@ -23,11 +23,12 @@ Friend Class frmRelayWarning
     ''' Shows the warning modally and returns the user's choice.
     ''' </summary>
     Public Shared Function TurnOffRelay() As Boolean
-        Dim fdlg As New frmRelayWarning
+        Using fdlg As New frmRelayWarning
 
-        fdlg.ShowDialog()
+            fdlg.ShowDialog()
 
-        TurnOffRelay = fdlg.mbTurnOff
+            TurnOffRelay = fdlg.mbTurnOff
+        End Using
 
 
     End Function
