@@ -139,6 +139,7 @@ Friend Class frmScript
 		oScript.chkRCPTTO.Checked = (RegistryAccess.GetRegistryLong("SOFTWARE\cylatia\cylatia\connectors\smtp\Scripts", "RCPT Script Status", 0L, oScript.msHost) = 1)
 		oScript.chkDATA.Checked = (RegistryAccess.GetRegistryLong("SOFTWARE\cylatia\cylatia\connectors\smtp\Scripts", "DATA Script Status", 0L, oScript.msHost) = 1)
 		oScript.ShowDialog()
+		oScript.Dispose()
 		
 	End Sub
 End Class
