@@ -86,10 +86,10 @@ Friend Class frmScriptEditor
         ' These tokens are offered only from product versions above 6 and above 8.
         If modMain.GetMMCProductVersion("") > 6 Then
             lstTokens.Items.Add("[ME_SPAMASSASSIN]")
+            lstTokens.Items.Add("[ME_URLBL]")
+            lstTokens.Items.Add("[ME_BOUNDARYHEADERS_CONTAIN]")
+            lstTokens.Items.Add("[ME_IPADDRESS_WHITELISTED]")
         End If
-        lstTokens.Items.Add("[ME_URLBL]")
-        lstTokens.Items.Add("[ME_BOUNDARYHEADERS_CONTAIN]")
-        lstTokens.Items.Add("[ME_IPADDRESS_WHITELISTED]")
 
         If modMain.GetMMCProductVersion("") > 8 Then
             lstTokens.Items.Add("[ME_COUNTRY_MATCH]")
