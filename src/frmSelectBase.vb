@@ -58,5 +58,6 @@ Friend Class frmSelectBase
 		' Modal; msBase is read after the form closes.
 		frm.ShowDialog()
 		SelectBase = frm.msBase
+		frm.Dispose()
 	End Function
 End Class
