@@ -23,5 +23,6 @@ Friend Class frmSelectSkin
 
 		frm.ShowDialog()
 		SelectSkin = frm.msSkin
+		frm.Dispose()
 	End Function
 End Class
