@@ -38,11 +38,13 @@ Friend Class frmServerMailboxCleanUp
 			End If
 		End If
 		
-        ' The checks above run only when the agent is enabled, but the interval is saved in either
-        ' case.
+        ' The checks above run only when the agent is enabled, but a numeric interval is saved in
+        ' either case.
         Dim iInterval As Integer
-        iInterval = CInt(txtInterval.Text)
-        modConfig.SetMailboxCleanInterval(iInterval, msHost)
+        If IsNumeric(txtInterval.Text) Then
+            iInterval = CInt(txtInterval.Text)
+            modConfig.SetMailboxCleanInterval(iInterval, msHost)
+        End If
 		
 		' Set only by user edits after loading, because of the mbDontChange guard.
 		If mbChange Then
@@ -55,9 +57,13 @@ Friend Class frmServerMailboxCleanUp
 	
 	Private Sub cmdProperties_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdProperties.Click
 		If lvActions.SelectedItems.Count > 0 Then
+			Dim sInterval As String = txtInterval.Text
+			Dim csEnable As CheckState = chkEnableMailboxCleanUp.CheckState
 			frmFolderClean.Open("", "", CStr(lvActions.SelectedItems.Item(0).Tag), msHost)
 			' Reload so the edited rule shows in the list.
 			Call frmServerMailboxCleanUp_Load(Me, New System.EventArgs())
+			txtInterval.Text = sInterval
+			chkEnableMailboxCleanUp.CheckState = csEnable
 		End If
 	End Sub
 	
@@ -87,6 +93,7 @@ Friend Class frmServerMailboxCleanUp
 		X.msHost = sHost
 		X.mbChange = False
 		X.ShowDialog()
+		X.Dispose()
 	End Sub
 	
 	Private Sub frmServerMailboxCleanUp_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -249,8 +256,12 @@ Friend Class frmServerMailboxCleanUp
 		If lvActions.Items.Count > 0 Then
 			' Read before the reload, because clearing the list drops the selection.
 			iSelectedIndex = lvActions.SelectedIndices(0)
+			Dim sInterval As String = txtInterval.Text
+			Dim csEnable As CheckState = chkEnableMailboxCleanUp.CheckState
 			frmFolderClean.Open("", "", CStr(lvActions.SelectedItems.Item(0).Tag), msHost)
 			Call frmServerMailboxCleanUp_Load(Me, New System.EventArgs())
+			txtInterval.Text = sInterval
+			chkEnableMailboxCleanUp.CheckState = csEnable
 			If iSelectedIndex <= lvActions.Items.Count Then
 				lvActions.Items.Item(iSelectedIndex).Selected = True
 			End If
