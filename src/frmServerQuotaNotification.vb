@@ -33,7 +33,9 @@ Friend Class frmServerQuotaNotification
             End If
         End If
         SetProps()
-        SetMailboxQuotaNotificationInterval(CInt(txtNotificationInterval.Text), msHost)
+        If IsNumeric(txtNotificationInterval.Text) Then
+            SetMailboxQuotaNotificationInterval(CInt(txtNotificationInterval.Text), msHost)
+        End If
 
 
         ' The restart notice appears only after the checkbox or interval text changed outside
@@ -65,9 +67,12 @@ Friend Class frmServerQuotaNotification
 
         fFrmServeQuotaNotification.msHost = sHost
 
+        fFrmServeQuotaNotification.mbDontChange = True
         fFrmServeQuotaNotification.txtNotificationInterval.Text = CStr(GetMailboxNotificationInterval(sHost))
+        fFrmServeQuotaNotification.mbDontChange = False
 
         fFrmServeQuotaNotification.ShowDialog()
+        fFrmServeQuotaNotification.Dispose()
 
     End Sub
 
