@@ -19,8 +19,9 @@ Friend Class frmServerMailboxCleanUp
 		' bad interval keeps the dialog open.
 		SetProps()
 		
+		Dim iInterval As Integer
 		If chkEnableMailboxCleanUp.Checked = True Then
-			If Not IsNumeric(txtInterval.Text) Then
+			If Not Integer.TryParse(txtInterval.Text, iInterval) Then
 				MessageBox.Show("You must enter a valid number for the purging interval.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 				txtInterval.Focus()
 				Exit Sub
@@ -40,9 +41,7 @@ Friend Class frmServerMailboxCleanUp
 		
         ' The checks above run only when the agent is enabled, but a numeric interval is saved in
         ' either case.
-        Dim iInterval As Integer
-        If IsNumeric(txtInterval.Text) Then
-            iInterval = CInt(txtInterval.Text)
+        If Integer.TryParse(txtInterval.Text, iInterval) Then
             modConfig.SetMailboxCleanInterval(iInterval, msHost)
         End If
 		

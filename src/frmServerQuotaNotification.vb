@@ -19,8 +19,9 @@ Friend Class frmServerQuotaNotification
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
 
         ' The interval is only validated when monitoring is enabled.
+        Dim iInterval As Integer
         If chkEnableQuotaNotification.Checked = True Then
-            If Not IsNumeric(txtNotificationInterval.Text) Then
+            If Not Integer.TryParse(txtNotificationInterval.Text, iInterval) Then
                 MessageBox.Show("You must enter a valid number for the notification interval.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 txtNotificationInterval.Focus()
                 Exit Sub
@@ -33,8 +34,8 @@ Friend Class frmServerQuotaNotification
             End If
         End If
         SetProps()
-        If IsNumeric(txtNotificationInterval.Text) Then
-            SetMailboxQuotaNotificationInterval(CInt(txtNotificationInterval.Text), msHost)
+        If Integer.TryParse(txtNotificationInterval.Text, iInterval) Then
+            SetMailboxQuotaNotificationInterval(iInterval, msHost)
         End If
 
 

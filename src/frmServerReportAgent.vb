@@ -15,7 +15,7 @@ Friend Class frmServerReportAgent
         ' Need to save the system
         Dim iNumber As Integer
 
-        If Not IsNumeric(txtInterval.Text) Then
+        If Not Integer.TryParse(txtInterval.Text, iNumber) Then
             MessageBox.Show("You must enter a valid number for the report interval.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             txtInterval.Focus()
             Exit Sub
@@ -53,9 +53,12 @@ Friend Class frmServerReportAgent
         Dim oForm As New frmServerReportAgent
         oForm.msHost = sHost
 
+        oForm.mbDontChange = True
         oForm.txtInterval.Text = CStr(GetReportAgentInterval(sHost))
+        oForm.mbDontChange = False
 
         oForm.ShowDialog()
+        oForm.Dispose()
 
     End Sub
 
