@@ -35,6 +35,7 @@ Friend Class frmSetQuota
 		End If
 
 		frmSet.ShowDialog()
+		frmSet.Dispose()
 
 	End Sub
 
