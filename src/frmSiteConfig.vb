@@ -71,6 +71,7 @@ Friend Class frmSiteConfig
     Dim oPostoffice As Postoffice
 
     oForm.mbSaveChanges = False
+    oForm.msHost = sHost
 
     Dim sMasterDirectory As String = GetApplicationDirectory()
 
@@ -102,6 +103,7 @@ Friend Class frmSiteConfig
     ' check to see if this site already exists in IIS
     Dim oWebServerManagerFactory As IWebServerManagerFactory = Website.GetWebServerManagerFactory()
     If oWebServerManagerFactory Is Nothing Then
+      oForm.Dispose()
       Return False
     End If
 
@@ -116,6 +118,7 @@ Friend Class frmSiteConfig
           MessageBox.Show("This site does not have any host headers. You will need to configure at least one for this" + vbCrLf + _
             "site through IIS before you can set its options.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
           oForm.Close()
+          oForm.Dispose()
 
           ' Returns False, because ConfigureSite was never assigned. The Using block still
           ' disposes the manager.
@@ -200,6 +203,7 @@ Friend Class frmSiteConfig
 
     ' True whenever OK was pressed, even if nothing changed.
     ConfigureSite = oForm.mbSaveChanges
+    oForm.Dispose()
   End Function
 
   Public Sub LoadDomainListForSite(ByVal Site As IWebSite)
