@@ -205,11 +205,12 @@ Friend Class frmSiteSelection
 	''' column captions from them.
 	''' </summary>
 	Public Shared Sub Open(ByVal WebAppKey As String, ByVal WebAppDisplayName As String, ByVal PathKey As String)
-		Dim sitesel As New frmSiteSelection
-		sitesel.WebAppKey = WebAppKey
-		sitesel.WebAppDisplayName = WebAppDisplayName
-		sitesel.PathKey = PathKey
-		sitesel.ShowDialog()
+		Using sitesel As New frmSiteSelection
+			sitesel.WebAppKey = WebAppKey
+			sitesel.WebAppDisplayName = WebAppDisplayName
+			sitesel.PathKey = PathKey
+			sitesel.ShowDialog()
+		End Using
 	End Sub
 
 	#End Region
