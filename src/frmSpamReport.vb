@@ -9,11 +9,11 @@ Friend Class frmSpamReport
         Dim sPostoffice As Object
 		
 		For	Each sPostoffice In lstPostoffices.CheckedItems
-            RemoveIPFromAccountBlockList(msIP, CStr(sPostoffice))
+            If RemoveIPFromAccountBlockList(msIP, CStr(sPostoffice)) = 1 Then mbRemoved = True
 		Next sPostoffice
 		
 		If chkSystem.Checked Then
-			RemoveIPFromBlockList(msIP)
+			If RemoveIPFromBlockList(msIP) = 1 Then mbRemoved = True
 		End If
 		
         Close()
@@ -38,6 +38,7 @@ Friend Class frmSpamReport
 
 		Catch ex As Exception
 			RemoveIPFromBlockList = 0
+			MessageBox.Show("Error trying to remove spam block: " + ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 		
 	End Function
@@ -51,6 +52,7 @@ Friend Class frmSpamReport
     End Sub
 
     Private msIP As String
+    Private mbRemoved As Boolean
     Public Shared Function RemoveIP(ByRef sIP As String) As Boolean
 
         Dim oForm As New frmSpamReport
@@ -78,6 +80,8 @@ Friend Class frmSpamReport
         Else
             oForm.ShowDialog()
         End If
+        RemoveIP = oForm.mbRemoved
+        oForm.Dispose()
     End Function
 
 
@@ -97,6 +101,7 @@ Friend Class frmSpamReport
 
         Catch ex As Exception
             RemoveIPFromAccountBlockList = 0
+            MessageBox.Show("Error trying to remove spam block: " + ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Function
