@@ -37,6 +37,7 @@ Friend Class frmSpamReportView
             End If
 
             fSpacBlockView.ShowDialog()
+            fSpacBlockView.Dispose()
         End Sub
 
 
