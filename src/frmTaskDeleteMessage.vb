@@ -100,6 +100,8 @@ Case 0
     End If
 Case 1
     With Task
+        .Host = Host
+        .SetHost()
         .ActionID = ActionID
         .TaskID = TaskID
         .Status = -1
