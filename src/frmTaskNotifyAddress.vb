@@ -138,14 +138,15 @@ Friend Class frmTaskNotifyAddress
     End Sub
 
     Private Sub chkStatus_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkStatus.CheckStateChanged
-        txtAddress.Enabled = chkStatus.Checked
-        optUseDefault.Enabled = chkStatus.Checked
-        optUseTemplate.Enabled = chkStatus.Checked
+        Dim Active As Boolean = chkStatus.Checked And Mode <> 2
+        txtAddress.Enabled = Active
+        optUseDefault.Enabled = Active
+        optUseTemplate.Enabled = Active
         ' The reason text applies only to the default message, so it is disabled whenever a
         ' template is chosen.
-        txtData.Enabled = chkStatus.Checked And optUseDefault.Checked
-        cboTemplate.Enabled = chkStatus.Checked And Not optUseDefault.Checked
-        cmdEdit.Enabled = chkStatus.Checked And Not optUseDefault.Checked
+        txtData.Enabled = Active And optUseDefault.Checked
+        cboTemplate.Enabled = Active And Not optUseDefault.Checked
+        cmdEdit.Enabled = Active And Not optUseDefault.Checked
     End Sub
 
     Private Sub cmdEdit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdEdit.Click
