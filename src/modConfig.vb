@@ -1205,9 +1205,7 @@ OnErrorTrap:
         Return RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\connectors\smtp", "Additional Ports", "", sHost)
     End Function
     Public Sub SetSMTPAdditionalPorts(ByVal AdditionalPorts As String, ByVal sHost As String)
-        ' This writes through CylaTiaRegistry with a path relative to the product root, not
-        ' through SetRegistryString like the other setters.
-        CylaTia.CylaTiaRegistry.SetValue("connectors\smtp", "Additional Ports", AdditionalPorts)
+        SetRegistryString("SOFTWARE\cylatia\cylatia\connectors\smtp", "Additional Ports", AdditionalPorts, sHost)
 
     End Sub
 
@@ -1448,8 +1446,9 @@ OnErrorTrap:
         Try
 
             Dim keysList As String = String.Empty
-            ' The subkeys are opened through CylaTiaRegistry with a path relative to the product
-            ' root, not the full SOFTWARE path used by the RegistryAccess calls.
+            ' The subkeys can be listed on this machine only, so a remote server's order is left as
+            ' it stands rather than rebuilt from this machine's list.
+            If RegistryAccess.HostIsRemote(sHost) Then Exit Sub
             Using oRBLKey As Microsoft.Win32.RegistryKey = CylaTia.CylaTiaRegistry.OpenKey("connectors\smtp\Reverse DNS Blacklist", False)
                 If (Not oRBLKey Is Nothing) Then
 
