@@ -37,12 +37,12 @@ Module modDNS
         sHost = New String(Chr(0), 64)
         HostName = HostName & Right(sHost, 64 - Len(HostName))
         lpHostAddress = modSockets.gethostbyname(HostName)
-        Marshal.StructureToPtr(lpHost, lpHostPtr, False)
-        RtlMoveMemory(lpHostPtr, lpHostAddress, Marshal.SizeOf(GetType(HOSTENT)))
+        lpHostPtr = New IntPtr(lpHostAddress)
+        lpHost = CType(Marshal.PtrToStructure(lpHostPtr, GetType(HOSTENT)), HOSTENT)
         RtlMoveMemory(dwIPAddr, lpHost.hAddrList, 4)
         ReDim tmpIPAddr(lpHost.hLength)
 
-        RtlMoveMemory(tmpIPAddr(1), dwIPAddr, lpHost.hLength)
+        Marshal.Copy(New IntPtr(dwIPAddr), tmpIPAddr, 1, lpHost.hLength)
         For i = 1 To lpHost.hLength
             retIP = retIP & tmpIPAddr(i) & "."
         Next
