@@ -48,7 +48,7 @@ Module modServices
                 ' Errors are caught per subkey, so one unreadable entry does not stop the rest of
                 ' the branch. Whether the change succeeded is not checked here.
                 Try
-                    Dim objChild = objBaseKey.OpenSubKey(sKey)
+                    Using objChild = objBaseKey.OpenSubKey(sKey)
                     Dim objKeyValue = objChild.GetValue("ServiceName")
                     If Not objKeyValue Is Nothing Then
                         Dim sServiceName As String = objKeyValue.ToString
@@ -57,6 +57,7 @@ Module modServices
                         End If
                     End If
                     objChild.Close()
+                    End Using
                 Catch
 
                 End Try
