@@ -47,8 +47,8 @@ Module modSockets
     Structure ivWSAData
         Dim Version As Short
         Dim HighVersion As Short
-        <VBFixedArray(256)> Dim Description() As Byte
-        <VBFixedArray(128)> Dim SystemStatus() As Byte
+        <VBFixedArray(256), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=257)> Dim Description() As Byte
+        <VBFixedArray(128), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValArray, SizeConst:=129)> Dim SystemStatus() As Byte
         Dim MaxSockets As Short
         Dim MaxUDPdg As Short
         Dim pVendorInfo As Integer
