@@ -62,6 +62,7 @@ Module modTCP
             ' The caller owns this handle and closes it with TCPDisconnect.
             TCPConnect = SMTPSocket
         Else
+            closesocket(SMTPSocket)
             TCPConnect = -1
         End If
     End Function
