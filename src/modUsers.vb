@@ -149,6 +149,7 @@ Module modUsers
     ''' lUserCount is ByRef, so the caller sees how many names were added.
     ''' </summary>
     Private Sub WMI_EnumerateUsers(ByVal sDomain As String, ByVal asUsers As List(Of String), ByRef lUserCount As Integer)
+        On Error Resume Next
         Dim oDomain As Object
         Dim oUser As Object
 
@@ -237,12 +238,14 @@ Module modUsers
 
         For Each child In folder.Children
             If child.SchemaClassName = "User" Then
-                propType = child.Properties("SAM-Account-Name")
+                propType = child.Properties("Name")
                 If Not propType Is Nothing And propType.Count > 0 Then
                     users.Add(propType(0).ToString())
                 End If
             End If
+            child.Dispose()
         Next
+        folder.Dispose()
 
         Return users
     End Function
@@ -286,6 +289,7 @@ Module modUsers
 
         'Take our byte array and turn it into a string we can use
         DCName = System.Text.Encoding.Unicode.GetString(ByteArray)
+        DCName = DCName.Split(ChrW(0))(0)
 
         'Return the string
         Return DCName
