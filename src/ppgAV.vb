@@ -24,6 +24,7 @@ Friend Class ppgAV
     Private msCurrentKey As Integer
     Private msHost As String
     Private mbServiceRestartNeeded As Boolean
+    Private mbDisplayingKey As Boolean
     Private msKeys As New List(Of tProgInfo)
 
     Private Sub chkActivityLog_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles _
@@ -39,6 +40,7 @@ Friend Class ppgAV
     Private Sub chkAVEnabled_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles _
     chkAVEnabled.CheckStateChanged
         'remember changes if they are made
+        If mbDisplayingKey Then Exit Sub
 
         Dirty = True
         mbServiceRestartNeeded = True
@@ -262,6 +264,7 @@ Friend Class ppgAV
 
     Private Sub DisplayKey(ByRef sKey As Integer)
         'show the selected key information
+        mbDisplayingKey = True
         If msKeys.Count > sKey Then
             Dim k As tProgInfo
             k = CType(msKeys(sKey), tProgInfo)
@@ -281,6 +284,7 @@ Friend Class ppgAV
                 cmdTest.Enabled = False
             End If
         End If
+        mbDisplayingKey = False
     End Sub
 
     Private Sub chkActivityLog_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles _
