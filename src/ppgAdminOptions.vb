@@ -47,7 +47,7 @@ Friend Class ppgAdminOptions
             Me.chkLimited.Checked = (vQuota > 0)
             Me.txtDefaultQuota.Enabled = Me.chkLimited.Checked
 
-            If vQuota = 0 Then
+            If vQuota <= 0 Then
                 Me.txtDefaultQuota.Text = "Unlimited"
             Else
                 Me.txtDefaultQuota.Text = Math.Round(vQuota / 1024)
