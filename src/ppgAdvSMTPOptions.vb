@@ -131,7 +131,7 @@ Partial Friend Class ppgAdvSMTPOptions
 				I = I + 1
 			Next
 
-			Settings.SetForceAuthenticationForLocalDelivery(cboInboundDeliveries.SelectedIndex, "")
+			If cboInboundDeliveries.SelectedIndex >= 0 Then Settings.SetForceAuthenticationForLocalDelivery(cboInboundDeliveries.SelectedIndex, "")
 
             ' Checked once after every setting is written, so the warning appears at most once per
             ' apply.
