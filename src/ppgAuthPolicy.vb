@@ -34,6 +34,7 @@ Friend Class ppgAuthPolicy
     Private msHost As String
     Private msPostoffice As String
     Private msMailbox As String
+    Private mbLoading As Boolean
 
     Protected Overrides Sub Initialise(ByVal Data As System.Collections.Generic.Dictionary(Of String, Object))
         Dim sQuery As String = "GLOBAL"
@@ -184,10 +185,15 @@ Friend Class ppgAuthPolicy
                 .Query = sQuery
                 .ValueName = "Geo-Login-Mode"
                 .GetOption()
+                mbLoading = True
                 If .Value <> "1" Then
                     cboMethod.SelectedIndex = 0
                 Else
                     cboMethod.SelectedIndex = 1
+                End If
+                mbLoading = False
+                If msPostoffice.Length = 0 AndAlso Not chkEnabled.Checked Then
+                    ctlCountryAuth.EnableAll(False)
                 End If
             End With
         End If
@@ -264,6 +270,8 @@ Friend Class ppgAuthPolicy
             ' GeoIp menthod
             If cboMethod.Visible Then
                 Dim oSystemOption As New SystemOption()
+                oSystemOption.Host = msHost
+                oSystemOption.SetHost()
                 If msPostoffice.Length > 0 Then
                     If msMailbox.Length > 0 Then
                         oSystemOption.Scope = 2
@@ -332,7 +340,9 @@ Friend Class ppgAuthPolicy
     End Sub
 
     Private Sub cboMethod_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles cboMethod.SelectedIndexChanged
-        Dirty = True
+        If Not mbLoading Then
+            Dirty = True
+        End If
         If cboMethod.SelectedIndex = 0 Then
             ' This means that there can be no granular configuraion
             ctlCountryAuth.EnableAll(True)
