@@ -51,12 +51,12 @@ Friend Class ppgAuthentication
 
     Private Sub chkRelayForAuthenticated_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkRelayForAuthenticated.CheckStateChanged
         Dirty = True
-        cmdAuthenticationMethod.Enabled = chkRelayForAuthenticated.Checked
+        cmdAuthenticationMethod.Enabled = chkRelayForAuthenticated.Checked And chkAllowRelay.Checked
     End Sub
 
     Private Sub chkRelayforIP_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkRelayforIP.CheckStateChanged
         Dirty = True
-        cmdIPs.Enabled = chkRelayforIP.Checked
+        cmdIPs.Enabled = chkRelayforIP.Checked And chkAllowRelay.Checked
         ' Checking the box again re-arms the warning, even after an earlier apply showed it.
         If chkRelayforIP.Checked Then mbRelayWarning = True
     End Sub
@@ -163,7 +163,7 @@ Friend Class ppgAuthentication
             modConfig.SetSMTPRelayforPrivileged(CInt(IIf(chkRelayforIP.Checked, 1, 0)), msHost)
             modConfig.SetSMTPRelayforLocalSender(CInt(IIf(chkRelayforLocal.Checked, 1, 0)), msHost)
             modConfig.SetPOPBeforeSMTP(CInt(IIf(chkPOPBeforeSMTP.Checked, 1, 0)), msHost)
-            modConfig.SetPOPBeforeSMTPTime(CInt(txtTime.Text), msHost)
+            If chkPOPBeforeSMTP.Checked Then modConfig.SetPOPBeforeSMTPTime(CInt(txtTime.Text), msHost)
             modConfig.SetSMTPAuthenticationMethod(mnAuthenticationMethod, msHost)
             modConfig.SetSMTPAuthenticationUsername(msUsername, msHost)
             modConfig.SetSMTPAuthenticationPassword(msPassword, msHost)
@@ -174,13 +174,14 @@ Friend Class ppgAuthentication
                 modMain.ShowMessageboxForPropertyPage(Page, sMessage, "Warning", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
+            Success = False
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
         End Try
     End Sub
 
 	Private Sub chkPOPBeforeSMTP_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPOPBeforeSMTP.CheckedChanged
 		Dirty = True
-		mbServiceRestartNeeded = True
+		If Not Initialising Then mbServiceRestartNeeded = True
 		txtTime.Enabled = chkPOPBeforeSMTP.Checked
 		Label4.Enabled = txtTime.Enabled
 		Label5.Enabled = txtTime.Enabled
