@@ -79,6 +79,8 @@ Friend Class ppgBayesian
         optCalculationMethod.Add(_optCalculationMethod_2)
 
         LoadSettings()
+        Dirty = False
+        mbServiceRestartNeeded = False
     End Sub
 
     Private Sub _optCalculationMethod_0_CheckedChanged( _
@@ -137,6 +139,7 @@ Friend Class ppgBayesian
 
         End If
 
+        cDialog.Dispose()
     End Sub
 
     Private Sub txtDictionaryPath_TextChanged( _
