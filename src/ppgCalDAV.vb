@@ -15,9 +15,11 @@ Partial Friend Class ppgCalDAV
     Protected Overrides Sub Initialise(ByVal Data As System.Collections.Generic.Dictionary(Of String, Object))
         msHost = CStr(Data("host"))
         chkWebDav.Visible = True
-        ' Setting Checked raises CheckStateChanged when the value changes, so loading an enabled
-        ' host marks the page dirty and needing a restart.
+        ' Setting Checked raises CheckStateChanged when the value changes, so the flags it sets
+        ' while loading are cleared afterwards.
         chkWebDav.Checked = modConfig.GetWebDAVEnabled(msHost) = 1
+        Dirty = False
+        mbServiceRestartNeeded = False
 
         SynchronisationProtocolServiceConfiguration.Protocol = CType(Data("Protocol"), String)
 
