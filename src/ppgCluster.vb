@@ -13,6 +13,8 @@ Friend Class ppgCluster
     Private msServer As String
     Private mnOriginalMode As Short
 
+    Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Integer) As Integer
+
 
     ''' <summary>
     ''' Check if the services (agents, connectors, core) are running as the same user.
@@ -241,6 +243,7 @@ Friend Class ppgCluster
         ' From here file access runs as the tested account. Every exit path below must call
         ' RevertToSelf, or the console keeps that identity.
         lRet = ImpersonateLoggedOnUser(hToken)
+        CloseHandle(hToken)
 
         ' Errors no longer throw from this point. Failures are read from Err.Number, and 70 is the
         ' runtime's "Permission denied".
