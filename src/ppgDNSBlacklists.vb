@@ -30,9 +30,9 @@ Friend Class ppgDNSBlacklists
         MyBase.Dirty = True
         mbServiceRestartNeeded = True
 
-        Me.cboRBLAction.Enabled = True
-        Me.lstDNSBlacklist.Enabled = True
-        Me.cmdAddRBL.Enabled = True
+        Me.cboRBLAction.Enabled = Me.chkEnableRBL.Checked
+        Me.lstDNSBlacklist.Enabled = Me.chkEnableRBL.Checked
+        Me.cmdAddRBL.Enabled = Me.chkEnableRBL.Checked
 
         ' Remove is enabled only when a row is selected.
         If Me.lstDNSBlacklist.SelectedIndex >= 0 Then
@@ -47,8 +47,8 @@ Friend Class ppgDNSBlacklists
         MyBase.Dirty = True
         mbServiceRestartNeeded = True
 
-        Me.cboXBLAction.Enabled = True
-        Me.lstSURBLBlacklist.Enabled = True
+        Me.cboXBLAction.Enabled = Me.chkEnableXBL.Checked
+        Me.lstSURBLBlacklist.Enabled = Me.chkEnableXBL.Checked
 
         If Me.lstSURBLBlacklist.SelectedIndex >= 0 Then
             Me.cmdRemoveSURBL.Enabled = True
