@@ -105,11 +105,11 @@ Friend Class ppgDomain
 
                 ' Change list order.
                 loItem = List.Items(List.SelectedIndex)  ' Copy item.
-                List.Items.Remove(loItem)                ' Remove item.
+                List.Items.RemoveAt(liNewIndex - Offset) ' Remove item.
                 List.Items.Insert(liNewIndex, loItem)    ' Re-insert at new index.
 
                 ' Select moved item
-                List.SelectedItem = loItem
+                List.SelectedIndex = liNewIndex
             End If
         End If
     End Sub
@@ -524,10 +524,19 @@ Friend Class ppgDomain
 
         ' The duplicate check only runs for a new domain or a changed name, so an unchanged domain
         ' is not reported as clashing with itself.
-        If mbNew Or txtDomainName.Text.Trim() <> msPreviousDomainName Then
+        Dim lsAsciiName As String = txtDomainName.Text.Trim()
+        If GetMMCProductVersion("") >= 8 Then
+            Try
+                Dim Idn As New System.Globalization.IdnMapping()
+                lsAsciiName = Idn.GetAscii(lsAsciiName)
+            Catch ex As Exception
+                ' Do nothing, the trimmed text will just be used.
+            End Try
+        End If
+        If mbNew Or lsAsciiName <> msPreviousDomainName Then
             Dim lsPostOffice As String
             lsPostOffice = String.Empty
-            If Domain.DomainExists(txtDomainName.Text, lsPostOffice, "") Then
+            If Domain.DomainExists(lsAsciiName, lsPostOffice, "") Then
                 ErrorProvider.SetError(txtDomainName, "The domain you are trying to " & IIf(mbNew, "add", "rename to") & " is already allocated to the postoffice " & lsPostOffice & ". Please use another domain name.")
                 lbValid = False
             End If
@@ -855,7 +864,7 @@ Friend Class ppgDomain
 
                         msPreviousCatchall = lsCatchAllAddress
 
-                    ElseIf String.IsNullOrEmpty(cboCatchAll.Text) Or cboCatchAll.Text = "(None)" And Not String.IsNullOrEmpty(msPreviousCatchall) Then
+                    ElseIf (String.IsNullOrEmpty(cboCatchAll.Text) Or cboCatchAll.Text = "(None)") And Not String.IsNullOrEmpty(msPreviousCatchall) Then
 
                         With loMapAddress
                             .Host = msHost
