@@ -19,6 +19,7 @@ Friend Class ppgDomainKeys
         oProcess.StartInfo.Arguments = """" & Replace(msDomain, """", "") & """"
 
         oProcess.Start()
+        oProcess.Dispose()
 
 
     End Sub
