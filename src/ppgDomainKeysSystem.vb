@@ -25,6 +25,8 @@ Friend Class ppgDomainKeysSystem
     Protected Overrides Sub Initialise(ByVal Data As System.Collections.Generic.Dictionary(Of String, Object))
         msHost = Data("host")
         chkEnableDKIM.Checked = GetDKIMEnabled(msHost) = 1
+        Dirty = False
+        mbServiceRestartNeeded = False
     End Sub
 
 
