@@ -148,7 +148,7 @@ Partial Public Class ppgDomainRestrictions
         oDomains.Account = msAccount
         oDomains.TargetDomainName = msDomain
         oDomains.BannedDomainName = "*"
-        oDomains.Status = BlacklistStatus.ALLOWED
+        oDomains.Status = BlacklistStatus.LIMITDOMAINS
 
         Return (oDomains.GetBlacklist() = 1)
 
