@@ -27,8 +27,9 @@ Friend Class ppgEntAdvOptions
     End Sub
 
     Private Sub cmdConfigureSites_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdConfigureSites.Click
-        Dim frm As New frmAdvSiteConfig
-        frm.ShowDialog()
+        Using frm As New frmAdvSiteConfig
+            frm.ShowDialog()
+        End Using
     End Sub
 
     Private mbIISRestartNeeded As Boolean
