@@ -245,8 +245,8 @@ Friend Class ppgEntPOOptions
                                         Me.cboGreylisting.SelectedIndex)
             End If
 
-            ' This is saved whenever the combo is visible, whether or not it is enabled.
-            If Me.cboWhitelistOutbound.Visible Then
+            ' This is saved only when the combo is visible and enabled.
+            If Me.cboWhitelistOutbound.Visible And Me.cboWhitelistOutbound.Enabled Then
                 Me.SavePostofficeOption(msPostoffice, _
                                         "SMTP-WhitelistAuthorizedRecipients", _
                                         Me.cboWhitelistOutbound.SelectedIndex)
@@ -259,6 +259,7 @@ Friend Class ppgEntPOOptions
             ' Each option is written separately, so values saved before the exception stay saved.
             ' The error is reported, not rethrown.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 End Class
