@@ -132,7 +132,7 @@ Class ppgFaceBook
 
                 ' With no bound hosts, the label explains why logins cannot work and the list
                 ' stays hidden.
-                If webmailBindingsSetting.valuetable.Rows.Count <= 0 Then
+                If webmailBindingsSetting.valuetable Is Nothing OrElse webmailBindingsSetting.valuetable.Rows.Count <= 0 Then
                     lblBindingLabel.Visible = True
                     lstBindings.Visible = False
 
@@ -187,10 +187,12 @@ Class ppgFaceBook
                 Dim lsetting As Settings.Setting
                 Settings.GetSettingList(Nothing)
 
-                lsetting = Settings.GetControl("poFacebookStatus", Nothing)
-                lsetting.value = SettingControls.GetDelegatedCombo(Me.cboMethod)
-                lsetting.SetValue(Me.arrParams)
-                lsetting = Nothing
+                If Me.cboMethod.Enabled Then
+                    lsetting = Settings.GetControl("poFacebookStatus", Nothing)
+                    lsetting.value = SettingControls.GetDelegatedCombo(Me.cboMethod)
+                    lsetting.SetValue(Me.arrParams)
+                    lsetting = Nothing
+                End If
 
                 lsetting = Settings.GetControl("poFacebookAppID", Nothing)
                 lsetting.value = Me.txtApplicationId.Text
@@ -202,7 +204,9 @@ Class ppgFaceBook
                 lsetting.SetValue(Me.arrParams)
                 lsetting = Nothing
             End If
+            Success = True
         Catch ex As Exception
+            Success = False
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
         End Try
 
