@@ -100,5 +100,8 @@ Friend Class ppgGeneral
                     cboJunkSetting.SelectedIndex = 1
             End Select
         End If
+        mbServiceRestartNeeded = False
+        mbServiceRestartNeeded_SF = False
+        Dirty = False
     End Sub
 End Class
