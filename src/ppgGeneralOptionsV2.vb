@@ -47,6 +47,7 @@ Friend Class ppgGeneralOptionsV2
 		If IsRemote(gHost) Then
 			cmdBrowseData.Visible = False
 			cmdBrowseMailRoot.Visible = False
+			cmdBrowseQueue.Visible = False
 		End If
 		
 		Dim sDirectory As String
@@ -69,6 +70,9 @@ Friend Class ppgGeneralOptionsV2
 		
 		txtDataDir.ApplyCommonRestrictionSettings(RestrictedInputTextBox.CommonRestriction.ExistingDirectory, ErrorProvider)
 		txtMailRoot.ApplyCommonRestrictionSettings(RestrictedInputTextBox.CommonRestriction.ExistingDirectory, ErrorProvider)
+		
+		mbServiceRestartNeeded = False
+		Dirty = False
 	End Sub
 	
 	Protected Overrides Function CanApplyChanges() As Boolean
