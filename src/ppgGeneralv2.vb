@@ -115,8 +115,8 @@ Friend Class ppgGeneralv2
 	' 3) Initialise data values.
 	'------------------------------------------------------------------------------
     Protected Overrides Sub Initialise(ByVal Data As System.Collections.Generic.Dictionary(Of String, Object))
-        ' Cleared before any values are loaded. Handlers that fire while the controls are filled
-        ' can set it again.
+        ' Cleared before any values are loaded and again once they are all loaded, so handlers
+        ' that fire while the controls are filled leave it unset.
         mbServiceRestartNeeded = False
 
         ' Get machine name
@@ -185,6 +185,8 @@ Friend Class ppgGeneralv2
         txtIdleTimeOut.Text = GetIdleConnectionTimeout(msHost)
 
         LoadIPAddresses()
+
+        mbServiceRestartNeeded = False
 
     End Sub
 
@@ -282,14 +284,18 @@ Friend Class ppgGeneralv2
             SetThreadcount(CInt(txtMaxReceiveThreads.Text), msHost)
             SetIMAPPort(CInt(txtPort.Text), msHost)
             SetIMAPAlternatePortEnabled(IIf(chkAlternateListen.Checked, 1, 0), msHost)
-            SetIMAPAlternatePort(CInt(txtAlternatePort.Text), msHost)
+            If chkAlternateListen.Checked Then
+                SetIMAPAlternatePort(CInt(txtAlternatePort.Text), msHost)
+            End If
             SetIMAPIPv6Status(IIf(chkEnableIPv6.Checked, 1, 0), msHost)
             SetLimitReceiveThreadsEnabled(IIf(chkLimitConnections.Checked, 1, 0), msHost)
 
             SetIMAPSSLEnabled(IIf(chkSSL.Checked, 1, 0), msHost)
             SetIMAPAlternateSSLEnabled(IIf(chkAlternateSSL.Checked, 1, 0), msHost)
 
-            SetIdleConnectionTimeout(CInt(txtIdleTimeOut.Text), msHost)
+            If txtIdleTimeOut.Text <> "" Then
+                SetIdleConnectionTimeout(CInt(txtIdleTimeOut.Text), msHost)
+            End If
 
             ' Process IP bindings list.
             If Not IsRemote(msHost) Then
