@@ -160,6 +160,9 @@ Public Class ppgGlobalFooter
                 Next
 
                 result = Options.SetOption("", 0, "GLOBAL", "Footer", CStr(FooterSetting))
+                If result = 0 Then
+                    Success = False
+                End If
             Else
                 If chkFooter.Checked = True Then
                     ' Both footer files are always switched on or off together.
@@ -172,6 +175,7 @@ Public Class ppgGlobalFooter
             End If
         Catch e As System.Exception
             BrateTecSnapIn.ReportSnapInException(e, Nothing)
+            Success = False
         End Try
     End Sub
 
