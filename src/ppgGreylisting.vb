@@ -105,7 +105,7 @@ Friend Class ppgGreylisting
 
         ' Add the address
         Call SMTPAccess.AddIPToGreylistExceptions(sIPorDomain)
-        lstExceptions.Items.Add(sIPorDomain)
+        lstExceptions.Items.Add(sIPorDomain.Replace("_", ":"))
 	End Sub
 	
 	Private Sub cmdRemove_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRemove.Click
@@ -147,6 +147,7 @@ Friend Class ppgGreylisting
 		
 		' Set the status of checkboxes
 		SetFormStatus()
+		mbServiceRestartNeeded = False
 
         If GetMMCProductVersion(msHost) > 8 Then
             chkExceptions.Text = "Allow IP and domain exceptions to the greylisting"
@@ -215,9 +216,9 @@ Friend Class ppgGreylisting
 		txtRemember.Enabled = chkGreylist.Checked
 		cboBlockingMethod.Enabled = chkGreylist.Checked
 		chkExceptions.Enabled = chkGreylist.Checked
-		lstExceptions.Enabled = chkGreylist.Checked
-		cmdAdd.Enabled = chkGreylist.Checked
-		cmdRemove.Enabled = chkGreylist.Checked
+		lstExceptions.Enabled = chkGreylist.Checked And chkExceptions.Checked
+		cmdAdd.Enabled = chkGreylist.Checked And chkExceptions.Checked
+		cmdRemove.Enabled = chkGreylist.Checked And chkExceptions.Checked
         smtpBypassGreylistingOnSPF.Enabled = chkGreylist.Checked
 	End Sub
 	
@@ -237,7 +238,7 @@ Friend Class ppgGreylisting
 				Case 1
 					cboGreyList.SelectedIndex = 0
 				Case 2
-					cboGreyList.SelectedIndex = 1
+					If cboGreyList.Items.Count > 1 Then cboGreyList.SelectedIndex = 1
 			End Select
 		End If
 		
