@@ -231,9 +231,9 @@ Friend Class ppgGroup
 
                     Dim sSMTPType As String
 
-                    ' msGroup still holds the value from Initialise here; it is replaced only
-                    ' after the mappings are rebuilt.
-                    sDestination = "[SF:" & msAccount & "/" & msGroup & "]"
+                    ' msGroup is still empty for a new group, so the name just saved is used; msGroup
+                    ' is replaced only after the mappings are rebuilt.
+                    sDestination = "[SF:" & msAccount & "/" & oGroup.GroupName & "]"
                     DeleteMapping(sDestination, msAccount, msHost)
 
                     For Each sNAddress As String In lstMappings.Items
@@ -341,6 +341,7 @@ Friend Class ppgGroup
 
         Catch ex As Exception
             ' Catch exception here
+            Success = False
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
         End Try
     End Sub
