@@ -9,7 +9,7 @@ Friend Class ppgHTTPMailOptions
     Inherits CylaTia.Administration.Console.GenericPropertyPageControl
 
     ''' <summary>
-    ''' Set by the change handlers and never cleared on this page. ApplyChanges reads it to decide
+    ''' Set by the change handlers and cleared at the end of Initialise. ApplyChanges reads it to decide
     ''' whether to show the restart warning.
     ''' </summary>
     Dim mbServiceRestartNeeded As Boolean
@@ -65,6 +65,7 @@ Friend Class ppgHTTPMailOptions
         ' Must run after the list is filled. "(All)" checks every existing item, and named
         ' addresses are found by index.
         SetBindings(GetHTTPMailBindings(msHost))
+        mbServiceRestartNeeded = False
     End Sub
 
     Private Sub lstHTTPMailIP_ItemCheck(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.ItemCheckEventArgs) Handles lstHTTPMailIP.ItemCheck
@@ -125,7 +126,9 @@ Friend Class ppgHTTPMailOptions
             SetHTTPMailIPv6Status(IIf(chkEnableIPv6.Checked, 1, 0), msHost)
 
             Dim sBindings As String
-            If optBindAll.Checked Then
+            If modMain.IsRemote(msHost) Then
+                ' The binding controls are hidden for a remote host, so its saved bindings are kept.
+            ElseIf optBindAll.Checked Then
                 SetHTTPMailBindings("(All)", msHost)
             Else
                 Dim bindings As New List(Of String)
