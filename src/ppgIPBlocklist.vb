@@ -91,7 +91,9 @@ Friend Class ppgIPBlocklist
     Protected Overrides Sub ApplyChanges(ByRef Success As Boolean)
         Try
             SetSystemValues()
+            Success = True
         Catch ex As Exception
+            Success = False
             ' Failures while writing the registry are reported here instead of propagating out of
             ' the page.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
