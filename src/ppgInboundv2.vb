@@ -43,14 +43,14 @@ Friend Class ppgInboundv2
         Dim EnforceSize As Boolean
 
         MaxReceiveThreads = m_txtMaxReceiveThreads
-        ' The dialog edits the size divided by 1024; for example, 10485760 is shown as 10240.
-        ' Integer assignment rounds the quotient.
+        ' The dialog edits the size divided by 1024 and returns it in bytes again; for example,
+        ' 10485760 is shown as 10240. Integer assignment rounds the quotient.
         MaxMessageSize = m_txtMaxMessageSize / 1024
         EnforceSize = m_chkEnforceSize
 
         If frmAdvancedSettings.GetSettings(MaxReceiveThreads, MaxMessageSize, EnforceSize) Then
             Me.Dirty = True
-            mbServiceRestartNeeded = ((MaxMessageSize <> m_txtMaxMessageSize) Or (EnforceSize <> m_chkEnforceSize))
+            mbServiceRestartNeeded = mbServiceRestartNeeded Or ((MaxMessageSize <> m_txtMaxMessageSize) Or (EnforceSize <> m_chkEnforceSize))
             m_txtMaxReceiveThreads = MaxReceiveThreads
             m_txtMaxMessageSize = MaxMessageSize
             m_chkEnforceSize = EnforceSize
@@ -87,7 +87,7 @@ Friend Class ppgInboundv2
         ' comparison below. ApplyChanges compares its serialized form with AdditionalPortsSetting.
         If frmPortSettings.GetSettings(txtSMTPPort, chkSSL, chkAuth, m_AuthMode, bAlternateListen, txtAlternatePort, chkSSLAlternate, bAuthAlternate, AuthModeAlternate, m_AdditionalPorts) Then
             Me.Dirty = True
-            mbServiceRestartNeeded = ((txtSMTPPort <> m_txtSMTPPort) Or _
+            mbServiceRestartNeeded = mbServiceRestartNeeded Or ((txtSMTPPort <> m_txtSMTPPort) Or _
                 (chkSSL <> m_chkSSL) Or _
                 (chkAuth <> m_chkAuth) Or _
                 (m_AuthMode <> Me.m_AuthMode) Or _
@@ -203,6 +203,7 @@ Friend Class ppgInboundv2
         Next
 
         LoadIPAddressList()
+        mbServiceRestartNeeded = False
 
     End Sub
 
