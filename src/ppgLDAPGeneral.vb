@@ -90,33 +90,33 @@ Public Class ppgLDAPGeneral
         Dim lVal As Integer
         Try
 
-            SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP", "Source Mode", lstSource.SelectedIndex, "")
+            SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP", "Source Mode", lstSource.SelectedIndex, msHost)
 
             ' Save the setting for allow personal contacts
             lVal = IIf(chkAllowContacts.Checked, 1, 0)
-            SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP", "Allow Personal Contacts", lVal, "")
+            SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP", "Allow Personal Contacts", lVal, msHost)
 
             ' The two return options are saved only while they are visible, which UpdateInfoText
             ' allows only for source mode 2. In modes 0 and 1 the stored values are left as they
             ' were.
             If chkReturn.Visible Then
                 If chkReturn.Checked Then
-                    SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP", "Mail as proxyaddress", 1, "")
+                    SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP", "Mail as proxyaddress", 1, msHost)
                 Else
-                    SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP", "Mail as proxyaddress", 0, "")
+                    SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP", "Mail as proxyaddress", 0, msHost)
                 End If
 
                 If chkReturnDirectory.Checked Then
-                    SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP", "Return directory", 1, "")
+                    SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP", "Return directory", 1, msHost)
                 Else
-                    SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP", "Return directory", 0, "")
+                    SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP", "Return directory", 0, msHost)
                 End If
             End If
 
             If chkDebugLogging.Checked Then
-                SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP\Parameters", "DebugLevel", 10, "")
+                SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP\Parameters", "DebugLevel", 10, msHost)
             Else
-                SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP\Parameters", "DebugLevel", 0, "")
+                SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\LDAP\Parameters", "DebugLevel", 0, msHost)
             End If
 
             If mbServiceRestartNeeded Then
