@@ -258,10 +258,10 @@ Partial Friend Class ppgList
             Return loRet
         End If
 
-        lsEmailAddress = IIf(mbNew, ListName, Me.msList) & "@" & Me.cboDomain.Text
+        lsEmailAddress = ListName & "@" & Me.cboDomain.Text
         ' The comparison ignores case, so changing only the letter case of the name skips the
         ' mapping lookup.
-        If mbNew Or Not msList.ToUpper = ListName.ToUpper Then
+        If mbNew OrElse Not msList.ToUpper = ListName.ToUpper Then
             loRet.Valid = Not AddressMap.SMTPMappingExists(lsEmailAddress, lsOwningPostoffice, lsExistingMapping, msHost)
 
             If Not mbNew And Not loRet.Valid Then ' These mappings exist in edit mode
@@ -375,6 +375,7 @@ Partial Friend Class ppgList
                     If loList.AddList() = 0 Then
                         modMain.ShowMessageboxForPropertyPage(Page, "Could not add list", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Success = False
+                        Exit Sub
                     End If
 
                     ' save option
@@ -417,6 +418,7 @@ Partial Friend Class ppgList
                     If loList.GetList() = 0 Then
                         modMain.ShowMessageboxForPropertyPage(Page, "Could not load list: " & msList, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Success = False
+                        Exit Sub
                     End If
 
                     liStatus = IIf(chkDisabled.Checked, 0, 1)
@@ -499,6 +501,7 @@ Partial Friend Class ppgList
         Catch ex As Exception
             ' Exceptions are reported here and not rethrown.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 
