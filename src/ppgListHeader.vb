@@ -128,6 +128,7 @@ Friend Class ppgListHeader
                 If oList.GetList = 0 Then
                     MessageBox.Show("Could not load list: " & msList & " of account " & msAccount, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Success = False
+                    Exit Sub
                 End If
 
                 ' Modify the list item
