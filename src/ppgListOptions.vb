@@ -355,9 +355,11 @@ Partial Public Class ppgListOptions
                         obj.DigestSchedulingMode, _
                         obj.DigestSchedulingInterval, _
                         obj.FromAddressMode)
+                    Success = (nResult = 1)
                 Else
                     MessageBox.Show("Unable to retreive list data", "Error", _
                         MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Success = False
                     Exit Sub
                 End If
 
@@ -366,6 +368,7 @@ Partial Public Class ppgListOptions
             ' Exceptions from connecting, reading or saving are reported here and not raised to
             ' the caller.
             BrateTecSnapIn.ReportSnapInException(e, Nothing)
+            Success = False
         End Try
     End Sub
 
