@@ -37,6 +37,8 @@ Public Class ppgListServerGeneral
         chkNoNotifications.Checked = (GetDeniedPostingNotificationStatus(Host) = 1)
         chkUnsubscribe.Checked = (GetUnsubscribeHeader(Host) = 1)
         chkBadmail.Checked = (GetBadMailBulk(Host) = 1)
+        Dirty = False
+        ServiceRestartNeeded = False
     End Sub
 
     Protected Overrides Sub ApplyChanges(ByRef Success As Boolean)
