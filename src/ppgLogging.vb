@@ -135,6 +135,8 @@ Friend Class ppgLogging
         cmdLogging.Enabled = chkEnableLogging.Checked
         lblActiveLogType.Enabled = chkEnableLogging.Checked
 
+        mbServiceRestartNeeded = False
+        Dirty = False
     End Sub
     ''' <summary>
     ''' All five settings are written every time, whichever of them changed.
@@ -154,6 +156,7 @@ Friend Class ppgLogging
             ' writes are skipped and no warning is shown.
             If mbServiceRestartNeeded Then
                 ShowMessageboxForPropertyPage(Page, "The changes you have made require a restart of the " & ServiceDisplayName & " service before they become active.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                mbServiceRestartNeeded = False
             End If
         Catch e As Exception
             BrateTecSnapIn.ReportSnapInException(e, Nothing)
