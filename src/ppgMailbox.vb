@@ -143,7 +143,7 @@ Friend Class ppgMailbox
             r.Message = "Must be a valid mailbox name."
         ElseIf mbNew Then
             ' Make sure mailbox name does not exist
-            If MailboxExists(msPostoffice, msMailbox, "") Then
+            If MailboxExists(msPostoffice, MailboxName, "") Then
                 r.Valid = False
                 r.Message = "Mailbox name already exists for this postoffice; you must choose another."
             End If
@@ -412,7 +412,7 @@ Friend Class ppgMailbox
         If result > 0 Then
 
             ' Defaults to 3600 seconds when the value is not set.
-            Dim lockOutTime As Integer = RegistryAccess.GetRegistryLong("SOFTWARE\cylatia\cylatia\providers\authentication", "Auth Lockout Time", 60 * 60, "")
+            Dim lockOutTime As Integer = RegistryAccess.GetRegistryLong("SOFTWARE\cylatia\cylatia\providers\authentication", "Auth Lockout Time", 60 * 60, msHost)
 
             Dim lockOutTimeSpan As TimeSpan = TimeSpan.FromSeconds(lockOutTime)
             Dim unlockTimeSpan As TimeSpan = lockOutTimeSpan - TimeSpan.FromSeconds(result)
@@ -899,7 +899,7 @@ Friend Class ppgMailbox
                 Dim newMailbox As Mailbox
                 newMailbox = CreateNewMailbox(msHost, msPostoffice, msMailbox, Not chkDisabledMailbox.Checked, lMaxSize, txtPopLogon.Text, Not chkDisabled.Checked, txtPassword.Text, cboType.Text, chkPriority.Checked)
                 If newMailbox Is Nothing Then
-                    ' Success is only ever cleared here, never set to True.
+                    ' Success is only ever cleared, never set to True.
                     Success = False
                 End If
 
@@ -911,6 +911,7 @@ Friend Class ppgMailbox
             End If
 
             ' write the must-change-password setting
+            arrParams("Mailbox") = msMailbox
             SettingControls.WriteCheckbox(chkMustChangePassword, "mailboxMustChangePassword", arrParams)
 
             ' Update the quota bar
@@ -928,6 +929,7 @@ Friend Class ppgMailbox
             End If
 
         Catch ex As Exception
+            Success = False
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
 
         End Try
