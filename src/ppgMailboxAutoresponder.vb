@@ -187,7 +187,7 @@ Friend Class ppgMailboxAutoresponder
             ' lsResult is 1 when the box is checked, and the Boolean becomes -1 when
             ' autoresponders are off, so 1 And -1 = 1 shows the warning. Either value 0 gives 0.
             ' The warning does not stop the save.
-            If ((lsResult And (Not (GetAutoRespondersEnabled("") = 1))) <> 0) Then
+            If ((lsResult And (Not (GetAutoRespondersEnabled(msHost) = 1))) <> 0) Then
                 MessageBox.Show("Warning: Enabling an autoresponder for this mailbox will currently have no effect because autoresponder are disabled on the Postoffice Connector.", "Autoresponders Disabled", Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End If
 
@@ -195,6 +195,8 @@ Friend Class ppgMailboxAutoresponder
             Using lsSystemOption As New SystemOption
 
                 With lsSystemOption
+                    .Host = msHost
+                    .SetHost()
                     .Scope = 2
                     .Query = msPostoffice & "/" & msMailbox
                     .ValueName = "MailBox-DropEventStatus"
@@ -263,6 +265,7 @@ Friend Class ppgMailboxAutoresponder
                 End With
             End Using
         Catch ex As Exception
+            Success = False
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
         End Try
     End Sub
