@@ -217,6 +217,12 @@ Public Class ppgMailboxContactProperties
             ' New entries are created; existing ones are committed in place.
             If (CreatingNewEntry) Then
                 StoreLibrary.Directory_CreateEntry()
+                ' Once created, later applies on this page update the same entry in place.
+                Dim tmpCreatedID As String = Directory.VB_DirectoryEntry_GetProperty("", "DIRECTORYID")
+                If Not String.IsNullOrEmpty(tmpCreatedID) Then
+                    Me.DirectoryEntryID = tmpCreatedID
+                End If
+                CreatingNewEntry = False
             Else
                 StoreLibrary.DirectoryEntry_Commit()
             End If
