@@ -297,6 +297,8 @@ Friend Class ppgMailboxMappings
                     With oMailUser
                         .Postoffice = msPostoffice
                         .Mailbox = msMailbox
+                        .Host = msHost
+                        .SetHost()
                         .SetDisplayName(Trim(txtFriendlyName.Text))
                     End With
                 End Using
