@@ -191,6 +191,7 @@ Friend Class ppgMailboxRedirection
             Catch ex As Exception
                 ' Exceptions are reported here and not rethrown.
                 BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+                Success = False
             End Try
 
     End Sub
