@@ -221,18 +221,20 @@ Friend Class ppgMailboxRestrictions
                 ' specify the postoffice / mailbox we want to query
                 .Query = msPostoffice & "/" & msMailbox
                 .Scope = SystemOption.enmScope.Mailbox
-                .ValueName = "SMTP-Inbound-Message-UsageRestrictionEnabled"
-                ' CheckState is stored as its integer value, matching what GetProps reads back.
-                .Value = chkSMTPLimitEnabled.CheckState
+                If chkSMTPLimitEnabled.Enabled Then
+                    .ValueName = "SMTP-Inbound-Message-UsageRestrictionEnabled"
+                    ' CheckState is stored as its integer value, matching what GetProps reads back.
+                    .Value = chkSMTPLimitEnabled.CheckState
 
-                ' run the query
-                .SetOption()
+                    ' run the query
+                    .SetOption()
 
-                .ValueName = "SMTP-Inbound-Message-UsageRestriction"
-                .Value = txtSMTPLimit.Text
+                    .ValueName = "SMTP-Inbound-Message-UsageRestriction"
+                    .Value = txtSMTPLimit.Text
 
-                ' run the query
-                .SetOption()
+                    ' run the query
+                    .SetOption()
+                End If
 
             End With
             ' v3 +
