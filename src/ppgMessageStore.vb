@@ -105,6 +105,8 @@ Friend Class ppgMessageStore
 
                 Using SQL As New SystemOption
                     With SQL
+                        .Host = msHost
+                        .SetHost()
                         .Scope = CylaTia.Administration.SystemOption.ScopeEnum.PostOffice
                         .Query = msPostoffice
                         .ValueName = "WebMail-Public-Folders-Modification-Permitted"
@@ -279,6 +281,7 @@ Friend Class ppgMessageStore
 		Catch ex As Exception
 			' Errors are reported here and not thrown to the caller, so settings written before
 			' the failure stay written.
+			Success = False
 			BrateTecSnapIn.ReportSnapInException(ex, Nothing)
 		End Try
 		
