@@ -67,7 +67,7 @@ Friend Class ppgMessages
         Dim sBody As String
         Dim sUnSubError As String
 
-        sBody = "From: <[ME_TOADDRESS]>" & vbCrLf & "To: <[ME_TOADDRESS]>" & vbCrLf & "Subject: [[ME_LIST]] List Subscription Notification" & vbCrLf & "Date: %s" & vbCrLf & "Message-ID: <[ME_MESSAGEID]>" & vbCrLf & "Reply-To: [ME_FROMADDRESS]" & vbCrLf & "Sender: [ME_FROMADDRESS]" & vbCrLf & "Precedence: list" & vbCrLf & vbCrLf & "------------------------------------------------------------------------" & vbCrLf & " CylaTia: You have been added to the list ([ME_TOADDRESS])." & vbCrLf & vbCrLf & " To unsubscribe to this list, please send a message back to the" & vbCrLf & " list with 'unsubscribe' as the subject." & vbCrLf & "------------------------------------------------------------------------" & vbCrLf
+        sBody = "From: <[ME_FROMADDRESS]>" & vbCrLf & "To: <[ME_TOADDRESS]>" & vbCrLf & "Subject: [[ME_LIST]] List Subscription Notification" & vbCrLf & "Date: [ME_DATE]" & vbCrLf & "Message-ID: <[ME_MESSAGEID]>" & vbCrLf & "Reply-To: [ME_FROMADDRESS]" & vbCrLf & "Sender: [ME_FROMADDRESS]" & vbCrLf & "Precedence: list" & vbCrLf & vbCrLf & "------------------------------------------------------------------------" & vbCrLf & " CylaTia: You have been removed from the list ([ME_TOADDRESS])." & vbCrLf & vbCrLf & " To unsubscribe to this list, please send a message back to the" & vbCrLf & " list with 'unsubscribe' as the subject." & vbCrLf & "------------------------------------------------------------------------" & vbCrLf
 
         sUnSubError = "From: <[ME_FROMADDRESS]>" & vbCrLf & "To: <[ME_TOADDRESS]>" & vbCrLf & "Subject: [[ME_LIST]] List Subscription Notification" & vbCrLf & "Date: [ME_DATE]" & vbCrLf & "Message-ID: <[ME_MESSAGEID]>" & vbCrLf & "Reply-To: [ME_FROMADDRESS]" & vbCrLf & "Sender: [ME_FROMADDRESS]" & vbCrLf & "Precedence: List" & vbCrLf & vbCrLf & "---------------------------------------------------------------------------------" & vbCrLf & " CylaTia: You could not be unsubscribed from the list ([ME_TOADDRESS]) because you are not a member of this list." & vbCrLf & vbCrLf & " Please check the To address of a message that was sent to you by the list and send the unsubscribe request" & vbCrLf & " from this account." & vbCrLf & "---------------------------------------------------------------------------------" & vbCrLf
 
@@ -205,17 +205,19 @@ Friend Class ppgMessages
 
     Protected Overrides Function CanApplyChanges() As Boolean
 
-        'Always return true
+        'Return true unless a checked option has no template selected
         Dim bCanApply As Boolean = True
 
         ' A placeholder selection while the option is checked means no template file exists to
         ' use.
         If chkCustomSub.Checked = True And cboSubscription.Text = "No annotations. Please create one" Then
             ErrorProvider.SetError(cboSubscription, "If enabling a custom subscription message you must select a valid notification message.")
+            bCanApply = False
         End If
 
         If chkCustomUnsub.Checked = True And cboUnsubscription.Text = "No annotations. Please create one" Then
             ErrorProvider.SetError(cboUnsubscription, "If enabling a custom unsubscription message you must select a valid notification message.")
+            bCanApply = False
 
         End If
 
@@ -253,6 +255,7 @@ Friend Class ppgMessages
             If moSmtpConfig.GetList() = 0 Then
                 System.Windows.Forms.MessageBox.Show("Could not load list: " & msList & " of account " & msAccount, "Error", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
                 Success = False
+                Exit Sub
             End If
 
             bResult = False
