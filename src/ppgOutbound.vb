@@ -138,6 +138,9 @@ Friend Class ppgOutbound
 
         ' The abuse-monitoring frame appears under the same product and licence conditions as TLS.
         frOutboundThresholds.Visible = frTLS.Visible
+
+        ' Cleared again after loading, since setting the controls above fires their change handlers.
+        mbServiceRestartNeeded = False
     End Sub
 
     Protected Overloads Overrides Function CanApplyChanges() As Boolean
