@@ -310,7 +310,7 @@ Friend Class ppgPOGeneralV3
     End Sub
 
     Private Sub ddMethod_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ddMethod.SelectedIndexChanged
-
+        Dirty = True
     End Sub
 
     Private Sub ppgPOGeneralV3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
