@@ -73,7 +73,7 @@ Friend Class ppgPOGeneralv2
             cboRedirection.Items.Add("Redirect as an attachment")
         End If
 
-        chkAutoresponders.Checked = modConfig.GetAutoRespondersEnabled("") = 1
+        chkAutoresponders.Checked = modConfig.GetAutoRespondersEnabled(msHost) = 1
         cboAutoResponderReplyMode.Enabled = chkAutoresponders.Checked
 
         ' A stored 1 selects index 0 (Postmaster mailbox), and any other value selects index 1.
