@@ -76,7 +76,10 @@ Partial Friend Class ppgPOPCItemList
             End If
 
         Catch ex As Exception
-
+            cmdEdit.Enabled = lvwItems.SelectedItems.Count > 0
+            cmdDelete.Enabled = lvwItems.SelectedItems.Count > 0
+            MessageBox.Show("Error: Could not load POP retrieval entries" & vbCrLf & ex.Message, _
+                            "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
