@@ -87,6 +87,7 @@ Friend Class ppgPOPGetOptions
 
         ' Only a stored value of 1 turns the option on. Any other value leaves it unchecked.
         chkAddHeader.Checked = GetPOPRetrievalAddHeader(msHost) = 1
+        mbServiceRestartNeeded = False
 
         chkActivityLog.Checked = GetPOPCActivityLogEnabled(msHost) = 1
         ' Set explicitly because CheckStateChanged does not fire when the loaded value equals the
