@@ -227,6 +227,7 @@ Public Class ppgPOQuota
 
         Catch oAppEx As Exception
             BrateTecSnapIn.ReportSnapInException(oAppEx, Nothing)
+            Success = False
         End Try
     End Sub
 
