@@ -152,6 +152,7 @@ Friend Class ppgPORestrictions
 					chkRequireAuth.Checked = (.Value = "1")
 
 				Catch ex As Exception
+					BrateTecSnapIn.ReportSnapInException(ex, Nothing)
 				End Try
 
 			End With
@@ -247,7 +248,7 @@ Friend Class ppgPORestrictions
 
 				' Writes happen only when the control is shown and editable, so forced or
 				' server-wide values are never saved per post office.
-				If (cboSenderPolicy.Visible And cboSenderPolicy.Enabled) Then
+				If (cboSenderPolicy.Visible And cboSenderPolicy.Enabled And cboSenderPolicy.SelectedIndex >= 0) Then
 					.Scope = 1
 					.ValueName = "Outbound-Recipient-Policy"
 					Select Case cboSenderPolicy.SelectedIndex
