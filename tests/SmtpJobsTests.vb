@@ -276,6 +276,25 @@ Public Class SmtpJobsTests
     End Sub
 
     <Fact>
+    Public Sub S13_PortAbove65535IsRefusedByThePortDialog()
+        Dim sheet = OpenSmtpPage("Inbound")
+        Dim stillOpen As New List(Of Boolean)
+        Answer("frmPortSettings", Sub(f)
+                                      For Each port In {"70000", "99999999999"}
+                                          ControlValues.SetValue(ControlValues.FindControl(f, "txtSMTPPort"), port)
+                                          Press(f, "cmdOK")
+                                          stillOpen.Add(f.Visible)
+                                      Next
+                                      Press(f, "cmdCancel")
+                                  End Sub)
+        PressOn(sheet, "cmdPortSettings")
+        Assert.Equal({True, True}, stillOpen.ToArray())
+        Assert.Contains(DialogsWithoutErrors(), Function(d) d.StartsWith("MessageBoxForm"))
+        Assert.False(sheet.ApplyEnabled)
+        sheet.PressCancel()
+    End Sub
+
+    <Fact>
     Public Sub S14_S15_S20_EditionPagesAreHiddenOnStandard()
         Dim sheet = OpenSmtpPage("General")
         Dim titles = Enumerable.Range(0, sheet.PageCount).Select(Function(i) sheet.GetPage(i).Title).ToArray()
