@@ -196,6 +196,23 @@ Public Class PostofficeTests
     End Sub
 
     <Fact>
+    Public Sub P03_ImportWithProvisioningReportsAPostofficeThatFailedAsAnError()
+        ' The second line's domain is taken by the first, so the mandatory provisioner fails for it.
+        Dim file = Path.GetTempFileName()
+        IO.File.WriteAllLines(file, {"poProvA,provtaken.test,Secret-24", "poProvB,provtaken.test,Secret-24"})
+        CylaTia.Provision.modProvision.SetUseProvisioning(True)
+        CylaTia.Provision.modProvision.UseProvisioning(True)
+        Try
+            Window.SelectNode("Messaging Manager", "Post Offices")
+            Dim seen = RunAction("Import Postoffices...", Dialog("ImportPostoffices", "ImportButton", "ImportFilePath", file))
+            Assert.Contains(seen, Function(d) d.StartsWith("frmMsgBoxDetails: Error ") AndAlso d.Contains("The operation completed with errors."))
+        Finally
+            CylaTia.Provision.modProvision.SetUseProvisioning(False)
+            CylaTia.Provision.modProvision.UseProvisioning(True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub P04_ImportUsersFromATextFile()
         Assert.Empty(CreatePostoffice("poUsers", "Secret-4"))
         Dim file = Path.GetTempFileName()
