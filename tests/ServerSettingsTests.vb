@@ -169,11 +169,16 @@ Public Class ServerSettingsTests
         MakeMailboxes("p16office", "ann", "bob")
         Dim inbound As String = Folder(Folder(RegistryAccess.GetRegistryString(Root & "\Connectors", "Connector Root Directory", "", ""), "SF"), "Inbound")
         Dim before = IO.Directory.GetFiles(inbound, "*.MAI").Length
+        ' The sender is stored as it was checked (trimmed), an attachment in short base64 lines.
+        Dim attachment = IO.Path.GetTempFileName()
+        Dim bytes = Enumerable.Range(0, 300).Select(Function(i) CByte(i Mod 256)).ToArray()
+        IO.File.WriteAllBytes(attachment, bytes)
         Console.OnDialog = Function(f)
                                If f.GetType().Name <> "frmEmailUsers" Then Return False
-                               ControlValues.SetValue(ControlValues.FindControl(f, "txtFrom"), "admin@example.com")
+                               ControlValues.SetValue(ControlValues.FindControl(f, "txtFrom"), "admin@example.com ")
                                ControlValues.SetValue(ControlValues.FindControl(f, "txtSubject"), "Maintenance")
                                ControlValues.SetValue(ControlValues.FindControl(f, "txtMessage"), "Tonight at ten.")
+                               CType(ControlValues.FindControl(f, "lstAttachments"), ListBox).Items.Add(attachment)
                                ControlValues.Press(ControlValues.FindControl(f, "cmdOK"))
                                Return True
                            End Function
@@ -186,10 +191,11 @@ Public Class ServerSettingsTests
         Dim commands = IO.Directory.GetFiles(inbound, "*.MAI").Select(Function(f) IO.File.ReadAllText(f)).ToList()
         Assert.True(commands.Count >= before + 2)
         Assert.Contains(commands, Function(c) c.Contains("Recipients=[SF:p16office/ann]"))
-        Assert.Contains(commands, Function(c) c.Contains("Recipients=[SF:p16office/bob]"))
+        Assert.Contains(commands, Function(c) c.Contains("Recipients=[SF:p16office/bob]") AndAlso c.Contains("Sender=[SMTP:admin@example.com]" & Environment.NewLine))
         Dim message = IO.Directory.GetFiles(Folder(inbound, "Messages"), "*.MAI").Select(Function(f) IO.File.ReadAllText(f)).First(Function(m) m.Contains("p16office"))
         Assert.Contains("Subject: Maintenance", message)
         Assert.Contains("Tonight at ten.", message)
+        Assert.Contains(Convert.ToBase64String(bytes, Base64FormattingOptions.InsertLineBreaks), message)
     End Sub
 
     <Fact>
