@@ -239,6 +239,13 @@ Public Class PostofficeTests
         Assert.Equal({"ivy"}, MailboxNames("imp-two.test"))
         Assert.True(Domain.DomainExists("imp-two.test", po, ""))
         Assert.Equal("imp-two.test", po)
+
+        ' An address whose domain is no valid domain name is reported, not counted as created.
+        IO.File.WriteAllLines(file, {"joe@users..test,Pass-15"})
+        SelectPostoffice("poUsers")
+        seen = RunAction("Import Users...", Dialog("frmImportTXTUsers", "cmdImport", "txtFile", file, "_optPassword_0", True, "_optQuota_1", True))
+        Assert.Contains("One or more email addresses were invalid", Boxes(seen))
+        Assert.DoesNotContain("joe", MailboxNames("poUsers"))
     End Sub
 
     <Fact>
