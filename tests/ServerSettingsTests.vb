@@ -39,6 +39,13 @@ Public Class ServerSettingsTests
         sheet = OpenManagerPage("Administration")
         Assert.Equal("250", sheet.GetValue("txtDefaultQuota"))
         Assert.Equal(True, sheet.GetValue("PopulateAsynchronouslyCheckBox"))
+
+        ' No limit is stored as -1 and shown as Unlimited again.
+        sheet.SetValue("chkLimited", False)
+        Assert.True(sheet.PressOK())
+        Assert.Equal(-1, RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia", "Default Mailbox Quota", 0, ""))
+        sheet = OpenManagerPage("Administration")
+        Assert.Equal("Unlimited", sheet.GetValue("txtDefaultQuota"))
         sheet.PressCancel()
     End Sub
     Private Const Root As String = "SOFTWARE\CylaTia\CylaTia"
