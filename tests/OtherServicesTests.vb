@@ -201,7 +201,12 @@ Public Class OtherServicesTests
         Assert.Equal("20", sheet.GetValue("txtMaxReceiveThreads"))
         Assert.Equal("600", sheet.GetValue("txtIdleTimeOut"))
         Assert.Equal({"127.0.0.1"}, CheckedItems(sheet, "lstIP"))
-        sheet.PressCancel()
+        ' An emptied idle timeout keeps the stored one, and the bindings after it are still written.
+        sheet.SetValue("txtIdleTimeOut", "")
+        sheet.SetValue("optButBindAll", True)
+        Assert.True(sheet.PressOK())
+        Assert.Equal(600, RegLong(Key, "Idle Timeout"))
+        Assert.Equal("(All)", RegString(Key, "Inbound Server Bindings"))
         AssertNoExceptionReport()
     End Sub
 
