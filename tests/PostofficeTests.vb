@@ -387,6 +387,11 @@ Public Class PostofficeTests
         Assert.Equal("(uid=%s)", PostofficeOption("poPagesA", "LDAPFilter"))
         Assert.Equal("cn=search,dc=pages,dc=test", PostofficeOption("poPagesA", "LDAPSearchUserDN"))
         Assert.Equal("Search-8", PostofficeOption("poPagesA", "LDAPSearchUserPassword"))
+        ' The sign-in method alone is changed.
+        sheet = OpenPage("General")
+        sheet.SetValue("ddMethod", "Authenticate against LDAP/Active Directory")
+        Assert.True(sheet.PressOK())
+        Assert.Equal("2", PostofficeOption("poPagesA", "UPNEnabled"))
         Assert.Empty(Console.TakeDialogs())
     End Sub
 
