@@ -510,6 +510,15 @@ Public Class GroupListDirectoryTests
         Assert.Equal("Sent by [ME_LIST]", Window.Evaluate(Function() ControlValues.GetValue(ControlValues.FindControl(footerPage, "txtText"))))
         Assert.Equal("Moderated", sheet.GetValue("cboType"))
         sheet.PressCancel()
+
+        ' A new name whose address is already used elsewhere is refused.
+        AddressMap.CreateMapping("SF", "ls02taken@" & ListDomain, ListPO, "someone", "")
+        SelectUnder(ListPO, ListDomain, "Lists", "ls02list")
+        sheet = OpenSheet(False, "General")
+        sheet.SetValue("txtName", "ls02taken")
+        Assert.False(sheet.PressOK())
+        sheet.PressCancel()
+        Assert.True(File.Exists(ConfigFile("postoffices", ListPO, "LISTS", "ls02list.CFG")))
     End Sub
 
     <Fact>
