@@ -496,6 +496,8 @@ Details follow</Message>
 
         Window.PressViewButton("ClearDismissedMessagesButton")
         Assert.Empty(XDocument.Load(store).Root.Elements("Dismissed"))
+        ' The restored messages are listed again at once, without a refresh.
+        Assert.Equal(3, Window.GetResultItems().Length)
         Window.PressViewButton("RefreshButton")
         Assert.Equal(3, Window.GetResultItems().Length)
 
