@@ -699,6 +699,7 @@ Public Class WebTests
                 second.SelectResultItems("W08 Locked")
                 Dim dialogs = Run("Install", Handlers(), True, second)
                 Assert.Contains(dialogs, Function(d) d.Contains("Needs a newer WebMail"))
+                Assert.Contains(dialogs, Function(d) d.Contains("W08 Locked skin installation failed."))
                 Assert.False(IO.Directory.Exists(SkinFolder("W08Base", "W08Locked")))
             End Sub)
         LocalSkinHost.Serve("/www.webmailskins.example/skins/catalogue.xml", Nothing)
