@@ -72,7 +72,10 @@ Namespace CylaTiaAdministrationStore
                 Next
                 text.Append(String.Join(vbTab, fields)).Append(vbCrLf)
             Next
-            File.WriteAllText(path, text.ToString(), New UTF8Encoding(False))
+            ' Written beside the table and moved over it, so a reader never sees it half written.
+            Dim temporary As String = path & ".tmp"
+            File.WriteAllText(temporary, text.ToString(), New UTF8Encoding(False))
+            If File.Exists(path) Then File.Replace(temporary, path, Nothing) Else File.Move(temporary, path)
         End Sub
 
         ''' <summary>String criterion: "" (or Nothing) matches anything, otherwise equal ignoring case.</summary>
