@@ -395,27 +395,7 @@ Friend Class frmEncryptWizard
         End If
 
         ' Start all the previously running services
-        objService.Host = gHost
-        objService.ShortName = ""
-        objService.DisplayName = ""
-        objService.Status = -1
-        res = objService.FindFirstService()
-        If (res = 1) Then
-            Do
-                ' Services that were already stopped before the conversion stay stopped.
-                If (runningServices.Contains(objService.ShortName)) Then
-                    StartingServiceLabel.Text = objService.DisplayName
-                    StartingServiceLabel.Visible = True
-                    Me.Refresh()
-                    objService.StartService()
-                End If
-                objService.ShortName = ""
-                objService.DisplayName = ""
-                objService.Status = -1
-                res = objService.FindNextService()
-            Loop Until res <> 1
-        End If
-        StartingServiceLabel.Visible = False
+        RestartServices(runningServices)
 
         lblStatus4.Font = New System.Drawing.Font(lblStatus4.Font, lblStatus4.Font.Style And Not FontStyle.Bold)
         Me.Refresh()
@@ -449,7 +429,11 @@ errHandle:
         Dim res As Long = objService.FindFirstService()
         If (res = 1) Then
             Do
+                ' Services that were already stopped before the conversion stay stopped.
                 If (runningServices.Contains(objService.ShortName)) Then
+                    StartingServiceLabel.Text = objService.DisplayName
+                    StartingServiceLabel.Visible = True
+                    Me.Refresh()
                     objService.StartService()
                 End If
                 objService.ShortName = ""
@@ -458,6 +442,7 @@ errHandle:
                 res = objService.FindNextService()
             Loop Until res <> 1
         End If
+        StartingServiceLabel.Visible = False
     End Sub
 
     Private Sub txtKey_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtKey.KeyPress
