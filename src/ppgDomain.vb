@@ -524,15 +524,7 @@ Friend Class ppgDomain
 
         ' The duplicate check only runs for a new domain or a changed name, so an unchanged domain
         ' is not reported as clashing with itself.
-        Dim lsAsciiName As String = txtDomainName.Text.Trim()
-        If GetMMCProductVersion("") >= 8 Then
-            Try
-                Dim Idn As New System.Globalization.IdnMapping()
-                lsAsciiName = Idn.GetAscii(lsAsciiName)
-            Catch ex As Exception
-                ' Do nothing, the trimmed text will just be used.
-            End Try
-        End If
+        Dim lsAsciiName As String = StoredDomainName()
         If mbNew Or lsAsciiName <> msPreviousDomainName Then
             Dim lsPostOffice As String
             lsPostOffice = String.Empty
@@ -544,6 +536,19 @@ Friend Class ppgDomain
 
         Return lbValid
 
+    End Function
+
+    ' The name as it is stored: the ASCII form from product version 8 when conversion succeeds;
+    ' otherwise the trimmed text as typed.
+    Private Function StoredDomainName() As String
+        StoredDomainName = Trim(txtDomainName.Text)
+        If GetMMCProductVersion("") >= 8 Then
+            Try
+                Dim idn As New System.Globalization.IdnMapping()
+                StoredDomainName = idn.GetAscii(StoredDomainName)
+            Catch ex As Exception
+            End Try
+        End If
     End Function
 
     Public Shared Sub CreateNewDomainMappings(ByVal PostOffice As String, ByVal DomainName As String)
@@ -637,18 +642,7 @@ Friend Class ppgDomain
                 lsDomainList = lsDomainList & lsItem
             Next
 
-            ' The ASCII form is stored when conversion succeeds; otherwise the trimmed text is
-            ' stored as typed.
-            If GetMMCProductVersion("") >= 8 Then
-                Try
-                    Dim idn As New System.Globalization.IdnMapping()
-                    lsDomainName = idn.GetAscii(Trim(txtDomainName.Text))
-                Catch ex As Exception
-                    lsDomainName = Trim(txtDomainName.Text)
-                End Try
-            Else
-                lsDomainName = Trim(txtDomainName.Text)
-            End If
+            lsDomainName = StoredDomainName()
 
             If mbNew Then
                 Dim loDomainProperties As Domain
