@@ -44,8 +44,8 @@ Friend Class frmIPBindingDetail
         Me.Text = "Domain and Account Bindings (" & msIPAddress & ")"
         LblCurrentIPAddress.Text = msIPAddress
 
-        sAccount = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & msIPAddress, "Account", msHost, "")
-        sDomain = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & msIPAddress, "Host Name", msHost, "")
+        sAccount = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & msIPAddress, "Account", "", msHost)
+        sDomain = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & msIPAddress, "Host Name", "", msHost)
         iAccountStatus = RegistryAccess.GetRegistryLong("SOFTWARE\cylatia\cylatia\Bindings\" & msIPAddress, "Account Status", 0, msHost)
 
         ' A missing value reads as 0, so the binding starts unchecked.
@@ -63,7 +63,7 @@ Friend Class frmIPBindingDetail
         AddItemToCertificateList(SSLCertificatesList, "[default]")
         ListSSLCertificates(SSLCertificatesList)
 
-        sSSLCert = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & msIPAddress, "SSL Certificate", msHost, "")
+        sSSLCert = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & msIPAddress, "SSL Certificate", "", msHost)
         If (Len(sSSLCert) = 0) Then
             sSSLCert = "[default]"
         End If
@@ -76,7 +76,7 @@ Friend Class frmIPBindingDetail
             frSmarthost.Visible = True
             cmdOK.Top = 483
             cmdCancel.Top = 483
-            sSmarthost = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & msIPAddress, "Smarthost", msHost, "")
+            sSmarthost = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & msIPAddress, "Smarthost", "", msHost)
             If (sSmarthost.Length > 0) Then
                 chkSmarthost.Checked = True
                 txtIP.Enabled = True
@@ -126,6 +126,8 @@ Friend Class frmIPBindingDetail
             poMail = New Postoffice
 
             With poMail
+                .Host = msHost
+                .SetHost()
                 ' Fields are reset before each find call.
                 .Account = ""
                 .Name = ""

@@ -96,9 +96,9 @@ Partial Friend Class frmLogPurgeSettings
 		' Sub-items 1 to 3 match the Description, Archive Age and Status columns. A newly added
 		' row has only its text, so the values are inserted instead.
 		If oItem.SubItems.Count > 1 Then
-            oItem.SubItems.Item(1).Text = RegistryAccess.GetRegistryString(gPurgeRegPath & "\" & "\" & dir_Renamed, "Description", gHost, "")
+            oItem.SubItems.Item(1).Text = RegistryAccess.GetRegistryString(gPurgeRegPath & "\" & "\" & dir_Renamed, "Description", "", gHost)
         Else
-            oItem.SubItems.Insert(1, New System.Windows.Forms.ListViewItem.ListViewSubItem(Nothing, RegistryAccess.GetRegistryString(gPurgeRegPath & "\" & "\" & dir_Renamed, "Description", gHost, "")))
+            oItem.SubItems.Insert(1, New System.Windows.Forms.ListViewItem.ListViewSubItem(Nothing, RegistryAccess.GetRegistryString(gPurgeRegPath & "\" & "\" & dir_Renamed, "Description", "", gHost)))
 		End If
 		
         If oItem.SubItems.Count > 2 Then

@@ -153,11 +153,11 @@ Friend Class frmNewEntry
         ' Weekly, Monthly).
         optFrequency.SelectedIndex = lPeriodType
 
-        txtDescription.Text = RegistryAccess.GetRegistryString(gPurgeRegPath & "\\" & sKeyName, "Description", gHost, "")
+        txtDescription.Text = RegistryAccess.GetRegistryString(gPurgeRegPath & "\\" & sKeyName, "Description", "", gHost)
 
-        txtDirPath.Text = RegistryAccess.GetRegistryString(gPurgeRegPath & "\\" & sKeyName, "Data", gHost, "")
+        txtDirPath.Text = RegistryAccess.GetRegistryString(gPurgeRegPath & "\\" & sKeyName, "Data", "", gHost)
 
-        txtTargetDir.Text = RegistryAccess.GetRegistryString(gPurgeRegPath & "\\" & sKeyName, "Target Path", gHost, "")
+        txtTargetDir.Text = RegistryAccess.GetRegistryString(gPurgeRegPath & "\\" & sKeyName, "Target Path", "", gHost)
 
     End Sub
 

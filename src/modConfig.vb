@@ -2090,8 +2090,8 @@ OnErrorTrap:
     Public Function GetArchiveFolder(ByVal sHost As String) As String
         Return RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\agents\mta\archiving", "Archive Folder", "", sHost)
     End Function
-    Public Sub SetArchiveStatus(ByVal lEnabled As Integer)
-        SetRegistryLong("SOFTWARE\cylatia\cylatia\agents\mta\archiving", "Archive Status", lEnabled, "")
+    Public Sub SetArchiveStatus(ByVal lEnabled As Integer, ByVal sHost As String)
+        SetRegistryLong("SOFTWARE\cylatia\cylatia\agents\mta\archiving", "Archive Status", lEnabled, sHost)
     End Sub
     Public Sub SetArchivePostoffice(ByVal sAccount As String, ByVal sHost As String)
         SetRegistryString("SOFTWARE\cylatia\cylatia\agents\mta\archiving", "Archive Postoffice", sAccount, sHost)

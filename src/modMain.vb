@@ -879,14 +879,14 @@ L0:
                 oAddresses = GetIPAddresses(4)
                 ' Only IPv4 bindings of this machine's up, non-loopback adapters are checked here.
                 For Each oAddress As System.Net.IPAddress In oAddresses
-                    sAccount = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & oAddress.ToString(), "Account", modRemoteAdmin.gHost, "")
+                    sAccount = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & oAddress.ToString(), "Account", "", modRemoteAdmin.gHost)
                     If sAccount = sPostoffice Then
                         modRegistry.SetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & oAddress.ToString(), "Account", "", modRemoteAdmin.gHost)
                         modRegistry.SetRegistryLong("SOFTWARE\cylatia\cylatia\Bindings\" & oAddress.ToString(), "Account Status", 0, modRemoteAdmin.gHost)
                     End If
                 Next
 
-                sAccount = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\127.0.0.1", "Account", modRemoteAdmin.gHost, "")
+                sAccount = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\127.0.0.1", "Account", "", modRemoteAdmin.gHost)
                 If sAccount = sPostoffice Then
                     modRegistry.SetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\127.0.0.1", "Account", "", modRemoteAdmin.gHost)
                     modRegistry.SetRegistryLong("SOFTWARE\cylatia\cylatia\Bindings\127.0.0.1", "Account Status", 0, modRemoteAdmin.gHost)

@@ -121,8 +121,8 @@ Friend Class ppgAdminOptions
                 If Integer.TryParse(Me.txtDefaultQuota.Text, vQuota) Then vQuota *= 1024
             End If
 
-            SetDefaultMailboxQuota(vQuota, "")
-            SetCreateDomainEmails(IIf(Me.chkAutoCreateEmails.Checked, 1, 0), "")
+            SetDefaultMailboxQuota(vQuota, gHost)
+            SetCreateDomainEmails(IIf(Me.chkAutoCreateEmails.Checked, 1, 0), gHost)
             gMailboxDisplayMethod = Me.cboFolderCalc.SelectedIndex
             SetMailboxDisplayMethod(gMailboxDisplayMethod)
             CylaTia.CylaTiaRegistry.SetValue("Administration", "Populate Asynchronously", Me.PopulateAsynchronouslyCheckBox.Checked)

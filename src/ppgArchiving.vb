@@ -149,7 +149,7 @@ Class ppgArchiving
             iStatus = 0
             ' For example, enabled with the archive-time box unchecked stores 2.
             If chkEnabled.Checked Then iStatus = CInt(IIf(chkArchiveTime.Checked, 1, 2))
-            SetArchiveStatus(iStatus)
+            SetArchiveStatus(iStatus, msHost)
 
             SetArchivePostoffice(cboAccount.Text, msHost)
             SetArchiveMailbox(cboMailbox.Text, msHost)

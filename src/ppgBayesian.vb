@@ -37,7 +37,7 @@ Friend Class ppgBayesian
         ' writes back only 1 or 0.
         chkProcessHTML.Checked = RegistryAccess.GetRegistryLong(FilterRegRoot, "Bayesian Process HTML", 0L, msHost) = 1
 
-        Me.txtDictionaryPath.Text = RegistryAccess.GetRegistryString(FilterRegRoot, "Bayesian Filtering Default Dictionary", msHost, "")
+        Me.txtDictionaryPath.Text = RegistryAccess.GetRegistryString(FilterRegRoot, "Bayesian Filtering Default Dictionary", "", msHost)
 
     End Sub
 

@@ -24,6 +24,8 @@ Public Class ppgPOSmarthost
         End If
 
         Using oSvrOpt As New SystemOption
+            oSvrOpt.Host = msHost
+            oSvrOpt.SetHost()
 
             txtIP.RestrictionFunction = AddressOf SettingControls.ValidateDomain
             txtIP.ErrorProvider = ErrorProvider

@@ -162,8 +162,8 @@ Friend Class ppgServerGeneral
 	Public Sub ShowBindingValues(ByVal IPAddress As String)
 		Dim mvarStatus As String
         Dim lstViewItem As ListViewItem = lstAddresses.Items.Add(IPAddress)
-        Dim mvarAccount As String = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & IPAddress, "Account", msHost, "")
-        Dim mvarHost As String = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & IPAddress, "Host Name", msHost, "")
+        Dim mvarAccount As String = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & IPAddress, "Account", "", msHost)
+        Dim mvarHost As String = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & IPAddress, "Host Name", "", msHost)
         mvarStatus = CStr(RegistryAccess.GetRegistryLong("SOFTWARE\cylatia\cylatia\Bindings\" & IPAddress, "Account Status", 0, msHost))
 
         ' Any status other than 1, including a missing value read as 0, shows "(default)" instead
