@@ -57,6 +57,7 @@ Public Class ppgPOXMPP
         Try
             SettingControls.WriteComboValue(poRosterSource, "poRosterSource", arrParams)
         Catch Ex As Exception
+            Success = False
         End Try
     End Sub
 End Class
