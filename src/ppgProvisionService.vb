@@ -16,7 +16,6 @@ Public Class ppgProvisionService
                 lblStatus.Text = Description
             End If
 
-            lblStatus.Text = Description
             lblStatus.Visible = True
             ' Starts the 3000 ms timer whose Elapsed handler hides the message again.
             oTimer.Enabled = True
@@ -74,6 +73,7 @@ Public Class ppgProvisionService
             Me.Dirty = False
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 
