@@ -130,6 +130,7 @@ Friend Class ppgSMSAddress
             End If
         Catch Ex As Exception
             Call BrateTecSnapIn.ReportSnapInException(Ex, Nothing)
+            Success = False
         End Try
     End Sub
 
