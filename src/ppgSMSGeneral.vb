@@ -199,6 +199,7 @@ Friend Class ppgSMSGeneral
             CA_setRetainOriginalBodyForReplyMessages(IIf(Me.chkBoxRemoveOriginalBody.Checked, 0, 1))
             modConfig.SetSMSActiveDevice(CStr(CmbBoxGateway.SelectedItem), "")
         Catch ex As Exception
+            Success = False
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
         End Try
 
