@@ -56,6 +56,8 @@ Partial Class ppgSPF
         ' Stored flags count as on only when they equal 1.
         chkEnable.Checked = GetSPFStatus(msHost) = 1
         chkBlock.Enabled = chkEnable.Checked
+        chkUseForwards.Enabled = chkEnable.Checked
+        chkMX.Enabled = chkEnable.Checked
         chkLocalPolicy.Enabled = chkEnable.Checked
         txtLocalPolicy.Enabled = chkEnable.Checked
         chkPassLocal.Enabled = chkEnable.Checked
@@ -67,11 +69,11 @@ Partial Class ppgSPF
         chkMX.Checked = GetSPFAllowBackups(msHost) = 1
         chkPassLocal.Checked = GetSPFPassLocal(msHost) = 1
         chkLocalPolicy.Checked = GetSPFLocalPolicyStatus(msHost) = 1
-        ' Each text box's enabled state is reset from its own check box once that box is loaded.
-        txtLocalPolicy.Enabled = chkLocalPolicy.Checked
+        ' Each text box's enabled state is reset from the enable box and its own check box once that box is loaded.
+        txtLocalPolicy.Enabled = chkEnable.Checked And chkLocalPolicy.Checked
         txtLocalPolicy.Text = GetSPFLocalPolicy(msHost)
         chkNonePolicy.Checked = GetSPFNonePolicyStatus(msHost) = 1
-        txtNonePolicy.Enabled = chkNonePolicy.Checked
+        txtNonePolicy.Enabled = chkEnable.Checked And chkNonePolicy.Checked
         txtNonePolicy.Text = GetSPFNonePolicy(msHost)
 
     End Sub
@@ -135,6 +137,10 @@ Partial Class ppgSPF
     End Sub
 
     Private Sub txtLocalPolicy_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtLocalPolicy.TextChanged
+        Dirty = True
+    End Sub
+
+    Private Sub txtNonePolicy_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtNonePolicy.TextChanged
         Dirty = True
     End Sub
 End Class
