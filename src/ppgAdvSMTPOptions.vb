@@ -101,6 +101,7 @@ Partial Friend Class ppgAdvSMTPOptions
 
 		frScripting.Visible = (lCylaTiaProductVersion >= 4)
 		cmdScripting.Visible = frScripting.Visible
+		mbServiceRestartNeeded = False
     End Sub
 
     Private Sub lstSMTPCommands_ItemCheck( _

@@ -149,6 +149,7 @@ Friend Class ppgDNSBlacklists
 
         LoadBLItems(Me.lstDNSBlacklist, "RBL")
         LoadBLItems(Me.lstSURBLBlacklist, "SURBL")
+        mbServiceRestartNeeded = False
     End Sub
 
     Private Sub lstDNSBlacklist_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles lstDNSBlacklist.SelectedIndexChanged

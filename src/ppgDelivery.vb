@@ -86,6 +86,7 @@ Friend Class ppgDelivery
 
         chkLimitConnections.Checked = modConfig.GetRestrictConcurrentOutbound(msHost) = 1
         txtLimitConnections.Text = modConfig.GetConcurrentOutboundLimit(msHost)
+        ServiceRestartRequired = False
 
     End Sub
 

@@ -115,6 +115,7 @@ Friend Class ppgMTAOptions
             Dim lngQueueCampaigns As Integer = RegistryAccess.GetRegistryLong("SOFTWARE\cylatia\cylatia", "Queue Campaigns", 0L, msHost)
             chkQueueBulk.Checked = lngQueueCampaigns <> 0
         End If
+        mbServiceRestartNeeded = False
     End Sub
 
     Protected Overrides Function CanApplyChanges() As Boolean

@@ -140,6 +140,7 @@ Friend Class ppgPOGeneralv2
             frGeneral.Height = 128
             chkDeliveryEventAlways.Visible = False
         End If
+        mbServiceRestartNeeded = False
 
     End Sub
 

@@ -135,6 +135,7 @@ Partial Class ppgPOPOptionsv2
         txtAlternatePort.Text = modConfig.GetPOPAlternatePort(msHost)
         chkSSL.Checked = (modConfig.GetPOPSSLEnabled(msHost) = 1)
         chkAlternateSSL.Checked = (modConfig.GetPOPSSLAlternateEnabled(msHost) = 1)
+        mbServiceRestartNeeded = False
 
 
     End Sub

@@ -21,6 +21,7 @@ Friend Class ppgSSL
 
 		' Only a stored 1 turns SNI on; a missing value defaults to 0.
 		chkSNI.Checked = RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia", "Use SNI", 0, msHost) = 1
+		mbServiceRestartNeeded = False
 
 	End Sub
 
