@@ -3,8 +3,8 @@ Friend Class ppgSecurityv2
     Inherits GenericPropertyPageControl
 
     ''' <summary>
-    ''' Only ever set to True on this page. The restart warning appears on apply once any change
-    ''' that needs a restart has been made.
+    ''' Cleared at the end of Initialise, after the loaded values have fired the change handlers.
+    ''' The restart warning appears on apply once any change that needs a restart has been made.
     ''' </summary>
     Private mbServiceRestartNeeded As Boolean
 
@@ -131,7 +131,11 @@ Friend Class ppgSecurityv2
             Case 1
                 lstRequirePTR.SelectedIndex = 1
             Case 2
-                lstRequirePTR.SelectedIndex = 2
+                If lstRequirePTR.Items.Count > 2 Then
+                    lstRequirePTR.SelectedIndex = 2
+                Else
+                    lstRequirePTR.SelectedIndex = 0
+                End If
             Case Else
                 lstRequirePTR.SelectedIndex = 0
         End Select
@@ -157,6 +161,8 @@ Friend Class ppgSecurityv2
         Else
             frEHLOBlocking.Visible = False
         End If
+
+        mbServiceRestartNeeded = False
 
     End Sub
 
@@ -228,7 +234,9 @@ Friend Class ppgSecurityv2
             ' version 5 or later.
             If modConfig.GetCylaTiaProductVersion(msHost) >= 5 Then
                 modConfig.SetRecipientLimitPerHourEnabled(IIf(Me.chkLimitRecipientsPerHour.Checked, 1, 0), msHost)
-                modConfig.SetRecipientLimitPerHour(Me.txtRecipientsPerHourLimit.Text, msHost)
+                If chkLimitRecipientsPerHour.Checked Then
+                    modConfig.SetRecipientLimitPerHour(Me.txtRecipientsPerHourLimit.Text, msHost)
+                End If
             End If
 
             ' The warning comes after all writes, so it appears only if none of them threw.
