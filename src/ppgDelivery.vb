@@ -120,6 +120,10 @@ Friend Class ppgDelivery
             Valid = Valid And txtNDRCopyTo.Validate(Nothing)
         End If
 
+        Dim iNumber As Integer
+        Valid = Integer.TryParse(txtFailedMessageLifetime.Text, iNumber) And Valid
+        If optSendDelay.Checked Then Valid = Integer.TryParse(txtDelayTime.Text, iNumber) And Valid
+
         Return Valid
 
     End Function
@@ -150,8 +154,7 @@ Friend Class ppgDelivery
             modConfig.SetThirdRetryInterval(CInt(txtThirdRetry.Text), msHost)
             modConfig.SetSubsequentRetryInterval(CInt(txtOtherRetries.Text), msHost)
 
-            ' This box and txtDelayTime are not checked in CanApplyChanges. An empty or too-large
-            ' entry makes CInt throw, and the Catch below reports it.
+            ' CanApplyChanges has checked that this box and txtDelayTime hold whole numbers.
             modConfig.SetFailedMessageLifeTime(CInt(txtFailedMessageLifetime.Text), msHost)
 
             Dim iNDRGeneration As Integer = 0

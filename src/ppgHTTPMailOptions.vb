@@ -104,6 +104,8 @@ Friend Class ppgHTTPMailOptions
         If AlternatePortCheckbox.Checked = True Then
             result = AlternatePortField.Validate(Nothing) And result
         End If
+        Dim iTimeout As Integer
+        result = Integer.TryParse(txtHTTPMailTimeout.Text, iTimeout) And result
         Return result
 
     End Function

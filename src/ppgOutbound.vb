@@ -151,6 +151,8 @@ Friend Class ppgOutbound
         liAns = txtSMTPMaxSendThreads.Validate(Nothing) And _
                 txtOutboundMessageSize.Validate(Nothing) And _
                 txtQueueTime.Validate(Nothing) And liAns
+        Dim iTimeout As Integer
+        liAns = Integer.TryParse(txtSMTPTimeout.Text, iTimeout) And liAns
 
         Return liAns
     End Function

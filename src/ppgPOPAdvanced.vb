@@ -31,10 +31,14 @@ Friend Class ppgPOPAdvanced
 
     End Sub
 
+    Protected Overrides Function CanApplyChanges() As Boolean
+        Dim iTimeout As Integer
+        Return Integer.TryParse(txtPOPTimeout.Text, iTimeout)
+    End Function
+
     Protected Overrides Sub ApplyChanges(ByRef Success As Boolean)
 
         Try
-            ' An empty timeout box makes CInt throw, and the Catch below reports it.
             modConfig.SetPOPClientTimeout(CInt(txtPOPTimeout.Text), msHost)
             modConfig.SetAlternateWelcomeEnabled(CInt(IIf(chkWelcome.Checked, 2, 0)), msHost)
 

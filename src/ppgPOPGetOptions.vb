@@ -109,9 +109,12 @@ Friend Class ppgPOPGetOptions
     End Sub
 
 
+    Protected Overrides Function CanApplyChanges() As Boolean
+        Dim iNumber As Integer
+        Return Integer.TryParse(txtPollInterval.Text, iNumber) And Integer.TryParse(txtThreads.Text, iNumber) And Integer.TryParse(txtHistory.Text, iNumber)
+    End Function
+
     Protected Overrides Sub ApplyChanges(ByRef Success As Boolean)
-        ' Setters run in order. If CInt throws, for example on an empty field, the exception is
-        ' reported and every later setter is skipped.
         Try
 
             SetPOPRetrievalPollInterval(CInt(txtPollInterval.Text), msHost)

@@ -200,12 +200,14 @@ Partial Class ppgPOPOptionsv2
         If chkAlternateListen.Checked Then
             CanApplyChanges = CanApplyChanges And txtAlternatePort.Validate(Nothing)
         End If
+        Dim iThreads As Integer
+        CanApplyChanges = CanApplyChanges And Integer.TryParse(txtPOPThreads.Text, iThreads)
 
 	End Function
 
     Protected Overrides Sub ApplyChanges(ByRef Success As Boolean)
-        ' Settings are written one after another. If one throws (for example CInt on empty text),
-        ' it is reported, and the settings already written stay stored while the rest are skipped.
+        ' Settings are written one after another. If one throws, it is reported, and the settings
+        ' already written stay stored while the rest are skipped.
         Try
             modConfig.SetPOPAPOP(IIf(chkEnableAPOP.Checked, 1, 0), msHost)
 

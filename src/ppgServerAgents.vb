@@ -103,6 +103,9 @@ Friend Class ppgServerAgents
 		' directly to set the enabled state of the thread and port boxes from the loaded value.
 		chkEnabled_CheckStateChanged(chkEnabled, New System.EventArgs())
 		
+		' Loading the values above raises the change handlers, so the restart flag is cleared here.
+		mbServiceRestartNeeded = False
+		
 	End Sub
 	
 	Private Sub optBindAll_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optBindAll.CheckedChanged
@@ -131,6 +134,8 @@ Friend Class ppgServerAgents
 		' And, not AndAlso, so Validate runs even when bOK is already False and every check shows
 		' its error.
 		bOK = txtMaxReceiveThreads.Validate(Nothing) And bOK
+		Dim iPort As Integer
+		bOK = Integer.TryParse(txtPort.Text, iPort) And bOK
 		
 		Return bOK
 		
@@ -200,6 +205,7 @@ Friend Class ppgServerAgents
 			
 		Catch ex As Exception
 			BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+			Success = False
 		End Try
 		
 	End Sub
