@@ -25,6 +25,7 @@ Friend Class ppgServerAuditing
         ' Only a stored value of 1 counts as enabled; a missing value reads as 0, so auditing
         ' shows off.
         chkEnable.Checked = RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia\Auditing", "Status", 0, msHost) = 1
+        mbServiceRestartNeeded = False
     End Sub
     Protected Overrides Sub ApplyChanges(ByRef Success As Boolean)
         Try
