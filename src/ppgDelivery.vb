@@ -195,9 +195,8 @@ Friend Class ppgDelivery
             modConfig.SetSMTPDelayGeneration(iDelayGeneration, msHost)
 
             modConfig.SetRestrictConcurrentOutbound(CInt(IIf(chkLimitConnections.Checked, 1, 0)), msHost)
-            ' Written even when the limit checkbox is clear, so the box must still hold a whole
-            ' number.
-            modConfig.SetConcurrentOutboundLimit(CInt(txtLimitConnections.Text), msHost)
+            ' Written only while the limit is on, as CanApplyChanges validates it.
+            If chkLimitConnections.Checked Then modConfig.SetConcurrentOutboundLimit(CInt(txtLimitConnections.Text), msHost)
 
             ' Set only by the NDR-in-inbound and NDR-copy handlers.
             If ServiceRestartRequired Then

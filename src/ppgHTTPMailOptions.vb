@@ -116,8 +116,8 @@ Friend Class ppgHTTPMailOptions
 
             SetHTTPMailPort(txtHTTPMailPort.Text.Trim, msHost)
             SetHTTPMailAlternatePortEnabled(IIf(AlternatePortCheckbox.Checked, 1, 0), msHost)
-            ' The alternate port text is written even when the port is disabled.
-            SetHTTPMailAlternatePort(AlternatePortField.Text, msHost)
+            ' Written only while the alternate port is on, as CanApplyChanges validates it.
+            If AlternatePortCheckbox.Checked Then SetHTTPMailAlternatePort(AlternatePortField.Text, msHost)
 
             SetHTTPMailSSLEnabled(IIf(PrimaryPortRequiresSSLCheckbox.Checked, 1, 0), msHost)
             SetHTTPMailAlternateSSLEnabled(IIf(AlternatePortRequiresSSLCheckbox.Checked, 1, 0), msHost)

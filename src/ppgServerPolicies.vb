@@ -112,6 +112,9 @@ Class ppgServerPolicies
             ' While hidden, ApplyChanges leaves the stored sender policy untouched.
             frSenderPolicy.Visible = False
         End If
+
+        ' Loading the values above raises the change handlers; only user changes count.
+        mbServiceRestartNeeded = False
     End Sub
 
     Protected Overrides Function CanApplyChanges() As Boolean
@@ -124,7 +127,7 @@ Class ppgServerPolicies
             ' already failed.
             bSuccess = txtAttempts.Validate(Nothing) And bSuccess
         End If
-        If chkPasswordPolicy.Checked Then
+        If chkLength.Checked Then
             bSuccess = txtLength.Validate(Nothing) And bSuccess
         End If
 
