@@ -278,6 +278,7 @@ Friend Class ppgServiceSelection
 			SetServicesState(msPostoffice, msMailbox)
 		Catch thrownException As Exception
 			BrateTecSnapIn.ReportSnapInException(thrownException, Nothing)
+			Success = False
 		End Try
 
 	End Sub
