@@ -85,7 +85,7 @@ Friend Class ppgIPBlocklist
 
     Protected Overrides Function CanApplyChanges() As Boolean
         ' And, not AndAlso, so both boxes are validated even when the first one fails.
-        Return txtNumReports.Validate(Nothing) And txtExpiry.Validate(Nothing)
+        Return Not chkBlockedIPStatus.Checked OrElse (txtNumReports.Validate(Nothing) And txtExpiry.Validate(Nothing))
     End Function
 
     Protected Overrides Sub ApplyChanges(ByRef Success As Boolean)

@@ -149,7 +149,7 @@ Friend Class ppgOutbound
         ' Uses And rather than AndAlso so all three boxes are validated and each can show its own
         ' error, not just the first one that fails.
         liAns = txtSMTPMaxSendThreads.Validate(Nothing) And _
-                txtOutboundMessageSize.Validate(Nothing) And _
+                (Not chkLimitOutboundMessageSize.Checked OrElse txtOutboundMessageSize.Validate(Nothing)) And _
                 txtQueueTime.Validate(Nothing) And liAns
         Dim iTimeout As Integer
         liAns = Integer.TryParse(txtSMTPTimeout.Text, iTimeout) And liAns
@@ -163,9 +163,9 @@ Friend Class ppgOutbound
             modConfig.SetSMTPCommandTimeOut(txtSMTPTimeout.Text, msHost)
             modConfig.SetSMTPPollInterval(txtQueueTime.Text, msHost)
 
-            ' Relies on CanApplyChanges having accepted the text as a positive integer before the
-            ' multiplication.
-            modConfig.SetMaxOutboundMessageSize(txtOutboundMessageSize.Text * 1024, msHost)
+            ' Written only while the limit is on, so CanApplyChanges has accepted the text as a
+            ' positive integer before the multiplication.
+            If chkLimitOutboundMessageSize.Checked Then modConfig.SetMaxOutboundMessageSize(txtOutboundMessageSize.Text * 1024, msHost)
             modConfig.SetLimitOutboundMessageSize(IIf(chkLimitOutboundMessageSize.Checked, 1, 0), msHost)
 
             SettingControls.WriteCheckbox(Me.smtpOutboundMessageLimitThresholdEnabled, "smtpOutboundFailedRecipientLimitThresholdEnabled", Nothing)

@@ -109,7 +109,7 @@ Friend Class ppgSmartHost
             ret = txtHost.Validate(Nothing) And ret
         End If
 
-        If chkSMTPAuth.Checked Then
+        If chkEnabled.Checked And chkSMTPAuth.Checked Then
             ret = txtAccountName.Validate(Nothing) And txtPassword.Validate(Nothing) And ret
         End If
 
