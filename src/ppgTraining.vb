@@ -32,10 +32,10 @@ Partial Friend Class ppgTraining
 
 		msHost = Data("host")
 
-		mbServiceRestartNeeded = False
-
 		' Only a stored value of 1 counts as enabled; anything else leaves the box unchecked.
 		chkEnabled.Checked = (GetTrainingEnabled(msHost) = 1)
+
+		mbServiceRestartNeeded = False
 
 	End Sub
 
