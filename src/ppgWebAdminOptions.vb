@@ -162,6 +162,9 @@ Public Class ppgWebAdminOptions
                 optMaxMailboxKb.Checked = True
                 txtMaxMailboxSize.Text = CStr(iMailboxSize)
             End If
+            ' Assigning False to a box that is already unchecked raises no CheckStateChanged, so
+            ' the mailbox limit boxes are disabled here explicitly.
+            If chkMailboxes.Checked = False Then SetMailboxStatus(False)
 
 
             .ValueName = "WebAdmin-CanEditMailboxSize"
@@ -278,9 +281,10 @@ Public Class ppgWebAdminOptions
                 bIsOk = txtMaxMailboxSize.Validate(Nothing) And bIsOk
             End If
 
-            If chkLists.Checked = True Then
-                bIsOk = (txtMaxListCount.Validate(Nothing) And txtMaxListMemberCount.Validate(Nothing)) And bIsOk
-            End If
+        End If
+
+        If chkEnableAdmin.Checked = True And chkLists.Checked = True Then
+            bIsOk = (txtMaxListCount.Validate(Nothing) And txtMaxListMemberCount.Validate(Nothing)) And bIsOk
         End If
 
         Return bIsOk
@@ -367,6 +371,7 @@ Public Class ppgWebAdminOptions
             ' A failure while writing is reported here instead of propagating; options written
             ' before it stay written.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 
