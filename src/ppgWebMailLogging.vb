@@ -183,6 +183,9 @@ Friend Class ppgWebMailLogging
 
         lblLogPath.Text = modConfig.GetWebLogDirectory(msHost)
 
+        ' Setting the boxes above fires their change handlers, so the restart flag is cleared here.
+        mbIISRestartNeeded = False
+
     End Sub
 
     Private Sub chkLogging_CheckStateChanged(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles chkLogging.CheckStateChanged
