@@ -448,6 +448,8 @@ Public Class ppgWebMailOptions
         ' The inbox values are loaded for every version, though the fields are only shown before
         ' version 3.
         txtInboxHeight.Text = GetInboxHeight(msHost)
+        ' Loading the values above raises TextChanged, which is not a user change.
+        mbIISRestartNeeded = False
     End Sub
 
 #Region " Commands "
