@@ -135,7 +135,7 @@ Friend Class ppgMessageStore
                                 SQL.Scope = CylaTia.Administration.SystemOption.ScopeEnum.Mailbox
                                 SQL.Query = msPostoffice & "/" & msMailbox
                                 SQL.GetOption()
-                                sPublicFolderMethod = SQL.Value.Trim
+                                sPublicFolderMethod = Trim(SQL.Value)
 
                                 Dim sScope As String = CStr(CylaTia.Administration.SystemOption.ScopeEnum.Mailbox)
                                 Dim sQuery As String = msPostoffice & "/" & msMailbox

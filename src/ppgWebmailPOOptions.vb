@@ -120,7 +120,7 @@ Friend Class ppgWebmailPOOptions
             option1.ValueName = "WebMail-MessageSpamAction"
             option1.GetOption()
 
-            Dim value As String = option1.Value.Trim()
+            Dim value As String = Trim(option1.Value)
             ' "1" shows item 0; any other value, including "", shows item 1. Items 2 and 3 are
             ' never selected from a stored value.
             If value = "1" Then
@@ -144,6 +144,7 @@ Friend Class ppgWebmailPOOptions
             'Hide shares altogether if standard edition
             Label3.Visible = False
             cboSharing.Visible = False
+            cboSharing.Enabled = False
             lblSharing.Visible = False
         Else
             If sharing <> 2 Then
@@ -168,7 +169,7 @@ Friend Class ppgWebmailPOOptions
 
                 option1.GetOption()
 
-                Dim option_value As String = option1.Value.Trim()
+                Dim option_value As String = Trim(option1.Value)
 
                 'Check if mailbox form is being used and if it is then lookup mailbox level override
                 If Not String.IsNullOrEmpty(msMailbox) Then
@@ -346,9 +347,11 @@ Friend Class ppgWebmailPOOptions
             End If
         Else
             'Hide file store and spellcheck options if not supported
-            lblFileStore.Visible = False
-            cboFilestore.Visible = False
-            lblFilestoreOpt.Visible = False
+            If Not ((isOPE Or isOPA) And (version >= 4)) Then
+                lblFileStore.Visible = False
+                cboFilestore.Visible = False
+                lblFilestoreOpt.Visible = False
+            End If
             lblSpellcheck.Visible = False
             cboSpellcheck.Visible = False
             lblSpellcheckOpt.Visible = False
@@ -364,7 +367,7 @@ Friend Class ppgWebmailPOOptions
 
         Try
             'Only change the webmail spam flag if it's not disabled
-            If cboSpam.Enabled Then
+            If cboSpam.Enabled And String.IsNullOrEmpty(msMailbox) Then
                 ' The spam action is always written at postoffice scope.
                 option1.Scope = 1
                 option1.Query = msPostoffice
