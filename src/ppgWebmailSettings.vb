@@ -26,7 +26,7 @@ Friend Class ppgWebmailSettings
     Dim msType As String
     Dim mbNew As Boolean
     ''' <summary>
-    ''' These hold the binding as it was loaded. ApplyChanges uses them to find the existing IIS
+    ''' These hold the binding as it was loaded or last applied. ApplyChanges uses them to find the existing IIS
     ''' binding, so they must not follow later edits.
     ''' </summary>
     Private original_IP As String
@@ -320,7 +320,7 @@ Friend Class ppgWebmailSettings
                 End If
 
                 msBase = String.Empty
-                If (Me.cboBase.SelectedIndex > 0) Then
+                If (Me.cboBase.SelectedIndex >= 0) Then
                     msBase = Me.cboBase.SelectedItem.ToString()
                 End If
 
@@ -376,29 +376,34 @@ Friend Class ppgWebmailSettings
 
             End If
 
-            ' Settings are keyed as ":hostname:", for example ":webmail.example.com:". For an
-            ' existing entry the host name as loaded is used, not the edited one.
-            sSiteName = ":" & IIf(mbNew, Me.txtHostName.Text, Me.original_Hostname) & ":"
+            ' Settings are keyed as ":hostname:", for example ":webmail.example.com:". The host
+            ' name as entered is used, and all settings are written again when it changes.
+            Dim bRenamed As Boolean = mbNew OrElse (Me.txtHostName.Text <> Me.original_Hostname)
+            sSiteName = ":" & Me.txtHostName.Text & ":"
 
             If (Me.frSettings.Visible) Then
                 ' Update the post office ID
-                If (Not msOldPostoffice = msPostoffice) Or mbNew Then
+                If (Not msOldPostoffice = msPostoffice) Or bRenamed Then
 
                     WebApplication.Settings.UpdateSitePostoffice(sSiteName, msPostoffice, msHost)
                 End If
 
-                If (Not msOldSkin = msSkin) Or mbNew Then
+                If (Not msOldSkin = msSkin) Or bRenamed Then
                     WebApplication.Settings.UpdateSiteSkin(sSiteName, msSkin, msHost)
                 End If
 
-                If (Not msOldBase = msBase) Or mbNew Then
+                If (Not msOldBase = msBase) Or bRenamed Then
                     WebApplication.Settings.UpdateSiteBase(sSiteName, msBase, msHost)
                 End If
 
-                If (Not msOldLanguage = msLanguage) Or mbNew Then
+                If (Not msOldLanguage = msLanguage) Or bRenamed Then
                     WebApplication.Settings.UpdateSiteLanguage(sSiteName, msLanguage, msHost)
                 End If
             End If
+
+            Me.original_IP = ips
+            Me.original_Hostname = Me.txtHostName.Text
+            Me.original_Port = Me.txtPort.Text
 
             ' Both flags are cleared after the refresh, so a later apply updates this binding
             ' instead of adding a second one.
