@@ -218,7 +218,7 @@ Public Class FiltersListView
             Filters.Postoffice = ""
 
             If ProviderPlatform.GetValue() <> 0 Then
-                Filters.Host = gHost
+                Filters.Host = HostAddress
             End If
 
             If Filters.FindFirstFilter() = 1 Then

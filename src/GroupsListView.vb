@@ -121,7 +121,7 @@ Public Class GroupsListView
             ' group only.
             For Each Group As Group In selectedItems
                 Try
-                    If Not (ProvisionCylaTia.DeleteGroup(Group.GroupName, Group.Postoffice, gHost)) Then
+                    If Not (ProvisionCylaTia.DeleteGroup(Group.GroupName, Group.Postoffice, HostAddress)) Then
                         MessageBox.Show("Could not delete group. Please try again.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                     End If
                     If Not (DynamicChildrenScopeNode Is Nothing) Then

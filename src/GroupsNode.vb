@@ -32,7 +32,7 @@ Public Class GroupsNode
             parameters.Add("postoffice", PostOfficeName)
             ' An empty group name makes the page create a group rather than edit one.
             parameters.Add("group", "")
-            parameters.Add("host", modRemoteAdmin.gHost)
+            parameters.Add("host", HostAddress)
 
             Dim ppcGroup As New NewItemPropertyPageControl(cpgGroup, parameters)
             Dim frmNewGroup As New NewItem("Create New Group", ppcGroup)

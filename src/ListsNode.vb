@@ -42,7 +42,7 @@ Public Class ListsNode
             Args.Add("postoffice", Me.PostOfficeName)
             ' An empty list name makes the page create a list instead of editing one.
             Args.Add("list", "")
-            Args.Add("host", gHost)
+            Args.Add("host", Me.HostAddress)
             Dim ctlProps As New NewItemPropertyPageControl(ppgList, Args)
 
             ' Configure the NewItem dialog to display the ppgList property page control with the PG, Host, and List name preset

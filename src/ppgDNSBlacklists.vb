@@ -187,20 +187,20 @@ Friend Class ppgDNSBlacklists
             ' These indexes must match the item order added in Initialise.
             Select Case cboRBLAction.SelectedIndex
                 Case 0
-                    SetRDNSHandling(RDNSHANDLINGACTION.RDNS_HANDLING_DO_NOTHING, gHost)
+                    SetRDNSHandling(RDNSHANDLINGACTION.RDNS_HANDLING_DO_NOTHING, Me.msHost)
                 Case 1
-                    SetRDNSHandling(RDNSHANDLINGACTION.RDNS_HANDLING_DROP_EMAIL, gHost)
+                    SetRDNSHandling(RDNSHANDLINGACTION.RDNS_HANDLING_DROP_EMAIL, Me.msHost)
             End Select
 
             SetXBLEnabled(CInt(IIf(chkEnableXBL.Checked, 1, 0)))
 
             Select Case cboXBLAction.SelectedIndex
                 Case 0
-                    SetXBLHandling(URLHANDLINGACTION.URL_HANDLING_LOG_SPAM, gHost)
+                    SetXBLHandling(URLHANDLINGACTION.URL_HANDLING_LOG_SPAM, Me.msHost)
                 Case 1
-                    SetXBLHandling(URLHANDLINGACTION.URL_HANDLING_DO_NOTHING, gHost)
+                    SetXBLHandling(URLHANDLINGACTION.URL_HANDLING_DO_NOTHING, Me.msHost)
                 Case 2
-                    SetXBLHandling(URLHANDLINGACTION.URL_HANDLING_REPLACE_LINK, gHost)
+                    SetXBLHandling(URLHANDLINGACTION.URL_HANDLING_REPLACE_LINK, Me.msHost)
             End Select
 
 

@@ -34,7 +34,7 @@ Partial Friend Class ppgWebmailSpam
 
     msHost = CStr(Data("host"))
 
-    If IsEnterpriseInstalled(gHost) Then
+    If IsEnterpriseInstalled(msHost) Then
       cboSpam.Items.Add("Use postoffice settings")
       cboSpam.Items.Add("Move spam to postoffice reported folder")
       cboSpam.Items.Add("Move spam to global spam folder")
@@ -125,7 +125,7 @@ Partial Friend Class ppgWebmailSpam
 
         _spamAction = 0
 
-        If IsEnterpriseInstalled(gHost) Then
+        If IsEnterpriseInstalled(msHost) Then
           ' Inverse of the enterprise load table, e.g. index 0 "Use postoffice settings" saves as
           ' code 2.
           Select Case cboSpam.SelectedIndex
@@ -171,6 +171,7 @@ Partial Friend Class ppgWebmailSpam
 
         SetSpamAction(_spamAction, msHost)
         SetSpamDirectory(txtSpam.Text, msHost)
+        mbIISRestartNeeded = True
 
       End If
 
@@ -182,6 +183,7 @@ Partial Friend Class ppgWebmailSpam
           ' Updated so the permission warning shows once per folder change.
           msSpamDir = txtSpam.Text
         End If
+        mbIISRestartNeeded = False
       End If
 
 
