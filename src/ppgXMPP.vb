@@ -80,6 +80,7 @@ Friend Class ppgXMPP
             SettingControls.WriteCheckbox(sysChatPEPNotifyPresence, "sysChatPEPNotifyPresence", Nothing)
             SettingControls.WriteCheckbox(sysChatAdvertiseOMEMO, "sysChatAdvertiseOMEMO", Nothing)
         Catch ex As Exception
+            Success = False
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
         End Try
     End Sub
