@@ -42,6 +42,7 @@ Public Class SpamAssassinGeneral
             CylaTia.Administration.Console.SetSpamAssassinBypass(chkBypass.Checked, HostAddress)
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
 
     End Sub

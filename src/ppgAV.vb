@@ -197,6 +197,7 @@ Friend Class ppgAV
 
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

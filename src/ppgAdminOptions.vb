@@ -135,6 +135,7 @@ Friend Class ppgAdminOptions
 
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
 
     End Sub

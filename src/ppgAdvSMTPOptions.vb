@@ -141,6 +141,7 @@ Partial Friend Class ppgAdvSMTPOptions
             End If
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

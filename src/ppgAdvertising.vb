@@ -18,6 +18,7 @@ Friend Class ppgAdvertising
       End If
     Catch ex As Exception
       BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+      Success = False
     End Try
   End Sub
   Protected Overrides Sub Initialise(ByVal Data As System.Collections.Generic.Dictionary(Of String, Object))

@@ -315,6 +315,7 @@ Friend Class ppgAuthPolicy
             End If
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -119,6 +119,7 @@ Friend Class ppgBayesian
             End If
         Catch excError As Exception
             BrateTecSnapIn.ReportSnapInException(excError, Nothing)
+            Success = False
         End Try
     End Sub
 

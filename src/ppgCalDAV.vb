@@ -45,6 +45,7 @@ Partial Friend Class ppgCalDAV
 
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 End Class

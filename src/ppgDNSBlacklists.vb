@@ -223,6 +223,7 @@ Friend Class ppgDNSBlacklists
 
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -207,6 +207,7 @@ Friend Class ppgDelivery
             ' Any exception ends the apply here, so settings after the failing call are not
             ' written, while earlier ones stay written.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -930,6 +930,7 @@ Friend Class ppgDomain
             ' Any failure is reported rather than thrown. Steps already written to the server are
             ' not undone.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
 
     End Sub

@@ -105,6 +105,7 @@ Friend Class ppgDomainBlacklist
 
         Catch e As Exception
             BrateTecSnapIn.ReportSnapInException(e, Nothing)
+            Success = False
         End Try
 
     End Sub

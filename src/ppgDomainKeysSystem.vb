@@ -19,6 +19,7 @@ Friend Class ppgDomainKeysSystem
             End If
         Catch e As Exception
             BrateTecSnapIn.ReportSnapInException(e, Nothing)
+            Success = False
         End Try
     End Sub
 

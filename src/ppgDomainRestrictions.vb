@@ -170,6 +170,7 @@ Partial Public Class ppgDomainRestrictions
 
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -153,8 +153,8 @@ Friend Class ppgEntAdvOptions
     Private msHost As String
 
     ''' <summary>
-    ''' Hidden groups are skipped, so their stored values are left untouched. Success is not
-    ''' assigned here and keeps the caller's value.
+    ''' Hidden groups are skipped, so their stored values are left untouched. An exception is
+    ''' reported and sets Success to False.
     ''' </summary>
     Protected Overrides Sub ApplyChanges(ByRef Success As Boolean)
         Try
@@ -212,6 +212,7 @@ Friend Class ppgEntAdvOptions
         Catch ex As Exception
             ' Errors are reported, not rethrown. Settings written before the failure stay written.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -272,6 +272,7 @@ Partial Friend Class ppgEntAdvOptions3
             ' Every failure while saving is reported here instead of being passed on to the
             ' caller. Writes made before the failure stay applied.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
 
     End Sub

@@ -259,7 +259,7 @@ Friend Class ppgEnterpriseOptionsv3
 
     ''' <summary>
     ''' Writes happen one after another. An exception stops the rest, and the values written before
-    ''' it stay saved. Success is not changed here; failures go to ReportSnapInException.
+    ''' it stay saved. Failures go to ReportSnapInException and set Success to False.
     ''' </summary>
     Protected Overrides Sub ApplyChanges(ByRef Success As Boolean)
 
@@ -310,6 +310,7 @@ Friend Class ppgEnterpriseOptionsv3
 
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
 
 

@@ -65,6 +65,7 @@ Friend Class ppgGeneral
             End If
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

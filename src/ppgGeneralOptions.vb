@@ -169,6 +169,7 @@ Friend Class ppgGeneralOptions
 
             lError = oException
             BrateTecSnapIn.ReportSnapInException(lError, Nothing)
+            Success = False
 
         End Try
 

@@ -122,6 +122,7 @@ Friend Class ppgGeneralOptionsV2
 			End If
 		Catch e As Exception
 			BrateTecSnapIn.ReportSnapInException(e, Nothing)
+			Success = False
 		End Try
 	End Sub
 	

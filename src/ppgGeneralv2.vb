@@ -330,6 +330,7 @@ Friend Class ppgGeneralv2
         Catch ex As Exception
             ' Errors go to the snap-in's reporter instead of propagating to the property sheet.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

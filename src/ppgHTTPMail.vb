@@ -27,6 +27,7 @@ Friend Class ppgHTTPMail
     Catch e As Exception
       ' Failures are reported here, not rethrown.
       BrateTecSnapIn.ReportSnapInException(e, Nothing)
+      Success = False
     End Try
   End Sub
 

@@ -158,6 +158,7 @@ Friend Class ppgHTTPMailOptions
         Catch ex As Exception
             ' Settings are written one by one, so those written before a failure stay applied.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -122,6 +122,7 @@ Friend Class ppgIMAPSettings
         Catch ex As Exception
 
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
 
         End Try
     End Sub

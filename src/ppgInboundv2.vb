@@ -313,6 +313,7 @@ Friend Class ppgInboundv2
         Catch ex As Exception
             ' Nothing is rolled back, so settings written before the exception stay stored.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
 
     End Sub

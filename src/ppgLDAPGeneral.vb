@@ -126,6 +126,7 @@ Public Class ppgLDAPGeneral
         Catch ex As Exception
             ' Failures are reported here instead of being passed on to the caller.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

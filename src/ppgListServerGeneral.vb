@@ -55,6 +55,7 @@ Public Class ppgListServerGeneral
 
         Catch ex As Exception
             ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 End Class

@@ -160,6 +160,7 @@ Friend Class ppgLogging
             End If
         Catch e As Exception
             BrateTecSnapIn.ReportSnapInException(e, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -171,6 +171,7 @@ Friend Class ppgMTAOptions
         Catch ex As Exception
             ' Errors are reported through the snap-in rather than passed to the caller.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

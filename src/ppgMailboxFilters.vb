@@ -267,6 +267,7 @@ Friend Class ppgMailboxFilters
         Catch Ex As Exception
             ' Errors are reported here and not passed up to the caller.
             BrateTecSnapIn.ReportSnapInException(Ex, Nothing)
+            Success = False
         End Try
     End Sub
 End Class

@@ -330,6 +330,7 @@ Friend Class ppgMailboxMappings
             ' Errors are reported here and not rethrown, so a failure in the autoresponder step
             ' happens after the options and display name are already saved.
             Call BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -59,6 +59,7 @@ Friend Class ppgMailboxRestrictions
             Me.SetProps()
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
 	End Sub
 	

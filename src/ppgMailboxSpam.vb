@@ -154,6 +154,7 @@ Class ppgMailboxSpam
             End If
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
 
     End Sub

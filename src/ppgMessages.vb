@@ -227,8 +227,8 @@ Friend Class ppgMessages
 
     ''' <summary>
     ''' The list is loaded again because EditList takes every list setting. Everything except the
-    ''' four message fields is sent back as loaded. Success is only ever set to False here, and an
-    ''' exception is reported without changing it.
+    ''' four message fields is sent back as loaded. Success is only ever set to False here, also
+    ''' when an exception is reported.
     ''' </summary>
     Protected Overrides Sub ApplyChanges(ByRef Success As Boolean)
 
@@ -296,6 +296,7 @@ Friend Class ppgMessages
 
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -191,6 +191,7 @@ Friend Class ppgOutbound
             End If
         Catch excep As Exception
             BrateTecSnapIn.ReportSnapInException(excep, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -194,6 +194,7 @@ Friend Class ppgPOGeneralv2
         Catch ex As Exception
             ' Failures are reported here and not passed on to the caller.
             Call BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
 
     End Sub

@@ -56,6 +56,7 @@ Friend Class ppgPOPAdvanced
         Catch exp As Exception
 
             BrateTecSnapIn.ReportSnapInException(exp, Nothing)
+            Success = False
 
         End Try
 

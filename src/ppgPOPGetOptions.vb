@@ -135,6 +135,7 @@ Friend Class ppgPOPGetOptions
 
         Catch Ex As Exception
             BrateTecSnapIn.ReportSnapInException(Ex, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -263,6 +263,7 @@ Partial Class ppgPOPOptionsv2
         Catch ex As Exception
 
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
 
         End Try
 

@@ -99,6 +99,7 @@ Friend Class ppgPORestrictions
 
         Catch e As Exception
             BrateTecSnapIn.ReportSnapInException(e, Nothing)
+            Success = False
             Return
         End Try
 

@@ -166,6 +166,7 @@ Public Class ppgPOSmarthost
             End Using
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -67,6 +67,7 @@ Friend Class ppgPlugins
 
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

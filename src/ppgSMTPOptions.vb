@@ -183,6 +183,7 @@ Friend Class ppgSMTPOptions
             ' A failure partway leaves the settings already written in place and skips the rest,
             ' including the restart warning.
             BrateTecSnapIn.ReportSnapInException(e, Nothing)
+            Success = False
         End Try
     End Sub
 

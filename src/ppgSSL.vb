@@ -62,6 +62,7 @@ Friend Class ppgSSL
 
 		Catch ex As Exception
 			BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+			Success = False
 		End Try
 	End Sub
 

@@ -186,7 +186,7 @@ Friend Class ppgSecurityv2
 
     ''' <summary>
     ''' Any exception is reported and skips the remaining writes, but settings already written stay
-    ''' saved. Success is not assigned here.
+    ''' saved. Success is then set to False.
     ''' </summary>
     Protected Overrides Sub ApplyChanges(ByRef Success As Boolean)
         Try
@@ -246,6 +246,7 @@ Friend Class ppgSecurityv2
 
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -98,6 +98,7 @@ Friend Class ppgServer
 
         Catch e As Exception
             BrateTecSnapIn.ReportSnapInException(e, Nothing)
+            Success = False
         End Try
 
     End Sub

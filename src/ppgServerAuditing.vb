@@ -39,6 +39,7 @@ Friend Class ppgServerAuditing
         Catch ex As Exception
             ' Failures are reported here and not rethrown.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 #End Region

@@ -138,6 +138,7 @@ Friend Class ppgServerGeneral
 
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -180,6 +180,7 @@ Class ppgServerPolicies
         Catch ex As Exception
             ' Settings written before a failing call stay written; nothing is rolled back.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
 
     End Sub

@@ -146,6 +146,7 @@ Friend Class ppgSmartHost
             SetSmartHostProcessingMode(IIf(chkProcessingMode.Checked, 1, 0), msHost)
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

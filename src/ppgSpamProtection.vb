@@ -68,6 +68,7 @@ Friend Class ppgSpamProtection
         Catch oEx As Exception
             ' Steps that finished before a failure stay applied; nothing is rolled back.
             Call BrateTecSnapIn.ReportSnapInException(oEx, Nothing)
+            Success = False
         End Try
 
     End Sub

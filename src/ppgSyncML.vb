@@ -31,6 +31,7 @@ Friend Class ppgSyncML
             Me.SynchronisationProtocolServiceConfiguration.Apply()
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
 
     End Sub

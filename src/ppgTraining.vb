@@ -71,6 +71,7 @@ Partial Friend Class ppgTraining
             End If
         Catch Ex As Exception
             BrateTecSnapIn.ReportSnapInException(Ex, Nothing)
+            Success = False
         End Try
 
     End Sub

@@ -84,6 +84,7 @@ Friend Class ppgWebAdminAdvanced
 
         Catch err As Exception
             BrateTecSnapIn.ReportSnapInException(err, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -136,6 +136,7 @@ Friend Class ppgWebAdminFeatures
 
         Catch ex As Exception
 			BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+			Success = False
 		End Try
 	End Sub
 

@@ -89,6 +89,7 @@ Friend Class ppgWebMailLogging
 
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
 
     End Sub

@@ -787,6 +787,7 @@ Public Class ppgWebMailOptions
             ' Errors are reported and not rethrown, so ApplyChanges returns normally after a
             ' failed write.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

@@ -441,6 +441,7 @@ Friend Class ppgWebmailPOOptions
         Catch ex As Exception
             ' An exception stops the remaining writes; options already set are not undone here.
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+            Success = False
         End Try
     End Sub
 

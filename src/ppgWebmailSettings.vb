@@ -414,6 +414,7 @@ Friend Class ppgWebmailSettings
             End If
         Catch exception As Exception
             BrateTecSnapIn.ReportSnapInException(exception, Nothing)
+            Success = False
         End Try
 
     End Sub

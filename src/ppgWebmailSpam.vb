@@ -189,6 +189,7 @@ Partial Friend Class ppgWebmailSpam
 
     Catch e As Exception
       BrateTecSnapIn.ReportSnapInException(e, Nothing)
+      Success = False
 
     End Try
 

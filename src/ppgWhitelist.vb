@@ -166,6 +166,7 @@ Friend Class ppgWhitelist
 
 		Catch ex As Exception
 			BrateTecSnapIn.ReportSnapInException(ex, Nothing)
+			Success = False
 		End Try
 
 	End Sub

@@ -46,6 +46,7 @@ Friend Class ppgXMPPRemote
             SettingControls.WriteTextBox(txtUploadPort, "sysHTTPUploadPort", Nothing)
             SettingControls.WriteCheckbox(chkUploadSSL, "sysHTTPUploadSSL", Nothing)
         Catch ex As Exception
+            Success = False
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
         End Try
     End Sub
