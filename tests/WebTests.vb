@@ -135,9 +135,9 @@ Public Class WebTests
         Return Not dialogs.Any(Function(d) d.StartsWith("ExceptionReport") OrElse d.Contains("Error"))
     End Function
 
-    ' New Host Header... on a service node: host name, IP, port, the second base listed with its second skin,
-    ' a language and (WebMail) a postoffice. Returns the base chosen.
-    Private Function AddHostHeader(service As String, host As String, ip As String, port As String, Optional postoffice As String = Nothing) As String
+    ' New Host Header... on a service node: host name, IP, port, the base listed at baseIndex with its second
+    ' skin, a language and (WebMail) a postoffice. Returns the base chosen.
+    Private Function AddHostHeader(service As String, host As String, ip As String, port As String, Optional postoffice As String = Nothing, Optional baseIndex As Integer = 1) As String
         SelectService(service)
         Dim chosen As String = ""
         Dim dialogs = Run("New Host Header...", Handlers("NewItem", New Action(Of Form)(
@@ -145,10 +145,9 @@ Public Class WebTests
                 SetIn(f, "txtHostName", host)
                 SetIn(f, "cboIPAddress", ip)
                 SetIn(f, "txtPort", port)
-                ' The first base listed is stored as none (the default), so the second is chosen.
                 Dim bases = CType(ControlValues.FindControl(f, "cboBase"), ComboBox)
-                chosen = CStr(bases.Items(1))
-                bases.SelectedIndex = 1
+                chosen = CStr(bases.Items(baseIndex))
+                bases.SelectedIndex = baseIndex
                 SetIn(f, "cboSkin", If(chosen = "WebClassic", "Green", "Light"))
                 SetIn(f, "cboLanguage", "Deutsch")
                 If postoffice IsNot Nothing Then SetIn(f, "cboPostoffice", postoffice)
@@ -163,7 +162,7 @@ Public Class WebTests
     <Fact>
     Public Sub W01_NewHostHeadersAreBoundAndListed()
         MakePostoffice("w01office")
-        Dim base = AddHostHeader("WebMail", "w01mail.example.com", "127.0.0.1", "8081", "w01office")
+        Dim base = AddHostHeader("WebMail", "w01mail.example.com", "127.0.0.1", "8081", "w01office", 0)
         Assert.Equal({"BINDING", SiteId("CylaTia WebMail"), "http", "127.0.0.1", "8081", "w01mail.example.com"}, Binding("CylaTia WebMail", "w01mail.example.com").Take(6).ToArray())
         Assert.Equal({"w01mail.example.com", base, If(base = "WebClassic", "Green", "Light"), "w01office", "Deutsch"}, HostSettings("w01mail.example.com").Take(5).ToArray())
         WaitForItems("w01mail.example.com")
@@ -182,7 +181,11 @@ Public Class WebTests
         Assert.Equal("w01office", sheet.GetValue("cboPostoffice"))
         Assert.Equal("Deutsch", sheet.GetValue("cboLanguage"))
         Assert.Equal(base, sheet.GetValue("cboBase"))
-        sheet.PressCancel()
+
+        ' Renamed, the binding keeps its settings under the new name.
+        sheet.SetValue("txtHostName", "w01renamed.example.com")
+        Assert.True(sheet.PressOK())
+        Assert.Equal({"w01renamed.example.com", base, If(base = "WebClassic", "Green", "Light"), "w01office", "Deutsch"}, HostSettings("w01renamed.example.com")?.Take(5).ToArray())
     End Sub
 
     <Fact>
