@@ -504,6 +504,8 @@ Public Class SmtpJobsTests
 
     <Fact>
     Public Sub S21_SecuritySettingsAreStoredAndShownAgain()
+        ' A stored "Refer to System Spam Filter", which this edition does not list, still lets the page open.
+        RegistryAccess.SetRegistryLong(SmtpKey, "Require PTR", 2)
         Dim sheet = OpenSmtpPage("Security")
         SetOn(sheet, "chkResolveSender", True)
         SetOn(sheet, "chkValidSender", True)
