@@ -15,6 +15,7 @@ Namespace MmcHost
         Private ReadOnly _Sheet As PropertySheet
         Private ReadOnly Pages As PropertyPage()
         Private ReadOnly Tabs As New TabControl
+        Private ReadOnly PageArea As New Panel
         Private ReadOnly OkButton As New Button
         Private ReadOnly CancelBtn As New Button
         Private ReadOnly ApplyButton As New Button
@@ -24,7 +25,11 @@ Namespace MmcHost
         Private Destroyed As Boolean
         Private ClosingFromWindow As Boolean
 
-        ''' <summary>Sets each page's ParentSheet and initialises it, builds the tabs, then activates the first page.</summary>
+        ''' <summary>
+        ''' Sets each page's ParentSheet and initialises it, builds the tabs, then activates the first page. The
+        ''' tabs are only the headers: as in MMC, where each page has a native window of its own, every page's
+        ''' control stays visible to its code and the one in front covers the others.
+        ''' </summary>
         Friend Sub New(title As String, pages As PropertyPage())
             Me.Pages = pages
             _Sheet = New PropertySheet(Me)
@@ -41,16 +46,17 @@ Namespace MmcHost
                 ' MMC initialises a page while its control sits in a native page window (no managed
                 ' parent, so the control counts as visible); it joins its tab afterwards.
                 page.OnInitialize()
-                Dim tab As New TabPage(page.Title)
                 Dim ctl As Control = page.Control
                 If ctl IsNot Nothing Then
                     pageSize = New Size(Math.Max(pageSize.Width, ctl.Width), Math.Max(pageSize.Height, ctl.Height))
                     ctl.Dock = DockStyle.Fill
-                    tab.Controls.Add(ctl)
+                    PageArea.Controls.Add(ctl)
                 End If
-                Tabs.TabPages.Add(tab)
+                Tabs.TabPages.Add(New TabPage(page.Title))
             Next
-            Tabs.Dock = DockStyle.Fill
+            Tabs.Dock = DockStyle.Top
+            Tabs.Height = Tabs.Font.Height + 12
+            PageArea.Dock = DockStyle.Fill
 
             Dim buttons As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .FlowDirection = FlowDirection.RightToLeft, .Height = 36, .Padding = New Padding(4)}
             ApplyButton.Text = "&Apply"
@@ -60,9 +66,10 @@ Namespace MmcHost
             buttons.Controls.Add(ApplyButton)
             buttons.Controls.Add(CancelBtn)
             buttons.Controls.Add(OkButton)
+            Controls.Add(PageArea)
             Controls.Add(Tabs)
             Controls.Add(buttons)
-            ClientSize = New Size(pageSize.Width + 16, pageSize.Height + 40 + buttons.Height)
+            ClientSize = New Size(pageSize.Width + 16, pageSize.Height + Tabs.Height + buttons.Height)
 
             AddHandler OkButton.Click, Sub() ReportErrors(Sub() PressOK())
             AddHandler CancelBtn.Click, Sub() ReportErrors(Sub() PressCancel())
@@ -72,6 +79,7 @@ Namespace MmcHost
 
             If pages.Length > 0 Then
                 ActiveIndex = 0
+                ShowPageInFront(0)
                 pages(0).OnSetActive()
             End If
             UpdateApplyButton()
@@ -258,8 +266,13 @@ Namespace MmcHost
             End Try
             If ActiveIndex <> index Then
                 ActiveIndex = index
+                ShowPageInFront(index)
                 Pages(index).OnSetActive()
             End If
+        End Sub
+
+        Private Sub ShowPageInFront(index As Integer)
+            If Pages(index).Control IsNot Nothing Then Pages(index).Control.BringToFront()
         End Sub
 
         Friend Sub UpdateApplyButton()
@@ -287,6 +300,7 @@ Namespace MmcHost
         Private Sub Tabs_Selected(sender As Object, e As TabControlEventArgs)
             If SwitchingByCode OrElse e.TabPageIndex < 0 OrElse e.TabPageIndex = ActiveIndex Then Return
             ActiveIndex = e.TabPageIndex
+            ShowPageInFront(ActiveIndex)
             ReportErrors(Sub() Pages(ActiveIndex).OnSetActive())
         End Sub
 
