@@ -57,11 +57,17 @@ Public Class ServerSettingsTests
         MakeMailboxes("s03office")
         Try
             ' Changing only the mail root sets the folders under the data folder again: the postoffices stay.
+            ' OK pressed on another page keeps a custom queue folder.
+            Dim queues As String = RegistryAccess.GetRegistryString(Root & "\Connectors", "Connector Root Directory", "", "")
+            RegistryAccess.SetRegistryString(Root & "\Connectors", "Connector Root Directory", server & "\s03queues")
             Dim sheet = OpenManagerPage("General")
             Assert.Equal(saved("Data Directory"), sheet.GetValue("txtDataDir"))
             sheet.SetValue("txtMailRoot", server)
+            Assert.True(sheet.SelectPage(1))
             Assert.True(sheet.PressOK())
             Assert.Equal(server, RegistryAccess.GetRegistryString(Root, "Mail Root", "", ""))
+            Assert.Equal(server & "\s03queues", RegistryAccess.GetRegistryString(Root & "\Connectors", "Connector Root Directory", "", ""))
+            RegistryAccess.SetRegistryString(Root & "\Connectors", "Connector Root Directory", queues)
             Window.SelectNode("Messaging Manager", "Post Offices")
             Window.RunVerb(Microsoft.ManagementConsole.StandardVerbs.Refresh)
             Assert.True(Window.WaitFor(Function() Window.GetResultItems().Contains("s03office")))
