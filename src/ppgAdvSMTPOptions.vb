@@ -34,7 +34,6 @@ Partial Friend Class ppgAdvSMTPOptions
 
 #Region "Interface definition"
     Protected Overrides Sub Initialise(ByVal Data As Dictionary(Of String, Object))
-        mbServiceRestartNeeded = False
         msHost = Data.Item("host")
 
         Dim lCylaTiaProductVersion As Integer = GetCylaTiaProductVersion(msHost)

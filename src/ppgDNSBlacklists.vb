@@ -112,7 +112,6 @@ Friend Class ppgDNSBlacklists
     ''' Data must contain a "host" entry, or the Dictionary lookup throws KeyNotFoundException.
     ''' </summary>
     Protected Overrides Sub Initialise(ByVal Data As System.Collections.Generic.Dictionary(Of String, Object))
-        mbServiceRestartNeeded = False
         Me.msHost = Data("host")
 
         Me.cboRBLAction.Items.Add("Don't accept the email")

@@ -46,8 +46,6 @@ Friend Class ppgPOGeneralv2
 
     Protected Overrides Sub Initialise(ByVal Data As System.Collections.Generic.Dictionary(Of String, Object))
 
-        mbServiceRestartNeeded = False
-
         ' Data must contain "host", because indexing a Dictionary throws on a missing key.
         msHost = Data("host")
 

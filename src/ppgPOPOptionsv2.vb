@@ -72,7 +72,6 @@ Partial Class ppgPOPOptionsv2
 
     Protected Overrides Sub Initialise(ByVal Data As System.Collections.Generic.Dictionary(Of String, Object))
         'we haven't done much to this page yet
-        mbServiceRestartNeeded = False
 
         'assume the host is the collection data
         msHost = Data("host")

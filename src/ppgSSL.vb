@@ -8,7 +8,6 @@ Friend Class ppgSSL
 
 
 		msHost = Data("host")
-		mbServiceRestartNeeded = False
 		ClearSSLCertificateList(lstCertificates)
 		AddItemToCertificateList(lstCertificates, "(None)")
 

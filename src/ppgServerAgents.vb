@@ -45,8 +45,6 @@ Friend Class ppgServerAgents
 	
 	Protected Overrides Sub Initialise(ByVal Data As System.Collections.Generic.Dictionary(Of String, Object))
 		
-		mbServiceRestartNeeded = False
-		
 		msHost = CStr(Data("host"))
 		
 		txtMaxReceiveThreads.ApplyCommonRestrictionSettings(RestrictedInputTextBox.CommonRestriction.PositiveInteger, ErrorProvider)

@@ -17,7 +17,6 @@ Friend Class ppgServerAuditing
 #End Region
 #Region "Methods"
     Protected Overrides Sub Initialise(ByVal Data As Dictionary(Of String, Object))
-        mbServiceRestartNeeded = False
         msHost = CStr(Data.Item("host"))
         Settings.GetSettingList(Nothing)
         SettingControls.ReadCheckbox(sysLoginAuditing, "sysLoginAuditing", Nothing)

@@ -39,7 +39,6 @@ Class ppgServerPolicies
     End Sub
 
     Protected Overrides Sub Initialise(ByVal Data As Dictionary(Of String, Object))
-        mbServiceRestartNeeded = False
         msHost = Data.Item("host")
 
         ' Set up restrictions on some text fields

@@ -100,8 +100,6 @@ Friend Class ppgWebMailLogging
     ''' </summary>
     Protected Overrides Sub Initialise(ByVal Data As System.Collections.Generic.Dictionary(Of String, Object))
 
-        mbIISRestartNeeded = False
-
         msHost = CType(Data("host"), String)
 
         ' Clearing first keeps a repeat call from listing the options twice.

@@ -24,7 +24,6 @@ Public Class ppgWebMailOptions
     ' and other configuration settings
 
     Protected Overrides Sub Initialise(ByVal Data As Dictionary(Of String, Object))
-        mbIISRestartNeeded = False
         msHost = Data("host")
         ' The server product version decides which items and fields are shown. ApplyChanges reads
         ' it again rather than reusing this value.

@@ -183,7 +183,6 @@ Partial Friend Class ppgWebmailSpam
           ' Updated so the permission warning shows once per folder change.
           msSpamDir = txtSpam.Text
         End If
-        mbIISRestartNeeded = False
       End If
 
 
