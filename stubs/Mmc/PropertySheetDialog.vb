@@ -44,7 +44,7 @@ Namespace MmcHost
             For Each page As PropertyPage In pages
                 page.SetParentSheet(_Sheet)
                 ' MMC initialises a page while its control sits in a native page window (no managed
-                ' parent, so the control counts as visible); it joins its tab afterwards.
+                ' parent, so the control counts as visible); it joins the sheet's page area afterwards.
                 page.OnInitialize()
                 Dim ctl As Control = page.Control
                 If ctl IsNot Nothing Then
