@@ -72,6 +72,17 @@ Public Class WebTests
         Return Rows("WEBSITES.TAB").FirstOrDefault(Function(r) r(0) = host)
     End Function
 
+    ' The Base column of the list row whose first column is host.
+    Private Function ShownBase(host As String) As String
+        Return Window.Evaluate(Function()
+                                   Dim lv = CType(ControlValues.FindControl(Window.CurrentControl, "List"), ListView)
+                                   For i = 0 To If(lv.VirtualMode, lv.VirtualListSize, lv.Items.Count) - 1
+                                       If lv.Items(i).Text = host Then Return lv.Items(i).SubItems(3).Text
+                                   Next
+                                   Return Nothing
+                               End Function)
+    End Function
+
     Private Function SelectService(name As String) As Microsoft.ManagementConsole.FormView
         Dim node = Window.WaitForNode(20000, Services.Concat({name}).ToArray())
         Assert.NotNull(node)
@@ -234,6 +245,8 @@ Public Class WebTests
         Assert.Equal("WebModern", HostSettings("w02a.example.com")(1))
         Assert.Equal("WebModern", HostSettings("w02b.example.com")(1))
 
+        ' The skins apply by the base each row shows, so the list must show the new base first.
+        Assert.True(Window.WaitFor(Function() ShownBase("w02a.example.com") = "WebModern" AndAlso ShownBase("w02b.example.com") = "WebModern", 10000))
         Assert.True(Window.WaitFor(Function() Window.SelectResultItems("w02a.example.com", "w02b.example.com") = 2, 10000))
         dialogs = Run("Select Skins...", Handlers(
             "frmConfigureSiteSkins", New Action(Of Form)(
