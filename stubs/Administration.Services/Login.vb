@@ -174,8 +174,8 @@ Namespace CylaTia.Administration
 #Region "Encryption"
 
         ''' <summary>The key this object reads and writes passwords with from now on.</summary>
-        Public Sub UpdateCypher(ByVal oldKey As String)
-            mCypherKey = If(oldKey, "")
+        Public Sub UpdateCypher(ByVal key As String)
+            mCypherKey = If(key, "")
         End Sub
 
         Private Function CypherKey() As String
