@@ -411,7 +411,7 @@ Namespace CylaTia.Administration
         ''' the library (CylaTia.Administration.AddressMap); its shared SMTPMappingExists answers,
         ''' and postoffice/destination come back from it.
         ''' </summary>
-        Public Function SMTPMappingExists(ByVal address As String, ByRef postoffice As String, ByRef domain As String, ByVal host As String) As Boolean
+        Public Function SMTPMappingExists(ByVal address As String, ByRef postoffice As String, ByRef destination As String, ByVal host As String) As Boolean
             Dim tMap As Type = Type.GetType("CylaTia.Administration.AddressMap, CylaTia.Administration.Records", False, True)
             If tMap Is Nothing Then
                 For Each a As Assembly In AppDomain.CurrentDomain.GetAssemblies()
@@ -421,10 +421,10 @@ Namespace CylaTia.Administration
             End If
             If tMap Is Nothing Then Throw New InvalidOperationException("The address map is not available.")
 
-            Dim args() As Object = {address, postoffice, domain, host}
+            Dim args() As Object = {address, postoffice, destination, host}
             Dim result As Object = tMap.InvokeMember("SMTPMappingExists", BindingFlags.InvokeMethod Or BindingFlags.Public Or BindingFlags.Static, Nothing, Nothing, args)
             postoffice = CStr(args(1))
-            domain = CStr(args(2))
+            destination = CStr(args(2))
             Return CBool(result)
         End Function
 
