@@ -185,7 +185,7 @@ Namespace CylaTia.Administration
         ''' </summary>
         Public Function GetMailboxStringValue(ByVal valueName As String, ByVal defaultValue As String, ByVal decrypt As Boolean) As String
             If Not mLocal Then Return defaultValue
-            Return SystemOption.GetSystemOption(2, Postoffice & "/" & MailboxName, valueName, defaultValue, "")
+            Return SystemOption.GetSystemOption(SystemOption.ScopeEnum.Mailbox, Postoffice & "/" & MailboxName, valueName, defaultValue, "")
         End Function
 
         Public Shared Function MailboxExists(ByVal postoffice As String, ByVal mailbox As String, ByVal host As String) As Boolean

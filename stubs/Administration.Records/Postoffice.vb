@@ -131,7 +131,7 @@ Namespace CylaTia.Administration
         ''' </summary>
         Public Shared Sub SetPostofficeStringValue(ByVal postoffice As String, ByVal valueName As String, ByVal value As String)
             If String.IsNullOrEmpty(postoffice) OrElse String.IsNullOrEmpty(valueName) Then Return
-            SystemOption.SetSystemOption(1, postoffice, valueName, value, "")
+            SystemOption.SetSystemOption(SystemOption.ScopeEnum.PostOffice, postoffice, valueName, value, "")
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose

@@ -305,13 +305,13 @@ Namespace CylaTia.Administration
             If Not ServicesStore.IsLocal(host) Then Return False
             If RegistryAccess.GetRegistryLong(AuthKey, "Two Factor Enabled", 1, host) = 0 Then Return False
             If String.IsNullOrEmpty(postoffice) Then Return True
-            Return ReadOption(1, postoffice, "Two Factor Status", host) = "1"
+            Return ReadOption(SystemOption.ScopeEnum.PostOffice, postoffice, "Two Factor Status", host) = "1"
         End Function
 
         ''' <summary>The challenge model among a mailbox's options (Disabled when none is stored).</summary>
         Public Shared Function GetTwoFactorAuthenticationModel(ByVal mailbox As String, ByVal postoffice As String) As TwoFactorAuthenticationModel
             Dim model As Integer
-            If Integer.TryParse(ReadOption(2, postoffice & "/" & mailbox, "TwoFactorChallenge", ""), model) AndAlso
+            If Integer.TryParse(ReadOption(SystemOption.ScopeEnum.Mailbox, postoffice & "/" & mailbox, "TwoFactorChallenge", ""), model) AndAlso
                 [Enum].IsDefined(GetType(TwoFactorAuthenticationModel), model) Then
                 Return CType(model, TwoFactorAuthenticationModel)
             End If
@@ -352,7 +352,7 @@ Namespace CylaTia.Administration
             Using options As New SystemOption
                 options.Host = ""
                 options.SetHost()
-                options.Scope = 2
+                options.Scope = SystemOption.ScopeEnum.Mailbox
                 options.Query = query
                 options.ValueName = name
                 options.Value = If(value, "")

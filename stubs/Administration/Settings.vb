@@ -198,7 +198,7 @@ Namespace CylaTia.Administration
             End Sub
 
             Private Function OptionScope() As Integer
-                Return If(Store = SettingStore.PostofficeOption, 1, 2)
+                Return If(Store = SettingStore.PostofficeOption, SystemOption.ScopeEnum.PostOffice, SystemOption.ScopeEnum.Mailbox)
             End Function
 
             Private Function OptionQuery(ByVal params As Dictionary(Of String, String)) As String
