@@ -342,7 +342,7 @@ Namespace CylaTia.Administration
                 options.Scope = scope
                 options.Query = query
                 options.ValueName = name
-                If options.GetOption() <> 1 Then Return ""
+                If options.GetOption() <> SystemOption.enmReturnCodes.OK Then Return ""
                 Return options.Value
             End Using
         End Function
@@ -356,7 +356,7 @@ Namespace CylaTia.Administration
                 options.Query = query
                 options.ValueName = name
                 options.Value = If(value, "")
-                Return options.SetOption() = 1
+                Return options.SetOption() = SystemOption.enmReturnCodes.OK
             End Using
         End Function
 

@@ -139,7 +139,7 @@ Namespace CylaTia.Administration
             opt.Scope = scope
             opt.Query = query
             opt.ValueName = valueName
-            If opt.GetOption() = 1 Then Return opt.Value
+            If opt.GetOption() = enmReturnCodes.OK Then Return opt.Value
             Return defaultValue
         End Function
 
@@ -154,7 +154,7 @@ Namespace CylaTia.Administration
                 opt.Query = query
                 opt.ValueName = valueName
                 opt.Value = value
-                If opt.SetOption() <> 1 Then
+                If opt.SetOption() <> enmReturnCodes.OK Then
                     Throw New InvalidOperationException("The option " & valueName & " of " & query & " could not be stored.")
                 End If
             End Using
