@@ -122,8 +122,7 @@ Namespace CylaTia.Administration
             If path.Length = 0 Then Return 0
             SyncLock RecordStore.Gate
                 Dim rows As List(Of String()) = RecordStore.ReadTable(path, Width)
-                Dim removed As Integer = rows.RemoveAll(Function(row) RecordStore.Same(DirectoryEntryID, row(0)) AndAlso RecordStore.Same(DirectoryLocatorID, row(1)))
-                If removed > 0 Then RecordStore.WriteTable(path, rows)
+                If rows.RemoveAll(Function(row) RecordStore.Same(DirectoryEntryID, row(0)) AndAlso RecordStore.Same(DirectoryLocatorID, row(1))) > 0 Then RecordStore.WriteTable(path, rows)
             End SyncLock
             Return 1
         End Function

@@ -133,8 +133,7 @@ Namespace CylaTia.Administration
                 target(2) = If(String.IsNullOrEmpty(newRecipientAddress), target(2), newRecipientAddress)
                 target(3) = CStr(status)
                 RecordStore.WriteTable(path, rows)
-                Dim full() As String = {Postoffice, target(0), target(1), target(2), target(3)}
-                Load(full)
+                Load(New String() {Postoffice, target(0), target(1), target(2), target(3)})
             End SyncLock
             Return 1
         End Function
