@@ -24,8 +24,8 @@ Namespace CylaTia.Administration
     Public Class Service
 
         Private Const StateKey As String = ServicesStore.ServerKey & "\Service States"
-        Private Const Stopped As Integer = 1
-        Private Const Running_ As Integer = 4
+        Private Const StoppedState As Integer = 1
+        Private Const RunningState As Integer = 4
 
         Private Shared ReadOnly Branches As String() = {"Agents", "Connectors", "Services", "Providers"}
 
@@ -52,7 +52,7 @@ Namespace CylaTia.Administration
 
         Public ReadOnly Property Running As Boolean
             Get
-                Return Status = Running_
+                Return Status = RunningState
             End Get
         End Property
 
@@ -88,8 +88,8 @@ Namespace CylaTia.Administration
         End Function
 
         Private Shared Function ReadState(ByVal serviceName As String) As Integer
-            Dim state As Integer = RegistryAccess.GetRegistryLong(StateKey, serviceName, Stopped, "")
-            Return If(state = Running_, Running_, Stopped)
+            Dim state As Integer = RegistryAccess.GetRegistryLong(StateKey, serviceName, StoppedState, "")
+            Return If(state = RunningState, RunningState, StoppedState)
         End Function
 
         Private Function Matches(ByVal row As String()) As Boolean
@@ -118,7 +118,7 @@ Namespace CylaTia.Administration
 
         ''' <summary>Reads the state (and display name) of ShortName; a service not installed reads as stopped.</summary>
         Public Sub GetServiceStatus()
-            Status = Stopped
+            Status = StoppedState
             For Each row As String() In InstalledServices(mHost)
                 If String.Equals(row(0), ShortName, StringComparison.OrdinalIgnoreCase) Then
                     Load(row)
@@ -128,11 +128,11 @@ Namespace CylaTia.Administration
         End Sub
 
         Public Sub StartService()
-            SetState(Running_)
+            SetState(RunningState)
         End Sub
 
         Public Sub StopService()
-            SetState(Stopped)
+            SetState(StoppedState)
         End Sub
 
         ''' <summary>Changes the kept state of an installed service; a remote or unknown service is left as it is.</summary>
