@@ -77,13 +77,13 @@ Namespace ARPDev.DAVLIB
 
         Private Shared Function Unfold(ByVal sText As String) As List(Of String)
             Dim oLines As New List(Of String)
-            Dim aLines As String() = sText.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Split(ChrW(10))
+            Dim aLines As String() = sText.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Split(ControlChars.Lf)
             Dim bSoftBreak As Boolean = False
             For Each sLine As String In aLines
                 If bSoftBreak Then
                     ' A quoted-printable value ending in "=" goes on with the next line as it stands.
                     oLines(oLines.Count - 1) = oLines(oLines.Count - 1).Substring(0, oLines(oLines.Count - 1).Length - 1) & sLine
-                ElseIf sLine.Length > 0 AndAlso (sLine(0) = " "c OrElse sLine(0) = ChrW(9)) AndAlso oLines.Count > 0 Then
+                ElseIf sLine.Length > 0 AndAlso (sLine(0) = " "c OrElse sLine(0) = ControlChars.Tab) AndAlso oLines.Count > 0 Then
                     oLines(oLines.Count - 1) = oLines(oLines.Count - 1) & sLine.Substring(1)
                 ElseIf sLine.Length > 0 Then
                     oLines.Add(sLine)

@@ -51,7 +51,7 @@ Namespace ARPDev
             If String.IsNullOrEmpty(sText) Then Return ""
             If iMaxLineLength <= 0 Then iMaxLineLength = DEFAULT_LINE_LENGTH
             If iMaxLineLength < 4 Then iMaxLineLength = 4
-            Dim aLines As String() = sText.Replace(vbCrLf, vbLf).Split(ChrW(10))
+            Dim aLines As String() = sText.Replace(vbCrLf, vbLf).Split(ControlChars.Lf)
             Dim oResult As New StringBuilder()
             For i As Integer = 0 To aLines.Length - 1
                 Dim sLine As String = aLines(i)
