@@ -630,7 +630,7 @@ Namespace CylaTia.Provision
         ''' <summary>Writes the stored postoffice defaults as options of the postoffice.</summary>
         Public Shared Sub ApplyPostofficeDefaults(ByVal postoffice As String)
             For Each setting In CylaTiaHelper.GetDefaultPostofficeSettings(False)
-                AdministrationObjects.SetOption(1, postoffice, setting.Key, setting.Value, "")
+                AdministrationObjects.SetOption(Core.MEConstants.MEScope.KeyPostoffice, postoffice, setting.Key, setting.Value, "")
             Next
         End Sub
 
