@@ -243,7 +243,7 @@ Namespace CylaTia.Forms
             BackColor = Color.Black
         End Sub
 
-        ''' <summary>Scale the Y axis to the largest value shown (never below MaxValue's share of the points).</summary>
+        ''' <summary>Scale the Y axis to the largest value shown, with a tenth above it, instead of MaxValue.</summary>
         Public Shadows Property AutoScale As Boolean = False
         Public Property DrawGrid As Boolean = True
         Public Property FillGraph As Boolean = False
