@@ -90,7 +90,7 @@ Friend Class frmCriteriaSizeLimit
 
         Me.ShowDialog()
         ' This returns 0 if the dialog was cancelled or closed without OK.
-        SetCriteria = CShort(mnAction)
+        SetCriteria = mnAction
     End Function
 
     Sub InitFormVariables()
