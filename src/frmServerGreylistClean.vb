@@ -42,9 +42,7 @@ Friend Class frmServerGreylistClean
 		
 		' A disabled agent keeps its last interval when the box holds no usable number.
 		If IsNumeric(txtInterval.Text) AndAlso CDbl(txtInterval.Text) > 0 AndAlso CDbl(txtInterval.Text) <= 35791394 Then
-			Dim iInterval As Integer
-			iInterval = CInt(txtInterval.Text)
-			modConfig.SetGreylistCleanInterval(iInterval, msHost)
+			modConfig.SetGreylistCleanInterval(CInt(txtInterval.Text), msHost)
 		End If
 		
 		' Set only by user edits after loading, because of the mbDontChange guard.
@@ -56,20 +54,14 @@ Friend Class frmServerGreylistClean
 	End Sub
 	
 	Public Sub GetProps()
-		Dim iStatus As Integer
-		
-		iStatus = modConfig.GetGreylistClean(msHost)
 		' Only a stored 1 counts as enabled, as in ManagementServiceView.
-		chkEnableGreylistCleanUp.Checked = (iStatus = 1)
+		chkEnableGreylistCleanUp.Checked = (modConfig.GetGreylistClean(msHost) = 1)
 		txtInterval.Text = CStr(modConfig.GetGreylistCleanInterval(msHost))
 		txtInterval.Enabled = chkEnableGreylistCleanUp.Checked
 	End Sub
 	
 	Public Sub SetProps()
-		Dim iStatus As Integer
-		
-		iStatus = IIf(chkEnableGreylistCleanUp.Checked, 1, 0)
-		modConfig.SetGreylistClean(iStatus, msHost)
+		modConfig.SetGreylistClean(IIf(chkEnableGreylistCleanUp.Checked, 1, 0), msHost)
 	End Sub
 	
 	''' <summary>
