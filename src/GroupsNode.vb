@@ -53,7 +53,7 @@ Public Class GroupsNode
 
     Public Overrides Sub PerformAction(ByVal action As Microsoft.ManagementConsole.Action, ByVal status As Microsoft.ManagementConsole.AsyncStatus)
         ' Only "NewGroup" is handled, and other actions are ignored here.
-        If (CType(action, Microsoft.ManagementConsole.Action).Tag = "NewGroup") Then
+        If (action.Tag = "NewGroup") Then
             NewGroup()
         End If
     End Sub

@@ -125,7 +125,7 @@ Public Class ListNode
         ' "CreateNewListMember" then reaches HandleListAction, and the member view is
         ' repopulated after any such action.
         MyBase.PerformAction(action, status)
-        With CType(action, Microsoft.ManagementConsole.Action)
+        With action
             Select Case .Tag
 
                 Case "CreateNewListMember"

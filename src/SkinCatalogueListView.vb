@@ -19,8 +19,8 @@ Public Class SkinCatalogueListView
         ''' Declared as constants so they can be OR-ed with SslProtocols and cast to
         ''' SecurityProtocolType, since both enums use the same flag values.
         ''' </summary>
-        Public Const Tls12 As System.Security.Authentication.SslProtocols = CType(CType(3072, System.Security.Authentication.SslProtocols), System.Security.Authentication.SslProtocols)
-        Public Const Tls11 As System.Security.Authentication.SslProtocols = CType(CType(768, System.Security.Authentication.SslProtocols), System.Security.Authentication.SslProtocols)
+        Public Const Tls12 As System.Security.Authentication.SslProtocols = CType(3072, System.Security.Authentication.SslProtocols)
+        Public Const Tls11 As System.Security.Authentication.SslProtocols = CType(768, System.Security.Authentication.SslProtocols)
     End Class
 
     ''' <summary>

@@ -87,7 +87,7 @@ Friend Class frmBlacklistSelection
 
 				' With no subkeys, UBound gives -1 and the loop is skipped.
 				For i = 0 To UBound(sItemNames)
-					oBLItem = CType(sItemNames(i), String)
+					oBLItem = sItemNames(i)
 
 					oBLInfo = New tProgInfo
 
@@ -98,7 +98,7 @@ Friend Class frmBlacklistSelection
 						.sEnabled = GetBLItemEnabled(oBLItem, "RBL", sHost)
 						.sDNS = GetBLNameServer(oBLItem)
 						.sInfo = GetBLDescription(oBLItem)
-						.sDNSPath = CType(GetBLDNSPath(oBLItem, sHost), Integer)
+						.sDNSPath = GetBLDNSPath(oBLItem, sHost)
 						.sRecordType = GetBLRecordType(oBLItem)
 						.sCustom = GetBLCustom(oBLItem)
 						.sResponse = GetBLResponse(oBLItem)
