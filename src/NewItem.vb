@@ -121,8 +121,7 @@ Public Class NewItem
         Get
             ' TryCast gives Nothing when the control lacks the interface, and callers then skip
             ' that step.
-            Dim Validatable As IValidatable = TryCast(Me.NewItemControl, IValidatable)
-            Return Validatable
+            Return TryCast(Me.NewItemControl, IValidatable)
         End Get
     End Property
 
@@ -131,8 +130,7 @@ Public Class NewItem
     ''' </summary>
     Private ReadOnly Property AppliableNewItemControl() As IAppliable
         Get
-            Dim Appliable As IAppliable = TryCast(Me.NewItemControl, IAppliable)
-            Return Appliable
+            Return TryCast(Me.NewItemControl, IAppliable)
         End Get
     End Property
 
