@@ -16,7 +16,7 @@ Public Class POPServiceNode
                MyBase.SelectedImageIndex = Me.ImageIndex
 
                ' Or keeps the verbs the base already enabled and adds one more.
-               MyBase.EnabledStandardVerbs = MyBase.EnabledStandardVerbs Or CType(16, Microsoft.ManagementConsole.StandardVerbs)
+               MyBase.EnabledStandardVerbs = MyBase.EnabledStandardVerbs Or Microsoft.ManagementConsole.StandardVerbs.Properties
 
                Dim Logs As New LogsNode
                ' The pattern picks the files each log folder lists, e.g. "POP-Activity-*.log".

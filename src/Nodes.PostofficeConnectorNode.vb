@@ -18,7 +18,7 @@ Public Class PostOfficeConnectorNode
                SelectedImageIndex = Me.ImageIndex
 
                ' Or keeps the verbs already enabled and adds one more.
-               EnabledStandardVerbs = EnabledStandardVerbs Or CType(16, StandardVerbs)
+               EnabledStandardVerbs = EnabledStandardVerbs Or StandardVerbs.Properties
 
                Dim Logs As New LogsNode
                Logs.AddLogFolderChildNode("Activity", modConfig.GetSFActivityLogPath(HostAddress), "POC-Activity-*.log")

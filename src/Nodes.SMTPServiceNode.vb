@@ -18,7 +18,7 @@ Public Class SMTPServiceNode
 
                MyBase.SelectedImageIndex = Me.ImageIndex
 
-               MyBase.EnabledStandardVerbs = MyBase.EnabledStandardVerbs Or CType(16, Microsoft.ManagementConsole.StandardVerbs)
+               MyBase.EnabledStandardVerbs = MyBase.EnabledStandardVerbs Or Microsoft.ManagementConsole.StandardVerbs.Properties
 
                Dim Logs As New LogsNode
                ' ToString on an enum value gives its member name, so the pattern reads

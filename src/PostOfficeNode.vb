@@ -16,7 +16,7 @@ Public Class PostOfficeNode
                ' Assigning through the property also sets Enabled from Status.
                Me.PostOffice = PostOffice
                MyBase.HelpTopic = "mehelp.chm::/postofficegeneral.htm"
-               EnabledStandardVerbs = EnabledStandardVerbs Or CType(16, Microsoft.ManagementConsole.StandardVerbs)
+               EnabledStandardVerbs = EnabledStandardVerbs Or Microsoft.ManagementConsole.StandardVerbs.Properties
 
                ' The shared action list is added first, then Delete, which only this node adds.
                CreatePostOfficeActions(ActionsPaneItems)
