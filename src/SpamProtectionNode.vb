@@ -63,7 +63,7 @@ Public Class SpamProtectionNode
                         While Not sR.EndOfStream
                             Dim sLine As String = sR.ReadLine
                             If Not String.IsNullOrEmpty(sLine) Then
-                                Dim sBits As String() = sLine.Split(Chr(9))
+                                Dim sBits As String() = sLine.Split(ControlChars.Tab)
                                 ' Split always returns at least one element, so the first
                                 ' field is always kept.
                                 If sBits.Length >= 1 Then
