@@ -54,12 +54,10 @@ Public Class DiagnosticReportView
     ''' Process.Start.
     ''' </summary>
     Protected Overrides Sub PopulateImplementation()
-        'WEBADMIN-78-start
         If Not IO.File.Exists(IO.Path.Combine(CylaTiaConfiguration.ApplicationDirectory.FullName, "mediag.exe")) Then
             ShowMessage("Could not find mediag.exe application", "If you have just installed CylaTia, please reboot.")
             Exit Sub
         End If
-        'WEBADMIN-78-end
 
         ShowMessage("Preparing Diagnostic Report", "This may take some time, especially if you have many post offices.")
 
