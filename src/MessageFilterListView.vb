@@ -35,8 +35,8 @@ Public Class MessageFilterListView
     End Sub
 
     Protected Overrides Function GetItemStatus(ByVal Item As Object) As ItemStatus
-        Dim Agent As MessageFilter = CType(Item, MessageFilter)
-        Return CType(IIf(Agent.Enabled, ItemStatus.Enabled, ItemStatus.Disabled), ItemStatus)
+        Dim Filter As MessageFilter = CType(Item, MessageFilter)
+        Return CType(IIf(Filter.Enabled, ItemStatus.Enabled, ItemStatus.Disabled), ItemStatus)
     End Function
 
     Protected Overrides Function SetItemStatus(ByVal Item As Object, ByVal Enabled As ItemStatus) As ItemStatus

@@ -206,8 +206,8 @@ Public Class PostOfficesListView
     End Function
 
     Protected Overrides Function GetItemKey(ByVal Item As Object) As String
-        Dim vbuser As Postoffice = CType(Item, Postoffice)
-        Return vbuser.Name
+        Dim po As Postoffice = CType(Item, Postoffice)
+        Return po.Name
     End Function
 
     Private ReadOnly Property PostOfficesScopeNode() As PostOfficesNode

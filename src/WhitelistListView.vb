@@ -25,34 +25,34 @@ Public Class WhitelistListView
     Protected Overrides Sub PopulateImplementation()
         Progress.Initialise("Listing whitelist", -1, "")
 
-        Dim blacklistItems As DataTable
+        Dim whitelistItems As DataTable
         Dim ml As New MailboxWhitelist()
         ' Empty account and user select the server-wide list. OnDelete uses the same settings so
         ' it removes entries from this same list.
         ml.Account = ""
         ml.Mode = 0	' Address level scope
         ml.User = ""
-        blacklistItems = ml.ListItems()
+        whitelistItems = ml.ListItems()
 
-        Dim BlacklistItem As String
+        Dim WhitelistItem As String
 
 
-        For Each BlacklistRow As DataRow In blacklistItems.Rows
+        For Each WhitelistRow As DataRow In whitelistItems.Rows
 
-            BlacklistItem = CStr(BlacklistRow.Item("Value"))
-            SnapIn.BeginInvoke(New Action(Of String)(AddressOf AddBlacklist), BlacklistItem)
-            Progress.Increment(BlacklistItem)
+            WhitelistItem = CStr(WhitelistRow.Item("Value"))
+            SnapIn.BeginInvoke(New Action(Of String)(AddressOf AddWhitelist), WhitelistItem)
+            Progress.Increment(WhitelistItem)
         Next
 
         Progress.Complete("")
     End Sub
 
-    Public Sub AddBlacklist(sBlacklistitem As String)
+    Public Sub AddWhitelist(sWhitelistitem As String)
         Dim Data As New List(Of Object)
-        Data.Add(sBlacklistitem)
+        Data.Add(sWhitelistitem)
         ' The entry text is used as the key, the display text and the tag, so OnDelete reads the
         ' selected values directly as strings.
-        AddItem(sBlacklistitem, BrateTecSnapIn.GetIconIndex("SpamProtection"), Data, sBlacklistitem)
+        AddItem(sWhitelistitem, BrateTecSnapIn.GetIconIndex("SpamProtection"), Data, sWhitelistitem)
         Sort(0, SortOrder.Ascending)
     End Sub
 
