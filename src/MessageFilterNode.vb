@@ -98,13 +98,13 @@ Public Class MessageFilterNode
             End If
 
 
-            Dim tmpString As String
-            tmpString = System.IO.File.ReadAllText(SpamAssassinConfigFile)
+            Dim ConfigText As String
+            ConfigText = System.IO.File.ReadAllText(SpamAssassinConfigFile)
 
             ' Only the first <syslog> and </syslog> pair counts, matched without regard to
             ' case.
-            Dim SyslogStart As Integer = tmpString.IndexOf("<syslog>", StringComparison.CurrentCultureIgnoreCase)
-            Dim SyslogStop As Integer = tmpString.IndexOf("</syslog>", StringComparison.CurrentCultureIgnoreCase)
+            Dim SyslogStart As Integer = ConfigText.IndexOf("<syslog>", StringComparison.CurrentCultureIgnoreCase)
+            Dim SyslogStop As Integer = ConfigText.IndexOf("</syslog>", StringComparison.CurrentCultureIgnoreCase)
             Dim SyslogPath As String = ""
             Dim SyslogFileDirectory As String
 
@@ -113,7 +113,7 @@ Public Class MessageFilterNode
                 ' The 8 skips the length of "<syslog>". For
                 ' "<syslog>D:\Logs\spamd.log</syslog>" start is 0 and stop is 25, giving 17
                 ' characters "D:\Logs\spamd.log" and folder "D:\Logs".
-                SyslogPath = tmpString.Substring(SyslogStart + 8, SyslogStop - SyslogStart - 8)
+                SyslogPath = ConfigText.Substring(SyslogStart + 8, SyslogStop - SyslogStart - 8)
 
                 If Not SyslogPath.Length = 0 Then
                     SyslogFileDirectory = System.IO.Path.GetDirectoryName(SyslogPath)

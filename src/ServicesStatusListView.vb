@@ -134,21 +134,21 @@ Public Class ServicesStatusListView
     ''' Restart stops and then retries starts. Stop makes a single stop call with no retry.
     ''' Items are addressed by ShortName, the key given in AddService.
     ''' </summary>
-    Private Function DoSomethingToAllServices(ByVal Something As ServicesStatusNode.ChangeServiceStatus, ByVal Progress As Progress) As Integer
-        Dim Description As String = ServicesStatusNode.GetChangeServiceStatusDescription(Something)
+    Private Function ChangeAllServices(ByVal Change As ServicesStatusNode.ChangeServiceStatus, ByVal Progress As Progress) As Integer
+        Dim Description As String = ServicesStatusNode.GetChangeServiceStatusDescription(Change)
         Progress.Initialise(String.Format("{0} All Services", Description))
 
         For Each ListItem As Object In Me.Items
             Dim ServiceEntry As Service = CType(ListItem, Service)
             Dim Node As ServiceNode
 
-            If Something = ServicesStatusNode.ChangeServiceStatus.StopService Or Something = ServicesStatusNode.ChangeServiceStatus.RestartService Then
+            If Change = ServicesStatusNode.ChangeServiceStatus.StopService Or Change = ServicesStatusNode.ChangeServiceStatus.RestartService Then
                 UpdateItemStatus(ServiceEntry.ShortName, ItemStatus.Disabled, True)
 
                 ServiceEntry.StopService()
             End If
 
-            If Something = ServicesStatusNode.ChangeServiceStatus.StartService Or Something = ServicesStatusNode.ChangeServiceStatus.RestartService Then
+            If Change = ServicesStatusNode.ChangeServiceStatus.StartService Or Change = ServicesStatusNode.ChangeServiceStatus.RestartService Then
                 StartService(ServiceEntry, ServiceEntry.ShortName)
             End If
 
@@ -167,21 +167,21 @@ Public Class ServicesStatusListView
         Return 1
     End Function
 
-    Private Sub DoSomethingToAllServicesAsynchronously(ByVal Something As ServicesStatusNode.ChangeServiceStatus, ByVal Progress As Progress)
-        Dim Thread As New Threading.Thread(Sub() DoSomethingToAllServices(Something, Progress))
+    Private Sub ChangeAllServicesAsynchronously(ByVal Change As ServicesStatusNode.ChangeServiceStatus, ByVal Progress As Progress)
+        Dim Thread As New Threading.Thread(Sub() ChangeAllServices(Change, Progress))
         Thread.Start()
     End Sub
 
     Public Sub RestartAllServices(ByVal Progress As Progress)
-        DoSomethingToAllServicesAsynchronously(ServicesStatusNode.ChangeServiceStatus.RestartService, Progress)
+        ChangeAllServicesAsynchronously(ServicesStatusNode.ChangeServiceStatus.RestartService, Progress)
     End Sub
 
     Public Sub StopAllServices(ByVal Progress As Progress)
-        DoSomethingToAllServicesAsynchronously(ServicesStatusNode.ChangeServiceStatus.StopService, Progress)
+        ChangeAllServicesAsynchronously(ServicesStatusNode.ChangeServiceStatus.StopService, Progress)
     End Sub
 
     Public Sub StartAllServices(ByVal Progress As Progress)
-        DoSomethingToAllServicesAsynchronously(ServicesStatusNode.ChangeServiceStatus.StartService, Progress)
+        ChangeAllServicesAsynchronously(ServicesStatusNode.ChangeServiceStatus.StartService, Progress)
     End Sub
 
     ''' <summary>

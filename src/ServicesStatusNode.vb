@@ -44,21 +44,21 @@ Public Class ServicesStatusNode
     ''' <summary>
     ''' Walks every service on HostAddress when no list view is open to do the work.
     ''' </summary>
-    Private Sub DoSomethingToAllServices(ByVal Something As ChangeServiceStatus, ByVal Progress As Progress)
+    Private Sub ChangeAllServices(ByVal Change As ChangeServiceStatus, ByVal Progress As Progress)
         Dim oService As New Administration.Service
         Try
             oService.Host = HostAddress
             oService.ShortName = ""
             oService.DisplayName = ""
             oService.Status = -1
-            Dim sOperation As String = String.Format("{0} All Services", GetChangeServiceStatusDescription(Something))
+            Dim sOperation As String = String.Format("{0} All Services", GetChangeServiceStatusDescription(Change))
             Progress.Initialise(sOperation, -1, "")
             If oService.FindFirstService() = 1 Then
                 Do
                     ' Restart stops and then starts each service before moving on; it does not
                     ' stop everything first.
-                    If Something = ChangeServiceStatus.StopService Or Something = ChangeServiceStatus.RestartService Then oService.StopService()
-                    If Something = ChangeServiceStatus.StartService Or Something = ChangeServiceStatus.RestartService Then oService.StartService()
+                    If Change = ChangeServiceStatus.StopService Or Change = ChangeServiceStatus.RestartService Then oService.StopService()
+                    If Change = ChangeServiceStatus.StartService Or Change = ChangeServiceStatus.RestartService Then oService.StartService()
                     Progress.Increment(oService.DisplayName)
                     ' Fields are blanked again to the values used before FindFirstService, so each
                     ' lookup starts from the same state.
@@ -79,7 +79,7 @@ Public Class ServicesStatusNode
             If ServicesList IsNot Nothing Then
                 ServicesList.StartAllServices(Progress)
             Else
-                DoSomethingToAllServices(ChangeServiceStatus.StartService, Progress)
+                ChangeAllServices(ChangeServiceStatus.StartService, Progress)
             End If
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
@@ -90,7 +90,7 @@ Public Class ServicesStatusNode
             If ServicesList IsNot Nothing Then
                 ServicesList.StopAllServices(Progress)
             Else
-                DoSomethingToAllServices(ChangeServiceStatus.StopService, Progress)
+                ChangeAllServices(ChangeServiceStatus.StopService, Progress)
             End If
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
@@ -101,7 +101,7 @@ Public Class ServicesStatusNode
             If ServicesList IsNot Nothing Then
                 ServicesList.RestartAllServices(Progress)
             Else
-                DoSomethingToAllServices(ChangeServiceStatus.RestartService, Progress)
+                ChangeAllServices(ChangeServiceStatus.RestartService, Progress)
             End If
         Catch ex As Exception
             BrateTecSnapIn.ReportSnapInException(ex, Nothing)
