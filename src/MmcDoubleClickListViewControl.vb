@@ -689,14 +689,14 @@ Partial Public Class MmcDoubleClickListViewControl
 
     End Function
     Private Function GetLoadingMessage() As String
-        Dim bRet As String = String.Empty
+        Dim sRet As String = String.Empty
         If Me.InvokeRequired Then
-            bRet = CStr(Me.Invoke(New GetLoadingMessageSignature(AddressOf GetLoadingMessage)))
+            sRet = CStr(Me.Invoke(New GetLoadingMessageSignature(AddressOf GetLoadingMessage)))
         Else
-            bRet = LoadingLabel.Text
+            sRet = LoadingLabel.Text
         End If
 
-        Return bRet
+        Return sRet
 
     End Function
 
