@@ -33,12 +33,8 @@ Public Class NewPostoffice
     End Function
 
     Private Function IsValidPassword(ByVal Password As String)
-        Dim QualityOK As Boolean
-
         ' Six characters is the minimum, and spaces count toward it.
-        QualityOK = Password.Length > 5
-
-        Return QualityOK
+        Return Password.Length > 5
     End Function
 
     Private Sub CreatePostofficeViaAPI()

@@ -44,8 +44,7 @@ Public Class ServersNode
     ''' <param name="sHostName">Address of the host to check. Use "" for the LocalHost</param>
     Public Function GetRemoteIdentity(ByVal sHostName As Object) As String
         ' Retrieve the server license identity
-        Dim sTempString As String = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\registration", "Identity", "", sHostName)
-        Return sTempString
+        Return RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\registration", "Identity", "", sHostName)
     End Function
     Protected Overrides Sub OnExpand(ByVal status As AsyncStatus)
         Try
