@@ -262,15 +262,15 @@ Public Class BrateTecSnapIn : Inherits SnapIn
     ''' such resource exists.
     ''' </summary>
     Public Shared Function LoadResourceImage(ByVal ResourceName As String) As Image
-        Dim imgStream As Image = Nothing
+        Dim img As Image = Nothing
 
         Using s As System.IO.Stream = GetType(BrateTecSnapIn).Assembly.GetManifestResourceStream(GetType(BrateTecSnapIn), ResourceName)
             If Not (s Is Nothing) Then
-                imgStream = Image.FromStream(s)
+                img = Image.FromStream(s)
             End If
         End Using
 
-        Return imgStream
+        Return img
     End Function
 
     Private Sub InitialiseProvisioning()

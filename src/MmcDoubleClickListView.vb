@@ -296,10 +296,10 @@ Public Class MmcDoubleClickListView
             ' items wait, and each failure gets its own box.
             If finalStatus <> Status Then
                 'Failed to set status
-                Dim ActionDisplayName As Microsoft.ManagementConsole.Action = Me.EnableSelectionAction
-                If Status = ItemStatus.Disabled Then ActionDisplayName = Me.DisableSelectionAction
+                Dim FailedAction As Microsoft.ManagementConsole.Action = Me.EnableSelectionAction
+                If Status = ItemStatus.Disabled Then FailedAction = Me.DisableSelectionAction
 
-                MessageBox.Show(String.Format("Failed to {0} {1}", ActionDisplayName.DisplayName, ScopeNodeDisplayName), _
+                MessageBox.Show(String.Format("Failed to {0} {1}", FailedAction.DisplayName, ScopeNodeDisplayName), _
                                 String.Format("{0} Failure", GetStatusChangingString(Status)), MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Next

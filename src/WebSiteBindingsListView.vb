@@ -78,22 +78,22 @@ Public MustInherit Class WebSiteBindingsListView
     End Sub
 
     Private Sub SelectBase(status As Microsoft.ManagementConsole.AsyncStatus)
-        Dim frmSelectBase As String = ""
+        Dim sBase As String = ""
         Dim user As String = ""
         Dim password As String = ""
 
-        frmSelectBase = Console.frmSelectBase.SelectBase(user, password)
+        sBase = Console.frmSelectBase.SelectBase(user, password)
 
         ' An empty result means no base was chosen. Nothing is updated and the list is not
         ' reloaded.
-        If Not String.IsNullOrEmpty(frmSelectBase) Then
+        If Not String.IsNullOrEmpty(sBase) Then
             Dim items As ArrayList = Me.SelectedItems
             ' Each selected item is cast to BindingDetails, which AddBinding attaches to every
             ' row.
             For Each item As BindingDetails In items
                 Dim filter As String = String.Format(":{0}:", item.Host)
 
-                Web.WebApplication.Settings.UpdateSiteBase(filter, frmSelectBase, "")
+                Web.WebApplication.Settings.UpdateSiteBase(filter, sBase, "")
             Next
 
             PopulateAsynchronously(status)

@@ -61,7 +61,7 @@ Friend Class frmDirectoryImport
         Dim oFI As FileInfo
         Dim Reader As StreamReader
         Dim Values() As String
-        Dim oDlg As Directory
+        Dim oDir As Directory
         Dim oEnt As CylaTia.Mailbox
         Dim bError As Boolean
         Dim sAccount As String
@@ -240,14 +240,14 @@ Friend Class frmDirectoryImport
                 If Not String.IsNullOrEmpty(sMailbox) Then
                     StoreLibrary.DirectoryEntry_Commit()
 
-                    oDlg = New Directory
-                    oDlg.Account = sAccount
-                    oDlg.DirectoryLocatorID = DLI
-                    oDlg.DirectoryEntryID = DirectoryEntryID
-                    oDlg.DisplayName = TransferEncoding.EncodeMIMEHeader(sName, "UTF-8", False, False)
-                    oDlg.MailAddress = "[SMTP:" & sAddress & "]"
-                    oDlg.EntryType = 0
-                    oDlg.AddDirectory()
+                    oDir = New Directory
+                    oDir.Account = sAccount
+                    oDir.DirectoryLocatorID = DLI
+                    oDir.DirectoryEntryID = DirectoryEntryID
+                    oDir.DisplayName = TransferEncoding.EncodeMIMEHeader(sName, "UTF-8", False, False)
+                    oDir.MailAddress = "[SMTP:" & sAddress & "]"
+                    oDir.EntryType = 0
+                    oDir.AddDirectory()
 
                 Else
                     StoreLibrary.Directory_CreateEntry()
