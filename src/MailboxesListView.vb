@@ -440,18 +440,18 @@ Public Class MailboxesListView
     End Sub
 
     Private Function GetRowDataForMailbox(ByVal oMailbox As Mailbox) As List(Of Object)
-        Dim lngMailboxSize As String
+        Dim sMailboxSize As String
 
         Dim ColumnData As New List(Of Object)
         ColumnData.Add(oMailbox.MailboxName)
 
-        lngMailboxSize = "-"
+        sMailboxSize = "-"
         ' "N/A" marks rows whose sizes will never be calculated. Otherwise "-" holds both size
         ' columns until the second pass overwrites them.
-        If gMailboxDisplayMethod = CylaTia.Administration.DisplaySetting.NoSize OrElse IsRemote(Me.HostAddress) Then lngMailboxSize = "N/A"
+        If gMailboxDisplayMethod = CylaTia.Administration.DisplaySetting.NoSize OrElse IsRemote(Me.HostAddress) Then sMailboxSize = "N/A"
 
-        ColumnData.Add(lngMailboxSize)
-        ColumnData.Add(lngMailboxSize)
+        ColumnData.Add(sMailboxSize)
+        ColumnData.Add(sMailboxSize)
         ' Any nonzero Status counts as enabled.
         ColumnData.Add(Me.GetStatusString(Me.ItemStatusFromEnabledState(oMailbox.Status <> 0)))
 
