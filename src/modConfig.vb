@@ -84,7 +84,7 @@ Module modConfig
     Public Sub SetCreateDomainEmails(ByRef lEnabled As Integer, ByRef shost As String)
         ' Write failures are caught and ignored, so this never throws.
         Try
-            SetRegistryLong(CylaTia_RegRoot, "Create Emails for All Domains", CInt(CStr(lEnabled)), shost)
+            SetRegistryLong(CylaTia_RegRoot, "Create Emails for All Domains", lEnabled, shost)
         Catch ex As Exception
 
         End Try
@@ -222,7 +222,7 @@ OnErrorTrap:
     ''' The value is written to the local machine, with no host choice.
     ''' </summary>
     Public Sub SetWinsockEnabled(ByRef lEnabled As Integer)
-        SetRegistryLong(CylaTia_RegRoot, "Admin Winsock Enabled", CInt(CStr(lEnabled)), "")
+        SetRegistryLong(CylaTia_RegRoot, "Admin Winsock Enabled", lEnabled, "")
     End Sub
 
     Public Function GetMailboxQuota(ByRef sPostoffice As String, ByRef sMailbox As String, ByRef shost As String) As Integer
@@ -335,7 +335,7 @@ OnErrorTrap:
 
         ' Errors are skipped, so a failed write is not reported.
         On Error Resume Next : SetRegistryLong("SOFTWARE\cylatia\cylatia\providers\authentication", _
-        "Default Account Enabled", CInt(CStr(lEnabled)), shost)
+        "Default Account Enabled", lEnabled, shost)
 
     End Function
 
@@ -415,7 +415,7 @@ OnErrorTrap:
     End Function
 
     Public Sub SetMailboxDisplayMethod(ByRef lMethod As Integer)
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Administration", "Mailbox display method", CInt(CStr(lMethod)), "")
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Administration", "Mailbox display method", lMethod, "")
     End Sub
 
     Public Function GetEvalTime() As Integer
@@ -435,7 +435,7 @@ OnErrorTrap:
 
     End Function
     Public Sub SetQuotaManagementEnabled(ByRef lEnabled As Integer, ByRef sServer As String)
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Quota Management", "Enabled", CInt(CStr(lEnabled)), sServer)
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Quota Management", "Enabled", lEnabled, sServer)
     End Sub
     Public Function GetReportAgentEnabled(ByRef sServer As String) As Integer
 
@@ -443,7 +443,7 @@ OnErrorTrap:
 
     End Function
     Public Sub SetReportAgentEnabled(ByRef lEnabled As Integer, ByRef sServer As String)
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Report", "Enabled", CInt(CStr(lEnabled)), sServer)
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Report", "Enabled", lEnabled, sServer)
     End Sub
     Public Function GetJunkReportEnabled(ByRef sServer As String) As Integer
 
@@ -451,7 +451,7 @@ OnErrorTrap:
 
     End Function
     Public Sub SetJunkReportEnabled(ByRef lEnabled As Integer, ByRef sServer As String)
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Report", "Junk Enabled", CInt(CStr(lEnabled)), sServer)
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Report", "Junk Enabled", lEnabled, sServer)
     End Sub
     Public Function GetReportAgentInterval(ByRef sServer As String) As Integer
 
@@ -467,14 +467,14 @@ OnErrorTrap:
     Public Sub SetReportAgentInterval(ByRef lInterval As Integer, ByRef sServer As String)
         ' Hours are converted back to seconds, so 2 is written as 7200. The multiplication is done
         ' in Integer, so more than 596523 hours overflows and throws to the caller.
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Report", "Junk Poll Interval", CInt(CStr(lInterval * 3600)), sServer)
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Report", "Junk Poll Interval", lInterval * 3600, sServer)
     End Sub
 
     Public Function GetRADebugEnabled(ByRef sServer As String) As Integer
         GetRADebugEnabled = CInt(RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\Administration", "Debug Enabled", 0, sServer))
     End Function
     Public Sub SetRADebugEnabled(ByRef lEnabled As Integer, ByRef sServer As String)
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\Administration", "Debug Enabled", CInt(CStr(lEnabled)), sServer)
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\Administration", "Debug Enabled", lEnabled, sServer)
     End Sub
 
     Public Function GetRADebugLogPath(ByRef shost As String) As String
@@ -493,7 +493,7 @@ OnErrorTrap:
     End Function
 
     Public Sub SetMailboxClean(ByRef lEnabled As Integer, ByRef shost As String)
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Mailbox Clean", "Enabled", CInt(CStr(lEnabled)), shost)
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Mailbox Clean", "Enabled", lEnabled, shost)
     End Sub
     Public Function GetMailboxCleanInterval(ByRef shost As String) As Integer
 
@@ -508,7 +508,7 @@ OnErrorTrap:
     Public Sub SetMailboxCleanInterval(ByRef lInterval As Integer, ByRef shost As String)
         ' Minutes are written as seconds, so 5 becomes 300. More than 35791394 minutes overflows
         ' Integer and throws to the caller.
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Mailbox Clean", "Purge Poll Interval", CInt(CStr(lInterval * 60)), shost)
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Mailbox Clean", "Purge Poll Interval", lInterval * 60, shost)
     End Sub
 
     Public Function GetGreylistClean(ByRef shost As String) As Integer
@@ -516,7 +516,7 @@ OnErrorTrap:
     End Function
 
     Public Sub SetGreylistClean(ByRef lEnabled As Integer, ByRef shost As String)
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Greylist Clean", "Enabled", CInt(CStr(lEnabled)), shost)
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Greylist Clean", "Enabled", lEnabled, shost)
     End Sub
     Public Function GetGreylistCleanInterval(ByRef shost As String) As Integer
 
@@ -531,7 +531,7 @@ OnErrorTrap:
     Public Sub SetGreylistCleanInterval(ByRef lInterval As Integer, ByRef shost As String)
         ' Minutes are written as seconds, so 15 becomes 900. Integer overflow above 35791394
         ' throws.
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Greylist Clean", "Purge Poll Interval", CInt(CStr(lInterval * 60)), shost)
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Greylist Clean", "Purge Poll Interval", lInterval * 60, shost)
     End Sub
 
     Public Function GetMailboxNotificationInterval(ByRef shost As String) As Integer
@@ -547,26 +547,26 @@ OnErrorTrap:
     Public Sub SetMailboxQuotaNotificationInterval(ByRef lInterval As Integer, ByRef shost As String)
         ' The name differs from GetMailboxNotificationInterval, but both use Quota Poll Interval.
         ' Minutes are written as seconds, so 10 becomes 600.
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Mailbox Clean", "Quota Poll Interval", CInt(CStr(lInterval * 60)), shost)
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Mailbox Clean", "Quota Poll Interval", lInterval * 60, shost)
     End Sub
 
     Public Function GetRAThreads(ByRef shost As String) As Integer
         GetRAThreads = CInt(RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\Administration", "Maximum Recv Threads", 16, shost))
     End Function
     Public Sub SetRAThreads(ByRef lThreads As Integer, ByRef shost As String)
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\Administration", "Maximum Recv Threads", CInt(CStr(lThreads)), shost)
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Services\Administration", "Maximum Recv Threads", lThreads, shost)
     End Sub
     Public Function GetRAPort(ByRef shost As String) As Integer
         GetRAPort = CInt(RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Remote Admin", "Listen Port", 8081, shost))
     End Function
     Public Sub SetRAPort(ByRef lPort As Integer, ByRef shost As String)
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Remote Admin", "Listen Port", CInt(CStr(lPort)), shost)
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Remote Admin", "Listen Port", lPort, shost)
     End Sub
     Public Function GetRAEnabled(ByRef shost As String) As Integer
         GetRAEnabled = CInt(RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Remote Admin", "Enabled", 0, shost))
     End Function
     Public Sub SetRAEnabled(ByRef lEnabled As Integer, ByRef shost As String)
-        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Remote Admin", "Enabled", CInt(CStr(lEnabled)), shost)
+        SetRegistryLong("SOFTWARE\CylaTia\CylaTia\Agents\Remote Admin", "Enabled", lEnabled, shost)
     End Sub
     Public Function GetRABindings(ByRef shost As String) As String
         GetRABindings = CStr(RegistryAccess.GetRegistryString("SOFTWARE\CylaTia\CylaTia\Agents\Remote Admin", "Inbound Server Bindings", "", shost))
@@ -576,7 +576,7 @@ OnErrorTrap:
     End Sub
     Public Function SetAuthLockoutMode(ByRef lEnabled As Integer, ByRef shost As String)
         On Error Resume Next : SetRegistryLong("SOFTWARE\cylatia\cylatia\providers\authentication", _
-        "Auth Lockout Mode", CInt(CStr(lEnabled)), shost)
+        "Auth Lockout Mode", lEnabled, shost)
     End Function
     Public Function GetAuthLockoutMode(ByRef shost As String) As Integer
         On Error Resume Next : GetAuthLockoutMode = RegistryAccess.GetRegistryLong("SOFTWARE\cylatia\cylatia\providers\authentication" _
@@ -584,7 +584,7 @@ OnErrorTrap:
     End Function
     Public Function SetAuthPolicy(ByRef lEnabled As Integer, ByRef shost As String)
         On Error Resume Next : SetRegistryLong("SOFTWARE\cylatia\cylatia\providers\authentication", _
-        "Auth Policy Status", CInt(CStr(lEnabled)), shost)
+        "Auth Policy Status", lEnabled, shost)
     End Function
     Public Function GetAuthPolicy(ByRef shost As String) As Integer
         On Error Resume Next : GetAuthPolicy = RegistryAccess.GetRegistryLong("SOFTWARE\cylatia\cylatia\providers\authentication" _
@@ -596,7 +596,7 @@ OnErrorTrap:
 
     End Function
     Public Sub SetAuthLockoutValue(ByRef lValue As Integer, ByRef shost As String)
-        SetRegistryLong("SOFTWARE\cylatia\cylatia\providers\authentication", "Auth Lockout Value", CInt(CStr(lValue)), shost)
+        SetRegistryLong("SOFTWARE\cylatia\cylatia\providers\authentication", "Auth Lockout Value", lValue, shost)
     End Sub
     Public Function GetLocalDomainName(ByRef shost As String)
         On Error Resume Next : GetLocalDomainName = RegistryAccess.GetRegistryString("SOFTWARE\cylatia\cylatia\connectors\smtp", _
@@ -661,7 +661,7 @@ OnErrorTrap:
     End Function
     Public Function SetNTLMEnabled(ByRef lEnable As Integer, ByRef shost As String)
         On Error Resume Next : SetRegistryLong("SOFTWARE\cylatia\CylaTia\Providers\Authentication" _
-        , "NTLM Enabled", CInt(CStr(lEnable)), shost)
+        , "NTLM Enabled", lEnable, shost)
     End Function
     Public Function GetNTLMEnabled(ByRef shost As String) As Integer
         On Error Resume Next : GetNTLMEnabled = RegistryAccess.GetRegistryLong("SOFTWARE\cylatia\CylaTia\Providers\Authentication" _
@@ -678,7 +678,7 @@ OnErrorTrap:
     Public Function SetSMTPLong(ByRef shost As String, ByRef sOption As String, ByRef lValue As Integer)
         ' Errors are skipped, so a failed write is not reported.
         On Error Resume Next : SetRegistryLong("SOFTWARE\cylatia\cylatia\connectors\smtp", _
-                            sOption, CInt(CStr(lValue)), shost)
+                            sOption, lValue, shost)
     End Function
     Public Function PerfmonCounters() As Boolean
         Dim lPerfmon As Integer
