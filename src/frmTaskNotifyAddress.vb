@@ -89,7 +89,7 @@ Friend Class frmTaskNotifyAddress
                     ' Each added task gets a fresh GUID; the TaskID field is not used when adding.
                     .TaskID = GetGUID()
                     .Status = chkStatus.CheckState
-                    .Description = CStr(txtData.Text)
+                    .Description = txtData.Text
                     If optUseTemplate.Checked Then
                         .Values = "<REFERENCE><ADDRESS>" & txtAddress.Text & "</ADDRESS><FILE>MEFILTER-" & cboTemplate.Text & "</FILE></REFERENCE>"
                     Else
@@ -128,7 +128,7 @@ Friend Class frmTaskNotifyAddress
 
                 ' Passes this form's TaskType constant, so the edited task is stored as
                 ' NOTIFY_ADDRESS whatever it held before.
-                If Task.EditTask(TaskID, Status, ActionID, TaskType, CStr(txtData.Text), Values) <> 1 Then
+                If Task.EditTask(TaskID, Status, ActionID, TaskType, txtData.Text, Values) <> 1 Then
                     MsgBox("Unable to Add Task", MsgBoxStyle.Critical, "Error")
                 End If
         End Select

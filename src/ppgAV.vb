@@ -268,7 +268,7 @@ Friend Class ppgAV
         mbDisplayingKey = True
         If msKeys.Count > sKey Then
             Dim k As tProgInfo
-            k = CType(msKeys(sKey), tProgInfo)
+            k = msKeys(sKey)
 
             If (k.nFilterType = 0) Or (k.nFilterType = 1) Then
                 chkAVEnabled.Checked = (k.sEnabled = 1)
