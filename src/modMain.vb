@@ -1433,9 +1433,8 @@ L0:
 
     Public Function IsIncrementingNumber(ByVal sIn As String) As Boolean
         If sIn.Length = 0 Then Return False
-        Dim lHit As Boolean
 
-        Return lHit
+        Return False
     End Function
 
     ''' <summary>

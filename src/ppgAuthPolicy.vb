@@ -12,8 +12,7 @@ Friend Class ppgAuthPolicy
     ''' The page does no validation of its own before applying.
     ''' </summary>
     Protected Overrides Function CanApplyChanges() As Boolean
-        Dim rc As Boolean = True
-        Return rc
+        Return True
     End Function
 
     Private Function EmailsForUserNamesLicensed() As Boolean

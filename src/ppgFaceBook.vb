@@ -27,9 +27,7 @@ Class ppgFaceBook
     ''' </summary>
     Protected Overrides Function CanApplyChanges() As Boolean
 
-        Dim lReturnValue As Boolean = True
-
-        Return lReturnValue
+        Return True
     End Function
 
 #End Region

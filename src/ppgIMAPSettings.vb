@@ -70,8 +70,7 @@ Friend Class ppgIMAPSettings
     End Sub
 
     Protected Overrides Function CanApplyChanges() As Boolean
-        Dim bRet As Boolean = True
-        Return bRet
+        Return True
 
     End Function
 

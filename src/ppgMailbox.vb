@@ -830,10 +830,8 @@ Friend Class ppgMailbox
             End If
         End If
 
-        Dim objNewMailbox As CylaTia.Administration.Mailbox
         Dim oProvision As CylaTia.Provision.ProvisionCylaTia
 
-        objNewMailbox = Nothing
         oProvision = New CylaTia.Provision.ProvisionCylaTia()
         oProvision.Host = Host
 
@@ -869,8 +867,7 @@ Friend Class ppgMailbox
 
             ' Provisioning is followed by EditMailbox to apply the enabled flags, login details
             ' and priority.
-            objNewMailbox = EditMailbox(Host, PostOffice, Mailbox, Enabled, Quota, LogonUserName, LogonEnabled, LogonPassword, LogonType, Priority)
-            Return objNewMailbox
+            Return EditMailbox(Host, PostOffice, Mailbox, Enabled, Quota, LogonUserName, LogonEnabled, LogonPassword, LogonType, Priority)
         Catch ex As Exception
             ' Any failure returns Nothing, which ApplyChanges turns into Success = False.
             Return Nothing
