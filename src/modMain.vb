@@ -1861,12 +1861,12 @@ L0:
                             Dim lDelete As Boolean = False
                             Select Case nType
 
-                                Case 1
+                                Case DELETE_ALL
                                     ' Delete message. Act regardless of criteria.
                                     lDelete = True
 
 
-                                Case 2
+                                Case DELETE_OVERDAYS
                                     ' Delete messages more than lDays
                                     Dim tsDiff As TimeSpan
                                     tsDiff = DateTime.Now - fil.LastWriteTime
@@ -1878,7 +1878,7 @@ L0:
 
                                 ' Only messages last written strictly before dDate go. Both sides
                                 ' are compared as local times.
-                                Case 3
+                                Case DELETE_BEFOREDATE
                                     ' Delete messages before date
                                     lDelete = DateTime.Compare(fil.LastWriteTime, dDate) < 0
                             End Select

@@ -226,7 +226,7 @@ Friend Class ppgCluster
 
         ' Logon type 8 is a network-cleartext logon with the default provider. The domain prefix
         ' was stripped by the caller and the domain argument is empty.
-        lRet = LogonUser(CString(sUser), "", CString(sPassword), 8, 0, hToken)
+        lRet = LogonUser(CString(sUser), "", CString(sPassword), LOGON32_LOGON_NETWORK_CLEARTEXT, LOGON32_PROVIDER_DEFAULT, hToken)
         If lRet = 0 Then
             Select Case Err.LastDllError
                 ' 1326 is the Win32 logon-failure code (unknown user or wrong password).
