@@ -1445,7 +1445,7 @@ L0:
                                          ByRef sPassword As String, _
                                          ByRef sPostoffice As String, _
                                          ByVal sMailbox As String) As String
-        Dim sHmm As String = ""
+        Dim sFailedRules As String = ""
 
         Dim lChar As Integer
         Dim lCurrentChar As Integer
@@ -1476,33 +1476,33 @@ L0:
 
         If lMinLength > 0 Then
             If Len(sPassword) < lMinLength Then
-                sHmm = sHmm & "Be at least " & lMinLength & " characters long" & vbCrLf
+                sFailedRules = sFailedRules & "Be at least " & lMinLength & " characters long" & vbCrLf
             End If
         End If
 
         If LCase(sPassword) = "password" Then
-            sHmm = sHmm & "Not be the word 'password'" & vbCrLf
+            sFailedRules = sFailedRules & "Not be the word 'password'" & vbCrLf
         End If
 
         If LCase(sPassword) = "test" Then
-            sHmm = sHmm & "Not be the word 'test'" & vbCrLf
+            sFailedRules = sFailedRules & "Not be the word 'test'" & vbCrLf
         End If
 
         If LCase(sPassword) = "pass" Then
-            sHmm = sHmm & "Not be the word 'pass'" & vbCrLf
+            sFailedRules = sFailedRules & "Not be the word 'pass'" & vbCrLf
         End If
 
         If (Len(sMailbox) > 0) Then
             ' Only a password that starts with the mailbox name fails, compared
             ' case-insensitively. For mailbox jane, "Jane99" fails and "99jane" passes.
             If InStr(1, sPassword, sMailbox, CompareMethod.Text) = 1 Then
-                sHmm = sHmm & "Not include mailbox name" & vbCrLf
+                sFailedRules = sFailedRules & "Not include mailbox name" & vbCrLf
             End If
         End If
 
         If (Len(sPostoffice) > 0) Then
             If InStr(1, sPassword, sPostoffice, CompareMethod.Text) = 1 Then
-                sHmm = sHmm & "Not include postoffice name" & vbCrLf
+                sFailedRules = sFailedRules & "Not include postoffice name" & vbCrLf
             End If
         End If
 
@@ -1553,34 +1553,34 @@ L0:
 
         ' One character is never called incrementing.
         If bIsIncrementingNumber And sPassword.Length > 1 Then
-            sHmm = sHmm & "Not be an incrementing number string" & vbCrLf
+            sFailedRules = sFailedRules & "Not be an incrementing number string" & vbCrLf
         End If
 
         If lMixedCase = 1 Then
             If Not lUpper Or Not lLower Then
-                sHmm = sHmm & "Have mixed case" & vbCrLf
+                sFailedRules = sFailedRules & "Have mixed case" & vbCrLf
             End If
         End If
 
         If lHasNumeric = 1 Then
             If lNumeric = 0 Then
-                sHmm = sHmm & "Have at least one number" & vbCrLf
+                sFailedRules = sFailedRules & "Have at least one number" & vbCrLf
             End If
         End If
 
         If lHasLetter = 1 Then
             If lLetter = 0 Then
-                sHmm = sHmm & "Have at least one letter" & vbCrLf
+                sFailedRules = sFailedRules & "Have at least one letter" & vbCrLf
             End If
         End If
 
         If lHasSymbol = 1 Then
             If lSymbol = 0 Then
-                sHmm = sHmm & "Have at least one symbol" & vbCrLf
+                sFailedRules = sFailedRules & "Have at least one symbol" & vbCrLf
             End If
         End If
 
-        Return sHmm
+        Return sFailedRules
     End Function
 
     ''' <summary>
