@@ -47,8 +47,8 @@ Public Class CorporateNewsView
             ServicePointManager.SecurityProtocol = CType(Default2, SecurityProtocolType)
 
             Dim apiRequest As WebRequest = WebRequest.Create("https://www.vendor-news.example/rss")
-            Using weatherResponse As WebResponse = apiRequest.GetResponse
-            Dim stream As Stream = weatherResponse.GetResponseStream
+            Using feedResponse As WebResponse = apiRequest.GetResponse
+            Dim stream As Stream = feedResponse.GetResponseStream
 
             Dim serviceFeedSettings As XmlReaderSettings = New XmlReaderSettings()
             Dim serviceFeedDoc As XmlDocument = New XmlDocument()
