@@ -505,7 +505,7 @@ Public Class GroupListDirectoryTests
         Assert.Equal("s3cret", sheet.GetValue("txtPassword"))
         Assert.Equal(True, sheet.GetValue("_optReplyMode_1"))
         Assert.Equal("[notes]", sheet.GetValue("txtSubjectPrefix"))
-        Dim footerPage = CType(sheet.GetPage(3).Control, Control)
+        Dim footerPage = sheet.GetPage(3).Control
         Assert.Equal(True, Window.Evaluate(Function() ControlValues.GetValue(ControlValues.FindControl(footerPage, "chkHeader"))))
         Assert.Equal("Sent by [ME_LIST]", Window.Evaluate(Function() ControlValues.GetValue(ControlValues.FindControl(footerPage, "txtText"))))
         Assert.Equal("Moderated", sheet.GetValue("cboType"))
