@@ -366,7 +366,7 @@ Public Class OtherServicesTests
     <InlineData("S41", "XMPP")>
     Public Sub EditionGatedServiceIsLeftOutOfStandard(job As String, node As String)
         Assert.NotNull(job)
-        Assert.Equal(CylaTia.CylaTiaEdition.CylaTiaStandard, CType(modLicense.GetCylaTiaEdition(""), CylaTia.CylaTiaEdition))
+        Assert.Equal(CylaTia.CylaTiaEdition.CylaTiaStandard, modLicense.GetCylaTiaEdition(""))
         Assert.NotNull(Window.WaitForNode(30000, Connectors.Concat({"POP"}).ToArray()))
         Assert.Null(Window.FindNode(Connectors.Concat({node}).ToArray()))
         Assert.True(OpenServicePage("POP", "Advanced").PressCancel())
