@@ -205,7 +205,7 @@ Public Class DomainMailboxTests
         End SyncLock
     End Function
 
-    Private Shared Function Option2(mailbox As String, name As String) As String
+    Private Shared Function MailboxOption(mailbox As String, name As String) As String
         Return SystemOption.GetSystemOption(2, PO & "/" & mailbox, name, "", "")
     End Function
 
@@ -323,8 +323,8 @@ Public Class DomainMailboxTests
         Dim owner As String = ""
         Assert.True(Domain.DomainExists("dm-three.test", owner, ""))
         Assert.Equal(PO, owner)
-        Dim po2 As String = "", dest As String = ""
-        Assert.True(AddressMap.SMTPMappingExists("dmben@dm-three.test", po2, dest, ""))
+        Dim mappedPO As String = "", dest As String = ""
+        Assert.True(AddressMap.SMTPMappingExists("dmben@dm-three.test", mappedPO, dest, ""))
         Assert.Equal("[SF:" & PO & "/dmben]", dest)
         Using map As New AddressMap With {.Account = PO, .SourceAddress = "[SMTP:postmaster@dm-three.test]", .DestinationAddress = "", .Scope = "", .Status = -1}
             Assert.Equal(1, map.GetAddressMap())
@@ -618,12 +618,12 @@ Public Class DomainMailboxTests
         Assert.True(Window.RunVerb(StandardVerbs.Delete, True))
         Assert.Contains("MessageBox: Are you sure you wish to delete the 2 selected domains?", Seen())
 
-        Dim po2 As String = "", dest As String = ""
+        Dim mappedPO As String = "", dest As String = ""
         For Each d In {"dm-five.test", "dm-six.test"}
             Assert.False(Domain.DomainExists(d, owner, ""))
-            Assert.False(AddressMap.SMTPMappingExists("dmann@" & d, po2, dest, ""))
+            Assert.False(AddressMap.SMTPMappingExists("dmann@" & d, mappedPO, dest, ""))
         Next
-        Assert.True(AddressMap.SMTPMappingExists("dmann@dm-one.test", po2, dest, "") OrElse Domain.DomainExists("dm-one.test", owner, ""))
+        Assert.True(AddressMap.SMTPMappingExists("dmann@dm-one.test", mappedPO, dest, "") OrElse Domain.DomainExists("dm-one.test", owner, ""))
         Assert.DoesNotContain("dm-five.test", Window.GetResultItems())
         Assert.DoesNotContain("dm-six.test", Window.GetResultItems())
     End Sub
@@ -686,12 +686,12 @@ Public Class DomainMailboxTests
         Seen()
         Assert.Contains("You need to enter an email name", MessageTexts())
 
-        Dim po2 As String = "", dest As String = ""
+        Dim mappedPO As String = "", dest As String = ""
         For Each address In {"ben.alias@dm-two.test", "benny@dm-one.test"}
-            Assert.True(AddressMap.SMTPMappingExists(address, po2, dest, ""))
+            Assert.True(AddressMap.SMTPMappingExists(address, mappedPO, dest, ""))
             Assert.Equal("[SF:" & PO & "/dmben]", dest)
         Next
-        Assert.Equal("ben.alias@dm-two.test", Option2("dmben", "DefaultAddress"))
+        Assert.Equal("ben.alias@dm-two.test", MailboxOption("dmben", "DefaultAddress"))
 
         sheet = OpenSheet("dmben", "Addresses")
         Dim shown = ListItems(sheet, "lstMappings")
@@ -754,7 +754,7 @@ Public Class DomainMailboxTests
         Dim stored = File.ReadAllText(MailFolder("dmben", "AUTORESPOND.CF_"))
         Assert.Contains("Subject: Away this week", stored)
         Assert.Contains("Back on Monday.", stored)
-        Assert.Equal("0", Option2("dmben", "MailBox-DropEventStatus"))
+        Assert.Equal("0", MailboxOption("dmben", "MailBox-DropEventStatus"))
 
         sheet = OpenSheet("dmben", "Actions")
         Assert.Equal(True, GetOn(sheet, "chkAutoRespond"))
@@ -882,11 +882,11 @@ Public Class DomainMailboxTests
         Assert.True(Window.RunVerb(StandardVerbs.Delete, True))
         Assert.Contains("MessageBox: Are you sure you wish to delete the 2 selected mailboxes?", Seen())
 
-        Dim po2 As String = "", dest As String = ""
+        Dim mappedPO As String = "", dest As String = ""
         For Each m In {"dmgus", "dmhal"}
             Assert.False(CylaTia.Administration.Mailbox.MailboxExists(PO, m, ""))
             Assert.Null(LoginRecord(m))
-            Assert.False(AddressMap.SMTPMappingExists(m & "@dm-two.test", po2, dest, ""))
+            Assert.False(AddressMap.SMTPMappingExists(m & "@dm-two.test", mappedPO, dest, ""))
             Assert.False(IO.Directory.Exists(MailFolder(m)))
             Assert.DoesNotContain(m, Window.GetResultItems())
         Next
