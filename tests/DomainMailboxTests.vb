@@ -206,7 +206,7 @@ Public Class DomainMailboxTests
     End Function
 
     Private Shared Function MailboxOption(mailbox As String, name As String) As String
-        Return SystemOption.GetSystemOption(2, PO & "/" & mailbox, name, "", "")
+        Return SystemOption.GetSystemOption(SystemOption.ScopeEnum.Mailbox, PO & "/" & mailbox, name, "", "")
     End Function
 
     Private Shared Function MailboxRecord(name As String) As CylaTia.Administration.Mailbox
