@@ -526,8 +526,7 @@ Public Class DomainMailboxTests
         SetServerValue("Services\HTTPMail", "Autodiscover Customisation Enabled", 1)
         Try
             Dim sheet = OpenSheet("dm-one.test", "Autodiscover")
-            For Each p In {New With {.Type = "IMAP", .Port = 993}, New With {.Type = "SMTP", .Port = 587}, New With {.Type = "IMAP", .Port = 143}}
-                Dim protocol = p
+            For Each protocol In {New With {.Type = "IMAP", .Port = 993}, New With {.Type = "SMTP", .Port = 587}, New With {.Type = "IMAP", .Port = 143}}
                 Answer("UserControlHostForm", Sub(f)
                                                   Dim editor = FindEditor(f)
                                                   editor.ProtocolType = protocol.Type
