@@ -133,7 +133,7 @@ Public Class PostofficeTests
         Using o As New SystemOption
             o.Host = ""
             o.SetHost()
-            o.Scope = 1
+            o.Scope = SystemOption.ConfigScope.Postoffice
             o.Query = postoffice
             o.ValueName = name
             o.GetOption()
@@ -343,7 +343,7 @@ Public Class PostofficeTests
         Assert.Empty(CreatePostoffice("poPagesB", "Secret-8"))
         ' Windows sign-in is a server option (on here) that each postoffice may then take up.
         Using o As New SystemOption
-            o.SetHost() : o.Scope = 0 : o.Query = "AUTH" : o.ValueName = "WindowsAuthenticationEnabled" : o.Value = "1" : o.SetOption()
+            o.SetHost() : o.Scope = SystemOption.ConfigScope.System : o.Query = "AUTH" : o.ValueName = "WindowsAuthenticationEnabled" : o.Value = "1" : o.SetOption()
         End Using
 
         SelectPostoffice("poPagesA")
