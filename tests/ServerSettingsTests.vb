@@ -34,7 +34,7 @@ Public Class ServerSettingsTests
         sheet.SetValue("PopulateAsynchronouslyCheckBox", True)
         Assert.True(sheet.PressOK())
         Assert.Empty(Console.TakeDialogs())
-        Assert.Equal(250 * 1024, RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia", "Default Mailbox Quota", 0, ""))
+        Assert.Equal(250 * 1024, RegistryAccess.GetRegistryLong(Root, "Default Mailbox Quota", 0, ""))
 
         sheet = OpenManagerPage("Administration")
         Assert.Equal("250", sheet.GetValue("txtDefaultQuota"))
@@ -43,7 +43,7 @@ Public Class ServerSettingsTests
         ' No limit is stored as -1 and shown as Unlimited again.
         sheet.SetValue("chkLimited", False)
         Assert.True(sheet.PressOK())
-        Assert.Equal(-1, RegistryAccess.GetRegistryLong("SOFTWARE\CylaTia\CylaTia", "Default Mailbox Quota", 0, ""))
+        Assert.Equal(-1, RegistryAccess.GetRegistryLong(Root, "Default Mailbox Quota", 0, ""))
         sheet = OpenManagerPage("Administration")
         Assert.Equal("Unlimited", sheet.GetValue("txtDefaultQuota"))
         sheet.PressCancel()
