@@ -41,18 +41,17 @@ Public Class ConsoleFixture
             GC.SuppressFinalize(f)
             Record(f.GetType().Name & ": " & f.Text & " " & Describe(f))
             Dim handler = OnDialog
-            Dim form As Form = f
             ' Posted, so that dialogs the handler's clicks open are watched as well.
             f.BeginInvoke(New MethodInvoker(Sub()
                                                 Dim handled As Boolean = False
                                                 Try
-                                                    handled = handler IsNot Nothing AndAlso handler(form)
+                                                    handled = handler IsNot Nothing AndAlso handler(f)
                                                 Catch ex As Exception
                                                     Record("OnDialog failed: " & ex.ToString())
                                                 End Try
                                                 If Not handled Then
-                                                    form.DialogResult = DialogResult.Cancel
-                                                    form.Close()
+                                                    f.DialogResult = DialogResult.Cancel
+                                                    f.Close()
                                                 End If
                                             End Sub))
         Next
