@@ -10,10 +10,10 @@ Public Class GroupListDirectoryTests
     Implements IDisposable
     Private ReadOnly Console As ConsoleFixture
     Private ReadOnly Window As ConsoleWindow
-    Private Const GroupPO As String = "gl17groups"
-    Private Const GroupDomain As String = "groups17.test"
-    Private Const ListPO As String = "gl17lists"
-    Private Const ListDomain As String = "lists17.test"
+    Private Const GroupPO As String = "glgroups"
+    Private Const GroupDomain As String = "groups.test"
+    Private Const ListPO As String = "gllists"
+    Private Const ListDomain As String = "lists.test"
 
     Public Sub New(fixture As ConsoleFixture)
         Console = fixture
@@ -172,7 +172,7 @@ Public Class GroupListDirectoryTests
     End Function
 
     Private Shared Function TempFile(name As String, ParamArray content As String()) As String
-        Dim folder = Path.Combine(Path.GetTempPath(), "gl17-" & Process.GetCurrentProcess().Id)
+        Dim folder = Path.Combine(Path.GetTempPath(), "gl-" & Process.GetCurrentProcess().Id)
         System.IO.Directory.CreateDirectory(folder)
         Dim file = Path.Combine(folder, name)
         If content.Length > 0 Then System.IO.File.WriteAllLines(file, content)
@@ -230,7 +230,7 @@ Public Class GroupListDirectoryTests
     <Fact>
     Public Sub G02_GroupIsRenamedDisabledAndRemapped()
         NewGroup("g02old", "g02one", "g02two")
-        Using m As New GroupMember With {.Postoffice = GroupPO, .Mailbox = "g02old", .Address = "[SMTP:kept@far17.test]"}
+        Using m As New GroupMember With {.Postoffice = GroupPO, .Mailbox = "g02old", .Address = "[SMTP:kept@far.test]"}
             m.AddGroupMember()
         End Using
         SelectUnder(GroupPO, GroupDomain, "Groups", "g02old")
@@ -249,7 +249,7 @@ Public Class GroupListDirectoryTests
         Assert.Equal("g02new" & vbTab & "g02new.TAB" & vbTab & "[SF:" & GroupPO & "/g02new]" & vbTab & "0", GroupRow("g02new"))
         Assert.Equal({"[SMTP:g02three@" & GroupDomain & "]", "[SMTP:g02two@" & GroupDomain & "]"}, MappingsTo("[SF:" & GroupPO & "/g02new]"))
         Assert.Empty(MappingsTo("[SF:" & GroupPO & "/g02old]"))
-        Assert.Equal({"[SMTP:kept@far17.test]"}, Lines(ConfigFile("postoffices", GroupPO, "GROUPS", "g02new.TAB")))
+        Assert.Equal({"[SMTP:kept@far.test]"}, Lines(ConfigFile("postoffices", GroupPO, "GROUPS", "g02new.TAB")))
 
         Dim node = Window.WaitForNode(5000, PostofficePath(GroupPO, GroupDomain).Concat({"Groups", "g02new"}).ToArray())
         Assert.NotNull(node)
@@ -267,7 +267,7 @@ Public Class GroupListDirectoryTests
         SelectUnder(GroupPO, GroupDomain, "Groups", "g03group")
         Console.OnDialog = Function(f)
                                If f.GetType().Name <> "frmGroupMember" Then Return False
-                               SetValue(f, "txtAddress", "outside@far17.test")
+                               SetValue(f, "txtAddress", "outside@far.test")
                                Press(f, "cmdOK")
                                Return True
                            End Function
@@ -285,7 +285,7 @@ Public Class GroupListDirectoryTests
         Assert.True(Window.RunAction("Create New Group Member..."))
         AssertNoErrors(Console.TakeDialogs())
 
-        Dim expected = {"[SMTP:outside@far17.test]", "[SF:" & GroupPO & "/anna]", "[SF:" & GroupPO & "/bert]"}
+        Dim expected = {"[SMTP:outside@far.test]", "[SF:" & GroupPO & "/anna]", "[SF:" & GroupPO & "/bert]"}
         Assert.Equal(expected, Lines(ConfigFile("postoffices", GroupPO, "GROUPS", "g03group.TAB")))
         Assert.True(Window.RunVerb(StandardVerbs.Refresh))
         Assert.True(WaitForItems(expected))
@@ -296,10 +296,10 @@ Public Class GroupListDirectoryTests
         NewGroup("g04group", "g04group")
         SelectUnder(GroupPO, GroupDomain, "Groups", "g04group")
         ' The first column keeps the qualifier's opening quote, the last its closing one.
-        Dim source = TempFile("g04.csv", """mail"",""name"",""id""", """carl@far17.test"",""Carl"",""1""", """dora@far17.test"",""Dora"",""2""")
+        Dim source = TempFile("g04.csv", """mail"",""name"",""id""", """carl@far.test"",""Carl"",""1""", """dora@far.test"",""Dora"",""2""")
         AssertNoErrors(ImportMembers(source, False, "1: ""mail"))
 
-        Dim expected = {"[SMTP:carl@far17.test]", "[SMTP:dora@far17.test]"}
+        Dim expected = {"[SMTP:carl@far.test]", "[SMTP:dora@far.test]"}
         Assert.Equal(expected, Lines(ConfigFile("postoffices", GroupPO, "GROUPS", "g04group.TAB")))
         Assert.True(WaitForItems(expected))
 
@@ -314,22 +314,22 @@ Public Class GroupListDirectoryTests
     <Fact>
     Public Sub G05_SelectedMembersAreRemoved()
         NewGroup("g05group", "g05group")
-        For Each address In {"[SMTP:one@far17.test]", "[SMTP:two@far17.test]", "[SMTP:three@far17.test]"}
+        For Each address In {"[SMTP:one@far.test]", "[SMTP:two@far.test]", "[SMTP:three@far.test]"}
             Using m As New GroupMember With {.Postoffice = GroupPO, .Mailbox = "g05group", .Address = address}
                 m.AddGroupMember()
             End Using
         Next
         SelectUnder(GroupPO, GroupDomain, "Groups", "g05group")
-        Assert.True(WaitForItems("[SMTP:one@far17.test]", "[SMTP:two@far17.test]", "[SMTP:three@far17.test]"))
-        Assert.Equal(2, Window.SelectResultItems("[SMTP:one@far17.test]", "[SMTP:three@far17.test]"))
+        Assert.True(WaitForItems("[SMTP:one@far.test]", "[SMTP:two@far.test]", "[SMTP:three@far.test]"))
+        Assert.Equal(2, Window.SelectResultItems("[SMTP:one@far.test]", "[SMTP:three@far.test]"))
         Assert.True(Window.RunVerb(StandardVerbs.Delete, True))
         Dim dialogs = Console.TakeDialogs()
         Assert.Contains("MessageBox: Are you sure you wish to delete the 2 selected group members?", dialogs)
         AssertNoErrors(dialogs)
 
-        Assert.Equal({"[SMTP:two@far17.test]"}, Lines(ConfigFile("postoffices", GroupPO, "GROUPS", "g05group.TAB")))
+        Assert.Equal({"[SMTP:two@far.test]"}, Lines(ConfigFile("postoffices", GroupPO, "GROUPS", "g05group.TAB")))
         Assert.True(Window.RunVerb(StandardVerbs.Refresh))
-        Assert.True(WaitForItems("[SMTP:two@far17.test]"))
+        Assert.True(WaitForItems("[SMTP:two@far.test]"))
     End Sub
 
     <Fact>
@@ -416,7 +416,7 @@ Public Class GroupListDirectoryTests
     End Function
 
     ''' <summary>Creates a list through "New List..." (owner boss@...); returns the dialogs seen.</summary>
-    Private Function NewList(name As String, Optional moderator As String = "boss@far17.test") As String()
+    Private Function NewList(name As String, Optional moderator As String = "boss@far.test") As String()
         SelectUnder(ListPO, ListDomain, "Lists")
         Console.OnDialog = Function(f)
                                If Not TypeOf f Is NewItem Then Return False
@@ -455,7 +455,7 @@ Public Class GroupListDirectoryTests
 
         Dim settings = ListSettings("ls01news")
         Assert.Equal("About ls01news", settings("Description"))
-        Assert.Equal("[SMTP:boss@far17.test]", settings("ModeratorAddress"))
+        Assert.Equal("[SMTP:boss@far.test]", settings("ModeratorAddress"))
         Assert.Equal("[SMTP:ls01news@" & ListDomain & "]", settings("ListAddress"))
         Assert.Equal("1", settings("ListStatus"))
         Assert.Equal({"[SMTP:ls01news@" & ListDomain & "]"}, MappingsTo("[LS:" & ListPO & "/ls01news]"))
@@ -465,7 +465,7 @@ Public Class GroupListDirectoryTests
         Assert.True(Window.WaitFor(Function() Window.SelectResultItems("ls01news") = 1, 10000))
         Dim sheet = OpenSheet(True, "General")
         Assert.Equal("ls01news", sheet.GetValue("txtName"))
-        Assert.Equal("boss@far17.test", sheet.GetValue("txtModerator"))
+        Assert.Equal("boss@far.test", sheet.GetValue("txtModerator"))
         Assert.Equal("About ls01news", sheet.GetValue("txtDescription"))
         Assert.Equal("ls01news@" & ListDomain, sheet.GetValue("txtAddress"))
         sheet.PressCancel()
@@ -480,7 +480,7 @@ Public Class GroupListDirectoryTests
         Dim sheet = OpenSheet(False, "General")
         sheet.SetValue("txtDescription", "Weekly notes")
         sheet.SetValue("cboType", "Moderated")
-        sheet.SetValue("txtModerator", "chief@far17.test")
+        sheet.SetValue("txtModerator", "chief@far.test")
         Assert.True(sheet.SelectPage(1))
         sheet.SetValue("_optPostAccess_2", True)
         sheet.SetValue("txtPassword", "s3cret")
@@ -496,7 +496,7 @@ Public Class GroupListDirectoryTests
         Dim settings = ListSettings("ls02list")
         Dim stored = String.Join("|", {"Description", "ListType", "ModeratorAddress", "PostingMode", "Password", "ReplyToMode", "SubjectPrefixStatus",
                                        "SubjectPrefix", "FooterAnnotationStatus", "HeaderAnnotationStatus"}.Select(Function(k) k & "=" & settings(k)))
-        Assert.Equal("Description=Weekly notes|ListType=1|ModeratorAddress=[SMTP:chief@far17.test]|PostingMode=2|Password=s3cret|ReplyToMode=1|" &
+        Assert.Equal("Description=Weekly notes|ListType=1|ModeratorAddress=[SMTP:chief@far.test]|PostingMode=2|Password=s3cret|ReplyToMode=1|" &
                      "SubjectPrefixStatus=2|SubjectPrefix=[notes]|FooterAnnotationStatus=1|HeaderAnnotationStatus=0", stored)
 
         SelectUnder(ListPO, ListDomain, "Lists", "ls02list")
@@ -525,24 +525,24 @@ Public Class GroupListDirectoryTests
     Public Sub LS03_MembersAreAddedOneByOne()
         NewList("ls03list")
         SelectUnder(ListPO, ListDomain, "Lists", "ls03list")
-        AddListMembers("eve@far17.test", "finn@far17.test")
+        AddListMembers("eve@far.test", "finn@far.test")
         AssertNoErrors(Console.TakeDialogs())
 
-        Assert.Equal({"[SMTP:eve@far17.test]", "[SMTP:finn@far17.test]"}, ListMembers("ls03list"))
+        Assert.Equal({"[SMTP:eve@far.test]", "[SMTP:finn@far.test]"}, ListMembers("ls03list"))
         Assert.True(Window.RunVerb(StandardVerbs.Refresh))
-        Assert.True(WaitForItems("[SMTP:eve@far17.test]", "[SMTP:finn@far17.test]"))
+        Assert.True(WaitForItems("[SMTP:eve@far.test]", "[SMTP:finn@far.test]"))
     End Sub
 
     <Fact>
     Public Sub LS04_MembersAreImportedAndExported()
         NewList("ls04list")
         SelectUnder(ListPO, ListDomain, "Lists", "ls04list")
-        Dim source = TempFile("ls04.csv", """name"",""id"",""mail""", """Gus"",""1"",""gus@far17.test""", """Hana"",""2"",""hana@far17.test""", """Self"",""3"",""ls04list@" & ListDomain & """", """Bad"",""4"",""nobody""")
+        Dim source = TempFile("ls04.csv", """name"",""id"",""mail""", """Gus"",""1"",""gus@far.test""", """Hana"",""2"",""hana@far.test""", """Self"",""3"",""ls04list@" & ListDomain & """", """Bad"",""4"",""nobody""")
         Dim dialogs = ImportMembers(source, False, "3: mail""")
         AssertNoErrors(dialogs)
         Assert.Contains(dialogs, Function(d) d.StartsWith("MessageBoxForm: Error"))
 
-        Dim expected = {"[SMTP:gus@far17.test]", "[SMTP:hana@far17.test]"}
+        Dim expected = {"[SMTP:gus@far.test]", "[SMTP:hana@far.test]"}
         Assert.Equal(expected, ListMembers("ls04list"))
         Assert.True(WaitForItems(expected))
 
@@ -557,17 +557,17 @@ Public Class GroupListDirectoryTests
     Public Sub LS05_SelectedMembersAreRemoved()
         NewList("ls05list")
         SelectUnder(ListPO, ListDomain, "Lists", "ls05list")
-        AddListMembers("ida@far17.test", "jon@far17.test", "kim@far17.test")
-        Assert.True(WaitForItems("[SMTP:ida@far17.test]", "[SMTP:jon@far17.test]", "[SMTP:kim@far17.test]"))
-        Assert.Equal(2, Window.SelectResultItems("[SMTP:ida@far17.test]", "[SMTP:kim@far17.test]"))
+        AddListMembers("ida@far.test", "jon@far.test", "kim@far.test")
+        Assert.True(WaitForItems("[SMTP:ida@far.test]", "[SMTP:jon@far.test]", "[SMTP:kim@far.test]"))
+        Assert.Equal(2, Window.SelectResultItems("[SMTP:ida@far.test]", "[SMTP:kim@far.test]"))
         Assert.True(Window.RunVerb(StandardVerbs.Delete, True))
         Dim dialogs = Console.TakeDialogs()
         Assert.Contains("MessageBox: Are you sure you wish to delete the 2 selected list members?", dialogs)
         AssertNoErrors(dialogs)
 
-        Assert.Equal({"[SMTP:jon@far17.test]"}, ListMembers("ls05list"))
+        Assert.Equal({"[SMTP:jon@far.test]"}, ListMembers("ls05list"))
         Assert.True(Window.RunVerb(StandardVerbs.Refresh))
-        Assert.True(WaitForItems("[SMTP:jon@far17.test]"))
+        Assert.True(WaitForItems("[SMTP:jon@far.test]"))
     End Sub
 
     <Fact>
@@ -612,7 +612,7 @@ Public Class GroupListDirectoryTests
                                errors.Add(name.ErrorProvider.GetError(name))
                                errors.Add(owner.ErrorProvider.GetError(owner))
                                SetValue(f, "txtName", "ls00list")
-                               SetValue(f, "txtModerator", "postmaster@far17.test")
+                               SetValue(f, "txtModerator", "postmaster@far.test")
                                Press(f, "OKButton")
                                errors.Add(owner.ErrorProvider.GetError(owner))
                                errors.Add(CStr(f.Visible))

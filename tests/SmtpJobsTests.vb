@@ -423,21 +423,21 @@ Public Class SmtpJobsTests
                                        AnswerInputBox("Enter blacklist service name", "")
                                        Press(f, "cmdAddBlacklist")
                                        If CType(ControlValues.FindControl(f, "lstRBLs"), ListBox).Items.Contains("") Then Throw New Exception("empty name taken")
-                                       For Each bl In {"Job12a Zone", "Job12b Zone"}
+                                       For Each bl In {"Sample A Zone", "Sample B Zone"}
                                            AnswerInputBox("Enter blacklist service name", bl)
                                            Press(f, "cmdAddBlacklist")
                                            ControlValues.SetValue(ControlValues.FindControl(f, "txtDNS"), bl.Replace(" ", "").ToLower() & ".smtpjobs.test")
                                        Next
                                        ControlValues.SetValue(ControlValues.FindControl(f, "cboType"), "Mail Exchanger (MX)")
                                        ' A third is added and removed again (the confirmation answered Yes).
-                                       AnswerInputBox("Enter blacklist service name", "Job12c Zone")
+                                       AnswerInputBox("Enter blacklist service name", "Sample C Zone")
                                        Press(f, "cmdAddBlacklist")
                                        Answer("MessageBoxForm", Sub(box) box.DialogResult = DialogResult.Yes)
                                        Press(f, "cmdRemoveBlacklist")
                                        Press(f, "cmdSave")
                                    End Sub)
         PressOn(sheet, "cmdConfigure")
-        For Each bl In {"Job12a Zone", "Job12b Zone"}
+        For Each bl In {"Sample A Zone", "Sample B Zone"}
             Answer("frmBlacklistSelection", Sub(f)
                                                 ControlValues.SetValue(ControlValues.FindControl(f, "lstRBLs"), bl)
                                                 Press(f, "cmdOK")
@@ -450,21 +450,21 @@ Public Class SmtpJobsTests
         DialogsWithoutErrors()
         Assert.Equal(1, SmtpLong("Enabled", "\Reverse DNS Blacklist"))
         Assert.Equal(1, SmtpLong("RDNS Handling Mode"))
-        Assert.Equal("job12azone.smtpjobs.test", SmtpString("Name Server", "\Reverse DNS Blacklist\Job12a_Zon"))
-        Assert.Equal(1, SmtpLong("Status", "\Reverse DNS Blacklist\Job12b_Zon"))
-        Assert.Equal(15, SmtpLong("Record Type", "\Reverse DNS Blacklist\Job12b_Zon"))
-        Assert.Equal("<none>", SmtpString("Name", "\Reverse DNS Blacklist\Job12c_Zon"))
+        Assert.Equal("sampleazone.smtpjobs.test", SmtpString("Name Server", "\Reverse DNS Blacklist\Sample_A_Z"))
+        Assert.Equal(1, SmtpLong("Status", "\Reverse DNS Blacklist\Sample_B_Z"))
+        Assert.Equal(15, SmtpLong("Record Type", "\Reverse DNS Blacklist\Sample_B_Z"))
+        Assert.Equal("<none>", SmtpString("Name", "\Reverse DNS Blacklist\Sample_C_Z"))
 
         sheet = OpenSmtpPage("DNS Blacklisting")
-        Assert.Equal({"Job12a Zone", "Job12b Zone"}, ItemsOf(sheet, "lstDNSBlacklist").Where(Function(s) s.StartsWith("Job12")).OrderBy(Function(s) s).ToArray())
+        Assert.Equal({"Sample A Zone", "Sample B Zone"}, ItemsOf(sheet, "lstDNSBlacklist").Where(Function(s) s.StartsWith("Sample")).OrderBy(Function(s) s).ToArray())
         Assert.Equal(True, GetOn(sheet, "chkEnableRBL"))
         Assert.Equal("Mark the email as spam", GetOn(sheet, "cboRBLAction"))
         ' The editor shows a stored entry's type; removing the last custom entries leaves the shipped ones.
         Answer("frmBlacklistEdit", Sub(f)
                                        Dim list = CType(ControlValues.FindControl(f, "lstRBLs"), ListBox)
-                                       For Each bl In {"Job12a Zone", "Job12b Zone"}
+                                       For Each bl In {"Sample A Zone", "Sample B Zone"}
                                            list.SelectedItem = bl
-                                           If bl = "Job12b Zone" AndAlso Not "Mail Exchanger (MX)".Equals(ControlValues.GetValue(ControlValues.FindControl(f, "cboType"))) Then Throw New Exception("type not shown")
+                                           If bl = "Sample B Zone" AndAlso Not "Mail Exchanger (MX)".Equals(ControlValues.GetValue(ControlValues.FindControl(f, "cboType"))) Then Throw New Exception("type not shown")
                                            Answer("MessageBoxForm", Sub(box) box.DialogResult = DialogResult.Yes)
                                            Press(f, "cmdRemoveBlacklist")
                                        Next
@@ -511,7 +511,7 @@ Public Class SmtpJobsTests
         SetOn(sheet, "chkValidSender", True)
         SetOn(sheet, "chkValidSenderAddress", True)
         SetOn(sheet, "chkAlternateWelcome", True)
-        SetOn(sheet, "txtWelcome", "Job12 SMTP service ready")
+        SetOn(sheet, "txtWelcome", "Test SMTP service ready")
         SetOn(sheet, "chkRestrictRecipients", True)
         SetOn(sheet, "txtMaxRecipients", "50")
         SetOn(sheet, "txtAttempts", "500")
@@ -532,7 +532,7 @@ Public Class SmtpJobsTests
                                     End Sub)
         PressOn(sheet, "cmdExtraDomain")
         Answer("frmHam", Sub(f)
-                             For Each s In {"job12-bad-helo", "*.spam.smtpjobs.test"}
+                             For Each s In {"test-bad-helo", "*.spam.smtpjobs.test"}
                                  AnswerText("InputBox", "InputText", s, "OKButton")
                                  Press(f, "cmdAdd")
                              Next
@@ -545,15 +545,15 @@ Public Class SmtpJobsTests
         Assert.True(sheet.PressOK())
         DialogsWithoutErrors()
         Assert.Equal(1, SmtpLong("Resolve Sender Domain"))
-        Assert.Equal("Job12 SMTP service ready", SmtpString("Welcome Message"))
+        Assert.Equal("Test SMTP service ready", SmtpString("Welcome Message"))
         Assert.Equal(7, SmtpLong("Maximum Conversation Errors"))
         Assert.Equal(50, SmtpLong("Maximum Inbound Recipients"))
         Assert.Equal("192.0.2.71;192.0.2.72", SmtpString("Local IP Addresses"))
-        Assert.Equal("job12-bad-helo,*.spam.smtpjobs.test", SmtpString("Blocked HELO"))
+        Assert.Equal("test-bad-helo,*.spam.smtpjobs.test", SmtpString("Blocked HELO"))
         Assert.Equal(120, SmtpLong("Inbound Message Restriction"))
 
         sheet = OpenSmtpPage("Security")
-        Assert.Equal("Job12 SMTP service ready", GetOn(sheet, "txtWelcome"))
+        Assert.Equal("Test SMTP service ready", GetOn(sheet, "txtWelcome"))
         Assert.Equal("7", GetOn(sheet, "txtAttempts"))
         Assert.Equal("Reject senders without PTR", GetOn(sheet, "lstRequirePTR"))
         Assert.Equal(True, GetOn(sheet, "chkValidSenderAddress"))
@@ -565,7 +565,7 @@ Public Class SmtpJobsTests
         Dim sheet = OpenSmtpPage("Advanced SMTP")
         Assert.DoesNotContain("XCLIENT", ItemsOf(sheet, "lstSMTPCommands"))
         SetOn(sheet, "chkCatchallHeader", True)
-        SetOn(sheet, "txtHeader", "X-Job12-Original-To")
+        SetOn(sheet, "txtHeader", "X-Test-Original-To")
         SetOn(sheet, "chkFixHeaders", True)
         Window.Execute(Sub()
                            Dim list = CType(Require(sheet, "lstSMTPCommands"), CheckedListBox)
@@ -591,7 +591,7 @@ Public Class SmtpJobsTests
         Assert.Contains("function ME_MAIL()", IO.File.ReadAllText(script))
         Assert.True(sheet.PressOK())
         DialogsWithoutErrors()
-        Assert.Equal("X-Job12-Original-To", SmtpString("Alternate CatchAll Header"))
+        Assert.Equal("X-Test-Original-To", SmtpString("Alternate CatchAll Header"))
         Assert.Equal(1, SmtpLong("Alternate CatchAll Header Enabled"))
         Assert.Equal(1, SmtpLong("VRFY", "\commands"))
         Assert.Equal(0, SmtpLong("EXPN", "\commands"))
@@ -600,7 +600,7 @@ Public Class SmtpJobsTests
         Assert.Equal(0, SmtpLong("RCPT Script Status", "\Scripts"))
 
         sheet = OpenSmtpPage("Advanced SMTP")
-        Assert.Equal("X-Job12-Original-To", GetOn(sheet, "txtHeader"))
+        Assert.Equal("X-Test-Original-To", GetOn(sheet, "txtHeader"))
         Assert.Equal("Require authentication for all connections", GetOn(sheet, "cboInboundDeliveries"))
         Assert.True(Window.Evaluate(Function()
                                         Dim list = CType(Require(sheet, "lstSMTPCommands"), CheckedListBox)
