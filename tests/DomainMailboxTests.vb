@@ -148,7 +148,7 @@ Public Class DomainMailboxTests
 
     ' Controls of the page in front (pages of one sheet may use the same control names).
     Private Function OnPage(sheet As PropertySheetDialog, name As String) As Control
-        Dim c = Window.Evaluate(Function() ControlValues.FindControl(sheet.GetPage(sheet.ActivePage).Control, name))
+        Dim c = Window.Evaluate(Function() ControlValues.FindControl(sheet.GetPage(sheet.ActivePageIndex).Control, name))
         If c Is Nothing Then Throw New ArgumentException("No control " & name & " on the page in front")
         Return c
     End Function

@@ -119,8 +119,8 @@ Public Class SmtpJobsTests
     End Function
 
     Private Shared Function Require(sheet As PropertySheetDialog, name As String) As Control
-        Dim c = ControlValues.FindControl(sheet.GetPage(sheet.ActivePage).Control, name)
-        If c Is Nothing Then Throw New ArgumentException("No control " & name & " on " & sheet.GetPage(sheet.ActivePage).Title)
+        Dim c = ControlValues.FindControl(sheet.GetPage(sheet.ActivePageIndex).Control, name)
+        If c Is Nothing Then Throw New ArgumentException("No control " & name & " on " & sheet.GetPage(sheet.ActivePageIndex).Title)
         Return c
     End Function
 

@@ -116,7 +116,7 @@ Namespace MmcHost
         End Function
 
         ''' <summary>The index of the page in front.</summary>
-        Public ReadOnly Property ActivePage As Integer
+        Public ReadOnly Property ActivePageIndex As Integer
             Get
                 Return ActiveIndex
             End Get
