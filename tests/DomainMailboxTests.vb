@@ -127,6 +127,12 @@ Public Class DomainMailboxTests
                                End Function)
     End Function
 
+    ' True while the current view's worker fills it (its Progress is active until Complete).
+    Private Function Loading() As Boolean
+        Dim progress = GetType(CylaTia.Administration.Console.AsyncFormView).GetField("Progress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Window.CurrentView)
+        Return progress IsNot Nothing AndAlso CType(progress, CylaTia.Administration.Console.Progress).Active
+    End Function
+
     Private Shared Function FindList(c As Control) As ListView
         If TypeOf c Is ListView Then Return CType(c, ListView)
         For Each child As Control In c.Controls
@@ -591,6 +597,8 @@ Public Class DomainMailboxTests
         Next
         ShowList("Domains", "dm-one.test")
         Window.RunVerb(StandardVerbs.Refresh)
+        ' The refresh empties the list and fills it on a worker: the rows are selected once it is done.
+        Assert.True(Window.WaitFor(Function() Not Loading(), 20000))
         ShowList("Domains", "dm-five.test", "dm-six.test")
 
         Assert.Equal(2, Window.SelectResultItems("dm-five.test", "dm-six.test"))
