@@ -38,12 +38,10 @@ Public Class CorporateNewsView
 
         NewsView.AutoGenerateColumns = False
         Try
-            Const Tls11 As SslProtocols = CType(768, SslProtocols)
-            Const Tls12 As SslProtocols = CType(3072, SslProtocols)
             Dim Default2 As SslProtocols = SslProtocols.Default
             ' The TLS 1.1 and 1.2 flags are added to the default set, so older protocols stay
             ' allowed. The setting applies to the whole process, not just this request.
-            Default2 = Tls11 Or Tls12 Or SslProtocols.Default
+            Default2 = SslProtocols.Tls11 Or SslProtocols.Tls12 Or SslProtocols.Default
             ServicePointManager.SecurityProtocol = CType(Default2, SecurityProtocolType)
 
             Dim apiRequest As WebRequest = WebRequest.Create("https://www.vendor-news.example/rss")
@@ -188,9 +186,4 @@ Public Class CorporateNewsView
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
     End Sub
-
-    Public Class SslProtocolsExtensions
-        Public Const Tls12 As SslProtocols = CType(3072, SslProtocols)
-        Public Const Tls11 As SslProtocols = CType(768, SslProtocols)
-    End Class
 End Class

@@ -14,15 +14,6 @@ Imports Ionic.Zlib
 Public Class SkinCatalogueListView
     Inherits MmcDoubleClickListView
 
-    Public Class SslProtocolsExtensions
-        ''' <summary>
-        ''' Declared as constants so they can be OR-ed with SslProtocols and cast to
-        ''' SecurityProtocolType, since both enums use the same flag values.
-        ''' </summary>
-        Public Const Tls12 As System.Security.Authentication.SslProtocols = CType(3072, System.Security.Authentication.SslProtocols)
-        Public Const Tls11 As System.Security.Authentication.SslProtocols = CType(768, System.Security.Authentication.SslProtocols)
-    End Class
-
     ''' <summary>
     ''' Lets a thumbnail and its item key be marshalled through SnapIn.BeginInvoke onto the snap-in
     ''' thread.
@@ -94,7 +85,7 @@ Public Class SkinCatalogueListView
         Try
             Dim secprot As System.Security.Authentication.SslProtocols
             secprot = System.Security.Authentication.SslProtocols.Default
-            secprot = SslProtocolsExtensions.Tls11 Or SslProtocolsExtensions.Tls12 Or System.Security.Authentication.SslProtocols.Default
+            secprot = System.Security.Authentication.SslProtocols.Tls11 Or System.Security.Authentication.SslProtocols.Tls12 Or System.Security.Authentication.SslProtocols.Default
             ' ServicePointManager settings apply to every later request in the process, not just
             ' the catalogue download.
             ServicePointManager.SecurityProtocol = CType(secprot, SecurityProtocolType)
