@@ -68,8 +68,8 @@ Public Class PostofficeTests
         Return Function(f) f.GetType().Name = typeName AndAlso Fill(f, button, values)
     End Function
 
-    ' The text of a message box the dialogs list shows (its caption and text).
-    Private Shared Function Boxes(dialogs As String()) As String
+    ' The dialogs seen as one text, each with its caption and text.
+    Private Shared Function DialogText(dialogs As String()) As String
         Return String.Join(" | ", dialogs)
     End Function
 
@@ -221,7 +221,7 @@ Public Class PostofficeTests
         Dim seen = RunAction("Import Users...", Dialog("frmImportTXTUsers", "cmdImport", "txtFile", file, "_optPassword_0", True, "_optQuota_0", True))
 
         ' The line that is no address is reported; the others become mailboxes with a domain and addresses.
-        Assert.Contains("One or more email addresses were invalid", Boxes(seen))
+        Assert.Contains("One or more email addresses were invalid", DialogText(seen))
         Assert.Equal({"alice", "bob", "postmaster"}, MailboxNames("poUsers").OrderBy(Function(n) n).ToArray())
         Dim po As String = Nothing
         Assert.True(Domain.DomainExists("users.test", po, ""))
@@ -234,7 +234,7 @@ Public Class PostofficeTests
         IO.File.WriteAllLines(file, {"hal@imp-one.test,Pass-13", "ivy@imp-two.test,Pass-14"})
         Window.SelectNode("Messaging Manager", "Post Offices")
         seen = RunAction("Import Users...", Dialog("frmImportTXTUsers", "cmdImport", "txtFile", file, "_optPassword_0", True, "_optQuota_1", True))
-        Assert.Contains("Mailboxes created.", Boxes(seen))
+        Assert.Contains("Mailboxes created.", DialogText(seen))
         Assert.Equal({"hal"}, MailboxNames("imp-one.test"))
         Assert.Equal({"ivy"}, MailboxNames("imp-two.test"))
         Assert.True(Domain.DomainExists("imp-two.test", po, ""))
@@ -244,7 +244,7 @@ Public Class PostofficeTests
         IO.File.WriteAllLines(file, {"joe@users..test,Pass-15"})
         SelectPostoffice("poUsers")
         seen = RunAction("Import Users...", Dialog("frmImportTXTUsers", "cmdImport", "txtFile", file, "_optPassword_0", True, "_optQuota_1", True))
-        Assert.Contains("One or more email addresses were invalid", Boxes(seen))
+        Assert.Contains("One or more email addresses were invalid", DialogText(seen))
         Assert.DoesNotContain("joe", MailboxNames("poUsers"))
     End Sub
 
@@ -266,8 +266,8 @@ Public Class PostofficeTests
                                  f.Close()
                                  Return True
                              End Function)
-        Assert.Contains("Email Address Found", Boxes(seen))
-        Assert.Contains("Postoffice: poFind" & vbCrLf & "Mailbox: carol", Boxes(seen))
+        Assert.Contains("Email Address Found", DialogText(seen))
+        Assert.Contains("Postoffice: poFind" & vbCrLf & "Mailbox: carol", DialogText(seen))
 
         seen = RunAction("Find Email Address...",
                          Function(f)
@@ -277,7 +277,7 @@ Public Class PostofficeTests
                              f.Close()
                              Return True
                          End Function)
-        Assert.Contains("Email Address Not In Use", Boxes(seen))
+        Assert.Contains("Email Address Not In Use", DialogText(seen))
     End Sub
 
     <Fact>
@@ -330,7 +330,7 @@ Public Class PostofficeTests
         ShowList("poDeleteB", "poDeleteC")
         Assert.Equal(2, Window.SelectResultItems("poDeleteB", "poDeleteC"))
         Assert.True(Window.RunVerb(Microsoft.ManagementConsole.StandardVerbs.Delete, True))
-        Assert.Contains("MessageBox: Are you sure you wish to delete the 2 selected post offices?", Boxes(Console.TakeDialogs()))
+        Assert.Contains("MessageBox: Are you sure you wish to delete the 2 selected post offices?", DialogText(Console.TakeDialogs()))
         Assert.Null(PostofficeRow("poDeleteB"))
         Assert.Null(PostofficeRow("poDeleteC"))
         Assert.DoesNotContain("poDeleteB", Window.GetResultItems())
@@ -443,8 +443,8 @@ Public Class PostofficeTests
         ' The local users come from Windows (WinNT:// through System.DirectoryServices): not to be had here,
         ' so the list stays empty and nothing is imported.
         Dim seen = RunAction("Import Windows Users...", Dialog("frmImportUsers", "cmdImport", "chkQuota", True, "chkRandom", True))
-        Assert.Contains("Error listing users", Boxes(seen))
-        Assert.Contains("CylaTia", Boxes(seen))
+        Assert.Contains("Error listing users", DialogText(seen))
+        Assert.Contains("CylaTia", DialogText(seen))
         Assert.Equal({"postmaster"}, MailboxNames("poWindows"))
     End Sub
 
@@ -466,7 +466,7 @@ Public Class PostofficeTests
                                  Next
                                  Return Fill(f, "cmdExport", "txtFile", target, "rdoComma", True)
                              End Function)
-        Assert.True(Boxes(seen).Contains("Users exported"), Boxes(seen))
+        Assert.True(DialogText(seen).Contains("Users exported"), DialogText(seen))
         Assert.Equal({"dave@poExport,2,1", "erin@poExport,0,0", "postmaster@poExport,0,0"},
                      File.ReadAllLines(target).OrderBy(Function(l) l).ToArray())
     End Sub
@@ -488,7 +488,7 @@ Public Class PostofficeTests
         ' Older than five days: only the old message goes.
         SelectPostoffice("poPurge")
         Dim seen = RunAction("Delete Inbox Messages...", Dialog("frmDeleteMessages", "cmdDelete", "optDeleteByDays", True, "txtDays", "5"))
-        Assert.Contains("CylaTia", Boxes(seen))
+        Assert.Contains("CylaTia", DialogText(seen))
         Assert.False(File.Exists(oldMail))
         Assert.True(File.Exists(newMail))
 
@@ -543,13 +543,13 @@ Public Class PostofficeTests
     Public Sub NewPostofficeRefusesAnEmptyNameADuplicateAndUnequalPasswords()
         Assert.Empty(CreatePostoffice("poRules", "Secret-20"))
         Dim seen = CreatePostoffice("", "Secret-20")
-        Assert.Contains("Invalid Data", Boxes(seen))
+        Assert.Contains("Invalid Data", DialogText(seen))
         seen = CreatePostoffice("poRules", "Secret-20")
-        Assert.Contains("Invalid Data", Boxes(seen))
+        Assert.Contains("Invalid Data", DialogText(seen))
         seen = CreatePostoffice("poRulesOther", "Secret-20", "Secret-21")
-        Assert.Contains("Invalid Data", Boxes(seen))
+        Assert.Contains("Invalid Data", DialogText(seen))
         seen = CreatePostoffice("poRulesShort", "abc")
-        Assert.Contains("Invalid Data", Boxes(seen))
+        Assert.Contains("Invalid Data", DialogText(seen))
         Assert.Null(PostofficeRow("poRulesOther"))
         Assert.Null(PostofficeRow("poRulesShort"))
         Assert.Single(File.ReadAllLines(Path.Combine(ConfigDir, "POSTOFFICES.TAB")).Where(Function(l) l.StartsWith("poRules" & vbTab)))
@@ -580,7 +580,7 @@ Public Class PostofficeTests
         File.SetLastWriteTime(mail, Date.Now.AddDays(-10))
         SelectPostoffice("poPurgeRule")
         Dim seen = RunAction("Delete Inbox Messages...", Dialog("frmDeleteMessages", "cmdDelete", "optDeleteByDays", True, "txtDays", "ten"))
-        Assert.Contains("Warning", Boxes(seen))
+        Assert.Contains("Warning", DialogText(seen))
         Assert.True(File.Exists(mail))
     End Sub
 
@@ -591,8 +591,8 @@ Public Class PostofficeTests
         ShowList("poMultiA", "poMultiB")
         Assert.Equal(2, Window.SelectResultItems("poMultiA", "poMultiB"))
         Dim seen = RunAction("Edit Default Message...", Function(f) False, True)
-        Assert.Contains("Illegal Postoffice Name", Boxes(seen))
-        Assert.DoesNotContain("frmDefaultMessage", Boxes(seen))
+        Assert.Contains("Illegal Postoffice Name", DialogText(seen))
+        Assert.DoesNotContain("frmDefaultMessage", DialogText(seen))
     End Sub
 
     <Fact>
@@ -600,7 +600,7 @@ Public Class PostofficeTests
         Assert.Empty(CreatePostoffice("poExportRule", "Secret-24"))
         SelectPostoffice("poExportRule")
         Dim seen = RunAction("Export Users...", Dialog("frmExportUsers", "cmdExport", "txtFile", ""))
-        Assert.Contains("Warning", Boxes(seen))
+        Assert.Contains("Warning", DialogText(seen))
     End Sub
 #End Region
 End Class
