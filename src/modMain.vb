@@ -2111,7 +2111,7 @@ L0:
             If oSource.FindFirstListMember = 1 Then
                 Do
                     With oDest
-                        .Host = CylaTia.Administration.modRemoteAdmin.gHost
+                        .Host = sHost
                         .SetHost()
                         .AccountName = sAccount
                         .Address = oSource.Address
