@@ -121,10 +121,14 @@ Friend Class ppgWebmailPOOptions
             option1.GetOption()
 
             Dim value As String = Trim(option1.Value)
-            ' "1" shows item 0; any other value, including "", shows item 1. Items 2 and 3 are
-            ' never selected from a stored value.
+            ' The stored codes are the server's spam action codes: "1" shows item 0, "5" item 2,
+            ' "8" item 3; any other value, including "", shows item 1.
             If value = "1" Then
                 cboSpam.SelectedIndex = 0
+            ElseIf value = "5" Then
+                cboSpam.SelectedIndex = 2
+            ElseIf value = "8" Then
+                cboSpam.SelectedIndex = 3
             Else
                 cboSpam.SelectedIndex = 1
             End If
@@ -373,9 +377,14 @@ Friend Class ppgWebmailPOOptions
                 option1.Query = msPostoffice
                 option1.ValueName = "WebMail-MessageSpamAction"
 
-                ' Inverse of the load mapping: item 0 stores 1, every other item stores 0.
+                ' Inverse of the load mapping: item 0 stores 1, item 2 stores 5, item 3 stores 8
+                ' and item 1 stores 0.
                 If cboSpam.SelectedIndex = 0 Then
                     option1.Value = 1
+                ElseIf cboSpam.SelectedIndex = 2 Then
+                    option1.Value = 5
+                ElseIf cboSpam.SelectedIndex = 3 Then
+                    option1.Value = 8
                 Else
                     option1.Value = 0
                 End If
