@@ -207,7 +207,7 @@ Friend Class ppgGroup
     Protected Overrides Sub ApplyChanges(ByRef Success As Boolean)
         Try
             If mbNew Then
-                Using oGroup As New Group
+                Dim oGroup As New Group
                     With oGroup
                         .Host = msHost
                         .SetHost()
@@ -247,9 +247,8 @@ Friend Class ppgGroup
                     mbNew = False
                     mbDoRefresh = True
                     [Group] = oGroup
-                End Using
             Else
-                Using oGroup As New Group
+                Dim oGroup As New Group
                     Dim sGroup As String
                     Dim iStatus As Integer
                     Dim sSMTPType As String
@@ -330,7 +329,6 @@ Friend Class ppgGroup
 
                     msGroup = txtGroup.Text
                     [Group] = oGroup
-                End Using
             End If
 
             ' The subject is refreshed at most once per change of name or disabled state.
