@@ -12,10 +12,10 @@ Friend Class frmIPBindingDetail
         ' LoadFormDetails treats as bound.
         Call SetRegistryLong("SOFTWARE\cylatia\cylatia\Bindings\" & msIPAddress, "Account Status", ckkAccountBinding.CheckState, msHost)
 
-        ' "[default]" is never stored: picking it deletes the value, and LoadFormDetails maps a
-        ' missing value back to "[default]".
+        ' "[default]" is never stored: picking it stores an empty value on msHost, and
+        ' LoadFormDetails maps an empty or missing value back to "[default]".
         If (SSLCertificatesList.SelectedItem = "[default]") Then
-            RegistryAccess.DeleteRegistryValue("SOFTWARE\cylatia\cylatia\Bindings\" & msIPAddress, "SSL Certificate", -2147483646)
+            Call SetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & msIPAddress, "SSL Certificate", "", msHost)
         Else
             Call SetRegistryString("SOFTWARE\cylatia\cylatia\Bindings\" & msIPAddress, "SSL Certificate", SSLCertificatesList.SelectedItem, msHost)
         End If
