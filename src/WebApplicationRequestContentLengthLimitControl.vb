@@ -21,10 +21,10 @@ Public Class WebApplicationRequestContentLengthLimitControl
             ' into the input does not count as an edit.
             If Initialised Then
                 If (_HasChanges <> value) Then
-                    ' The event is raised before _HasChanges is updated, so a handler that reads
-                    ' CanApply during the event still sees the old value.
-                    RaiseEvent CanApplyChanged()
+                    ' _HasChanges is updated first, so a handler that reads CanApply during the
+                    ' event sees the new value.
                     _HasChanges = value
+                    RaiseEvent CanApplyChanged()
                 End If
             End If
         End Set
