@@ -163,6 +163,7 @@ Module modSkins
                     End If
                 Next
             End Using
+            Return True
 
         Catch ex As Exception
             MessageBox.Show("Error saving skin changes. Please try again.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
