@@ -89,11 +89,12 @@ Friend Class frmAdvancedSettings
         ReleaseNotesForm.chkEnforceSize.Checked = EnforceSize
         ReleaseNotesForm.ShowDialog()
 
-        ' After a cancel these overwrite the caller's values with 0 and False, so callers must
-        ' check the return value first.
-        MaxReceiveThreads = ReleaseNotesForm.f_txtMaxReceiveThreads
-        MaxMessageSize = ReleaseNotesForm.f_txtMaxMessageSize
-        EnforceSize = ReleaseNotesForm.f_chkEnforceSize
+        ' After a cancel the caller's values are left as they were.
+        If ReleaseNotesForm.bReturn Then
+            MaxReceiveThreads = ReleaseNotesForm.f_txtMaxReceiveThreads
+            MaxMessageSize = ReleaseNotesForm.f_txtMaxMessageSize
+            EnforceSize = ReleaseNotesForm.f_chkEnforceSize
+        End If
 
         GetSettings = ReleaseNotesForm.bReturn
     End Function
