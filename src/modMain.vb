@@ -1280,7 +1280,7 @@ L0:
                 Exit Function
         End Select
 
-        RtlMoveMemory(l, CType(sTemp, Integer), 4)
+        l = BitConverter.ToInt32(System.Text.Encoding.Default.GetBytes(sTemp), 0)
 
         String_to_Long = l
     End Function
@@ -1303,7 +1303,7 @@ L0:
         End Select
         Dim iTemp1 As Integer = iTemp
 
-        RtlMoveMemory(iTemp1, CType(sTemp, Integer), 2)
+        iTemp1 = BitConverter.ToInt16(System.Text.Encoding.Default.GetBytes(sTemp), 0)
         iTemp = iTemp1
 
         String_to_Int = iTemp
