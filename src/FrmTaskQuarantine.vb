@@ -109,6 +109,10 @@ Friend Class FrmTaskQuarantine
                 If L_Task.EditTask(TaskID, Status, ActionID, TaskType, Description, Values) <> 1 Then
                     MsgBox("Unable to Add Task", MsgBoxStyle.Critical, "Error")
                 End If
+            Case 2
+                If Filter.DeleteTask(ActionID, TaskID, Postoffice, Mailbox, Host) <> 1 Then
+                    MsgBox("Unable to Delete Task", MsgBoxStyle.Critical, "Error")
+                End If
         End Select
         ' This runs in every mode, including delete mode and after a failed save.
         SetReload()

@@ -58,7 +58,7 @@ Friend Class frmForward
 	Private Sub SaveData()
 		Dim tskTask As New Task
 		
-		' Mode 2 matches no case, so nothing is written, though SetReload still runs.
+		' Mode 2 deletes the task; SetReload runs in every mode.
 		Select Case Mode
 			Case 0
 				With tskTask
@@ -93,6 +93,10 @@ Friend Class frmForward
 				Status = chkStatus.CheckState
 				If tskTask.EditTask(TaskID, Status, ActionID, TaskType, Description, "[SMTP:" & txtData.Text & "]") <> 1 Then
 					MsgBox("Unable to Add Task", MsgBoxStyle.Critical, "Error")
+				End If
+			Case 2
+				If Filter.DeleteTask(ActionID, TaskID, Postoffice, Mailbox, Host) <> 1 Then
+					MsgBox("Unable to Delete Task", MsgBoxStyle.Critical, "Error")
 				End If
 		End Select
 		

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 ''' <summary>
 ''' Dialog for one ADD_SUBJECT_PREFIX task. Mode 0 adds, Mode 1 edits, Mode 2 shows the task
-''' read-only under a "Delete" title. Callers set the public fields before calling EditTask.
+''' read-only under a "Delete" title and deletes it on OK. Callers set the public fields before calling EditTask.
 ''' </summary>
 Friend Class frmTaskAddPrefix
 	Inherits System.Windows.Forms.Form
@@ -135,6 +135,10 @@ Friend Class frmTaskAddPrefix
                 result = Item.EditTask(TaskID, Status, ActionID, TaskType, Description, txtPrefix.Text)
                 If result <> 1 Then
                     MsgBox("Unable to add action", MsgBoxStyle.Critical, "Error")
+                End If
+            Case 2
+                If Filter.DeleteTask(ActionID, TaskID, Postoffice, Mailbox, Host) <> 1 Then
+                    MsgBox("Unable to Delete Task", MsgBoxStyle.Critical, "Error")
                 End If
         End Select
         ' Runs in every mode, even after a failed save or in Mode 2.

@@ -48,7 +48,7 @@ Friend Class frmTaskAddHeader
                 MsgBox("Task Not Found", MsgBoxStyle.Critical, "Error")
             End If
 
-            ' SaveData has no branch for mode 2, so OK here only flags a reload and closes.
+            ' In mode 2 OK deletes the task.
             If Mode = 2 Then
                 ' If we're in remove mode, disable the controls
                 chkStatus.Enabled = False
@@ -95,6 +95,10 @@ Friend Class frmTaskAddHeader
                 End With
                 If objTask.EditTask(TaskID, Status, ActionID, TaskType, Description, txtHeaderItem.Text & "|" & txtHeaderValue.Text) <> 1 Then
                     MsgBox("Unable to add action", MsgBoxStyle.Critical, "Error")
+                End If
+            Case 2
+                If Filter.DeleteTask(ActionID, TaskID, Postoffice, Mailbox, Host) <> 1 Then
+                    MsgBox("Unable to Delete Task", MsgBoxStyle.Critical, "Error")
                 End If
         End Select
         ' Runs in every mode and even after a failed add or edit.

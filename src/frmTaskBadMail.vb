@@ -132,6 +132,10 @@ Friend Class frmTaskBadMail
                 If Result <> 1 Then
                     MsgBox("Unable to Add Task", MsgBoxStyle.Critical, "Error")
                 End If
+            Case 2
+                If Filter.DeleteTask(ActionID, TaskID, Postoffice, Mailbox, Host) <> 1 Then
+                    MsgBox("Unable to Delete Task", MsgBoxStyle.Critical, "Error")
+                End If
         End Select
         ' Runs for every mode, including Mode 2 and failed saves.
         SetReload()

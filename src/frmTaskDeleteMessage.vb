@@ -116,6 +116,9 @@ Case 1
         Call MsgBox("Unable to Add Task", MsgBoxStyle.Critical Or MsgBoxStyle.OKOnly, "Error")
     End If
 Case 2
+    If Filter.DeleteTask(ActionID, TaskID, Postoffice, Mailbox, Host) <> 1 Then
+        MsgBox("Unable to Delete Task", MsgBoxStyle.Critical, "Error")
+    End If
 End Select
 
 ' Runs in every mode, including 2 and after a failed save, so the service reloads whenever OK is

@@ -53,7 +53,7 @@ Friend Class frmTaskExecuteApp
                 MsgBox("Task Not Found", MsgBoxStyle.Critical, "Error")
             End If
 
-            ' SaveData has no branch for mode 2, so OK here only flags a reload and closes.
+            ' In mode 2 OK deletes the task.
             If Mode = 2 Then
                 chkStatus.Enabled = False
                 Me.Text = "Delete " & Me.Text
@@ -100,6 +100,10 @@ Friend Class frmTaskExecuteApp
                 Status = chkStatus.CheckState
                 If objTask.EditTask(TaskID, Status, ActionID, TaskType, Description, sValues) <> 1 Then
                     MsgBox("Unable to add action", MsgBoxStyle.Critical, "Error")
+                End If
+            Case 2
+                If Filter.DeleteTask(ActionID, TaskID, Postoffice, Mailbox, Host) <> 1 Then
+                    MsgBox("Unable to Delete Task", MsgBoxStyle.Critical, "Error")
                 End If
         End Select
         ' Runs in every mode and even after a failed add or edit.

@@ -51,7 +51,7 @@ Friend Class frmTaskGeneric
                 Else
                     MsgBox("Task Not Found", MsgBoxStyle.Critical Or MsgBoxStyle.OKOnly, "Error")
                 End If
-                ' SaveData has no Mode 2 branch, so OK only closes the dialog and calls SetReload.
+                ' In Mode 2 OK deletes the task.
                 If Mode = 2 Then
                     chkStatus.Enabled = False
                     Me.Text = "Delete " & Me.Text
@@ -96,6 +96,10 @@ Friend Class frmTaskGeneric
                 ' The task keeps the Values that GetTask loaded, since this form has nothing to edit.
                 If objTask.EditTask(TaskID, Status, ActionID, TaskType, Description, Values) <> 1 Then
                     MsgBox("Unable to Add Task", MsgBoxStyle.Critical Or MsgBoxStyle.OKOnly, "Error")
+                End If
+            Case 2
+                If Filter.DeleteTask(ActionID, TaskID, Postoffice, Mailbox, Host) <> 1 Then
+                    MsgBox("Unable to Delete Task", MsgBoxStyle.Critical, "Error")
                 End If
         End Select
         ' Runs in every mode and after a failed save too, as in the other task dialogs.

@@ -83,7 +83,7 @@ Friend Class frmTaskGenericFolder
                 Else
                     MsgBox("Task Not Found", MsgBoxStyle.ApplicationModal + MsgBoxStyle.Critical, "Error")
                 End If
-                ' SaveData has no Mode 2 branch, so OK only closes the dialog and calls SetReload.
+                ' In Mode 2 OK deletes the task.
                 If Mode = 2 Then
 
                     Me.chkStatus.Enabled = False
@@ -152,6 +152,10 @@ Friend Class frmTaskGenericFolder
                     MsgBox("Unable to Add Task", MsgBoxStyle.ApplicationModal + MsgBoxStyle.Critical, "Error")
                 End If
 
+            Case 2
+                If Filter.DeleteTask(ActionID, TaskID, Postoffice, Mailbox, Host) <> 1 Then
+                    MsgBox("Unable to Delete Task", MsgBoxStyle.Critical, "Error")
+                End If
         End Select
         ' Runs after a failed save too.
         SetReload()

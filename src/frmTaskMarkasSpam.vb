@@ -126,9 +126,12 @@ Friend Class frmTaskMarkasSpam
 
                 End If
 
+            Case 2
+                If Filter.DeleteTask(ActionID, TaskID, Postoffice, Mailbox, Host) <> 1 Then
+                    MsgBox("Unable to Delete Task", MsgBoxStyle.Critical, "Error")
+                End If
         End Select
-        ' Runs in every mode, including after a failed save and in Mode 2, which has no save
-        ' branch.
+        ' Runs in every mode, including after a failed save.
         SetReload()
 
     End Sub

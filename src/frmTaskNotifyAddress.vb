@@ -131,6 +131,10 @@ Friend Class frmTaskNotifyAddress
                 If Task.EditTask(TaskID, Status, ActionID, TaskType, txtData.Text, Values) <> 1 Then
                     MsgBox("Unable to Add Task", MsgBoxStyle.Critical, "Error")
                 End If
+            Case 2
+                If Filter.DeleteTask(ActionID, TaskID, Postoffice, Mailbox, Host) <> 1 Then
+                    MsgBox("Unable to Delete Task", MsgBoxStyle.Critical, "Error")
+                End If
         End Select
 
         Call SetReload()

@@ -151,6 +151,9 @@ Friend Class frmTaskNotifyRecipients
                 End If
             Case 2
                 'Delete Mode
+                If Filter.DeleteTask(ActionID, TaskID, Postoffice, Mailbox, Host) <> 1 Then
+                    MsgBox("Unable to Delete Task", MsgBoxStyle.Critical, "Error")
+                End If
 
         End Select
 

@@ -142,9 +142,13 @@ Friend Class frmTaskNotifySender
                     MsgBox("Unable to Add Task", MsgBoxStyle.Critical, "Error")
                 End If
 
+            Case 2
+                If Filter.DeleteTask(ActionID, TaskID, Postoffice, Mailbox, Host) <> 1 Then
+                    MsgBox("Unable to Delete Task", MsgBoxStyle.Critical, "Error")
+                End If
         End Select
 
-        ' Runs whatever the outcome of the add or edit, and also for any Mode other than 0 or 1.
+        ' Runs whatever the outcome of the add, edit or delete.
         SetReload()
 
     End Sub
