@@ -222,6 +222,7 @@ Friend Class frmBlacklistEdit
         Me.cboType.SelectedIndex = 0
 
         mbDontLoad = False
+        If Me.lstRBLs.SelectedIndex >= 0 Then DisplayKey(msCurrentKey)
 
     End Sub
 

@@ -459,9 +459,11 @@ Public Class SmtpJobsTests
         Assert.Equal({"Sample A Zone", "Sample B Zone"}, ItemsOf(sheet, "lstDNSBlacklist").Where(Function(s) s.StartsWith("Sample")).OrderBy(Function(s) s).ToArray())
         Assert.Equal(True, GetOn(sheet, "chkEnableRBL"))
         Assert.Equal("Mark the email as spam", GetOn(sheet, "cboRBLAction"))
-        ' The editor shows a stored entry's type; removing the last custom entries leaves the shipped ones.
+        ' The editor shows the first entry's zone on opening and a stored entry's type; removing the last custom entries leaves the shipped ones.
         Answer("frmBlacklistEdit", Sub(f)
                                        Dim list = CType(ControlValues.FindControl(f, "lstRBLs"), ListBox)
+                                       Dim first = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(SmtpKey & "\Reverse DNS Blacklist").GetSubKeyNames().First(Function(k) SmtpString("Name", "\Reverse DNS Blacklist\" & k) = CStr(list.Items(0)))
+                                       If Not SmtpString("Name Server", "\Reverse DNS Blacklist\" & first).Equals(ControlValues.GetValue(ControlValues.FindControl(f, "txtDNS"))) Then Throw New Exception("first entry not shown")
                                        For Each bl In {"Sample A Zone", "Sample B Zone"}
                                            list.SelectedItem = bl
                                            If bl = "Sample B Zone" AndAlso Not "Mail Exchanger (MX)".Equals(ControlValues.GetValue(ControlValues.FindControl(f, "cboType"))) Then Throw New Exception("type not shown")
