@@ -110,13 +110,14 @@ Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As S
                 MessageBox.Show("No addresses selected.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
+            ' Every mailbox is checked before any is created, so a duplicate leaves none created.
             For Each sName As String In Me.lstAddresses.Items
-                ' Each mailbox is checked just before it is created, so members added before a
-                ' duplicate is found stay created.
                 If (GroupHasAddress("[SF:" & msPostoffice & "/" & sName & "]", msGroup, msPostoffice)) Then
                     MessageBox.Show("Address is already in group.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If
+            Next
+            For Each sName As String In Me.lstAddresses.Items
                 CreateGroupMember("[SF:" & msPostoffice & "/" & sName & "]", msGroup, msPostoffice)
             Next
             mbRefresh = True

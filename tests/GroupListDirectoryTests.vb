@@ -289,6 +289,27 @@ Public Class GroupListDirectoryTests
         Assert.Equal(expected, Lines(ConfigFile("postoffices", GroupPO, "GROUPS", "g03group.TAB")))
         Assert.True(Window.RunVerb(StandardVerbs.Refresh))
         Assert.True(WaitForItems(expected))
+
+        ' A duplicate among the selected mailboxes is refused before any of them is added.
+        NewGroup("g03other", "g03other")
+        SelectUnder(GroupPO, GroupDomain, "Groups", "g03other")
+        For Each names In {({"bert"}), ({"anna", "bert"})}
+            Console.OnDialog = Function(f)
+                                   If f.GetType().Name <> "frmGroupMember" Then Return False
+                                   Return Later(f, Sub(d)
+                                                       Press(d, "cmdAdvanced")
+                                                       For Each name In names
+                                                           SetValue(d, "lstMailboxes", name)
+                                                           Press(d, "cmdAdd")
+                                                       Next
+                                                       Press(d, "cmdOK")
+                                                       If d.Visible Then Press(d, "cmdCancel")
+                                                   End Sub)
+                               End Function
+            Assert.True(Window.RunAction("Create New Group Member..."))
+        Next
+        Assert.Contains(Console.TakeDialogs(), Function(d) d.Contains("Address is already in group."))
+        Assert.Equal({"[SF:" & GroupPO & "/bert]"}, Lines(ConfigFile("postoffices", GroupPO, "GROUPS", "g03other.TAB")))
     End Sub
 
     <Fact>
