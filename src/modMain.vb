@@ -1103,21 +1103,21 @@ L0:
                     If .FindFirstAddressMap() = 1 Then
                         Do
                             sParts = CylaTia.Provision.ProvisionCylaTia.GetAddressMapAddress(.SourceAddress, "SMTP").Split("@".ToCharArray)
-                            ' Addresses that do not split into exactly two parts at @ are skipped,
-                            ' and the search fields are then not reset.
+                            ' Addresses that do not split into exactly two parts at @ are skipped;
+                            ' the search fields are reset for every mapping.
                             If sParts.Length = 2 Then
                                 sUser = sParts(0)
                                 sDomain = sParts(1)
                                 If String.Compare(sDomain, sOldDomain, True) = 0 Then
                                     .EditAddressMap(sPostoffice, "[SMTP:" & sUser & "@" & sNewDomain & "]", .DestinationAddress, .Scope, .Status)
                                 End If
-
-                                .Account = sPostoffice
-                                .DestinationAddress = ""
-                                .Scope = ""
-                                .SourceAddress = ""
-                                .Status = -1
                             End If
+
+                            .Account = sPostoffice
+                            .DestinationAddress = ""
+                            .Scope = ""
+                            .SourceAddress = ""
+                            .Status = -1
                         Loop While .FindNextAddressMap() = 1
                     End If
                 End With

@@ -409,6 +409,27 @@ Public Class DomainMailboxTests
         Assert.Equal("dmben", GetOn(sheet, "cboAbuse"))
         Assert.Equal("dmann", GetOn(sheet, "cboPostmaster"))
         sheet.PressCancel()
+
+        ' Renaming a domain renames its addresses, also those after a mapping whose source is not SMTP.
+        Using dom As New Domain With {.DomainName = "dm-old.test", .AccountName = PO, .Status = 1}
+            dom.AddDomain()
+        End Using
+        For Each source In {"[SMS:5550100]", "[SMTP:dmann@dm-old.test]"}
+            Using map As New AddressMap With {.Account = PO, .SourceAddress = source, .DestinationAddress = "[SF:" & PO & "/dmann]", .Scope = ""}
+                map.AddAddressMap()
+            End Using
+        Next
+        Window.RunVerb(StandardVerbs.Refresh)
+        Assert.True(Window.WaitFor(Function() Not Loading(), 20000))
+        ShowList("Domains", "dm-old.test")
+        sheet = OpenSheet("dm-old.test", "General")
+        SetOn(sheet, "txtDomainName", "dm-new.test")
+        SetOn(sheet, "cboPostmaster", "dmann")
+        Answer("MessageBoxForm", Sub(f) Reply(f, DialogResult.Yes))
+        Assert.True(sheet.PressOK())
+        Assert.Contains("You are about to rename the domain.", Seen())
+        Dim mappedPO As String = "", dest As String = ""
+        Assert.True(AddressMap.SMTPMappingExists("dmann@dm-new.test", mappedPO, dest, ""))
     End Sub
 
     <Fact>
