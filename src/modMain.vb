@@ -1301,10 +1301,8 @@ L0:
             Case Is > 2
                 Exit Function
         End Select
-        Dim iTemp1 As Integer = iTemp
 
-        iTemp1 = BitConverter.ToInt16(System.Text.Encoding.Default.GetBytes(sTemp), 0)
-        iTemp = iTemp1
+        iTemp = BitConverter.ToInt16(System.Text.Encoding.Default.GetBytes(sTemp), 0)
 
         String_to_Int = iTemp
     End Function
